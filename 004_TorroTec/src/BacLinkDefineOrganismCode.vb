@@ -611,7 +611,7 @@ Public Class BacLinkDefineOrganismCode
       End With
     End With
 
-    SaveConfigurationFile(
+    BacLinkConfigurationLibrary.SaveConfigurationFile(
           BacLinkConfig,
           BacLinkFields,
           BacLinkCriteria,

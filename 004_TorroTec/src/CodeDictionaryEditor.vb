@@ -449,7 +449,7 @@ Public Class CodeDictionaryEditor
                                                                 TorroTec_Resources.Resources.SpecimenType)
 
                     'Check if and what value the dialog form returns to the function
-                    If ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
+                    If FormHelper.ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
 
                         Dim results As DataTable = defineCode.RetrieveResults
 
@@ -486,7 +486,7 @@ Public Class CodeDictionaryEditor
                                                                  Me.BacLinkImportFileDrugs)
 
                     'Check if and what value the dialog form returns to the function
-                    If ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
+                    If FormHelper.ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
 
                         Dim results As DataTable = Nothing
                         Dim dictinfo As DictionaryInfoEntry = Nothing
@@ -520,7 +520,7 @@ Public Class CodeDictionaryEditor
                 Using defineCode = New BacLinkDefineLocationCode(Me.BacLinkConfig, New List(Of String) From {selectedLocalCode})
 
                     'Check if and what value the dialog form returns to the function
-                    If ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
+                    If FormHelper.ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
                         Dim results As DataTable = Nothing
                         Dim dictinfo As DictionaryInfoEntry = Nothing
                         Call defineCode.RetrieveResults(results, dictinfo)
@@ -551,7 +551,7 @@ Public Class CodeDictionaryEditor
 
                 Using defineCode = New BacLinkDefineAntibiotic(Me.BacLinkConfig, Me.BacLinkFields, Me.BacLinkAntibioticsTable, New List(Of String) From {selectedLocalCode})
                     'Check if and what value the dialog form returns to the function
-                    If ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
+                    If FormHelper.ShowModalChild(Me, defineCode, False, FormStartPosition.CenterParent) = DialogResult.OK Then
 
                         Dim newCounter As Integer
 

@@ -7,6 +7,7 @@ Public Module DatabaseHelper
     ''' CommonDatabaseOperations.Test.
     ''' </summary>
     Public Const AccessCacheWriteThroughDelay_ms As Long = 5000
+    Public Const Global_InvalidID As Integer = -1
 
     ''' <summary>
     ''' OLE DB Services=-1 turns on all provider services, including session pooling, and 0 turns

@@ -18,6 +18,7 @@ Public Module DateTimeExtensions
         Return Date.Parse(d.ToString, Nothing, DateTimeStyles.None)
     End Function
 
+    <Extension()>
     Function ToInvarientString(d As Date, format As String) As String
         Return d.ToString(format, Globalization.CultureInfo.InvariantCulture)
     End Function

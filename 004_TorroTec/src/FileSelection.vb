@@ -196,10 +196,10 @@ Public Class FileSelection
             If TempFileRef.ContainsKey(fileInfo.FullName) Then
                 Dim origFileInfo As New FileInfo(fileInfo.FullName)
                 newFile.FilePath = origFileInfo.DirectoryName & "\"
-                newFile.ew = origFileInfo.Name
+                newFile.FileName = origFileInfo.Name
             Else
                 newFile.FilePath = newFile.DisplayPath
-                newFile.ew = newFile.DisplayName
+                newFile.FileName = newFile.DisplayName
             End If
             selectedFiles.Add(newFile)
         Next

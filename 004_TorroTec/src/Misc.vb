@@ -107,6 +107,7 @@ Public Module Misc
     ''' </summary>
     Public ReadOnly DiskAntibioticFieldNameRegex As New System.Text.RegularExpressions.Regex("^\w{3}_\wD.*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Compiled)
 
+    <Extension()>
     Public Function IsAntibioticField(ByVal TheDrugCodeComplete As String) As Boolean
         ' Names starting with ABX_ fit the pattern, so they are excluded first. This prefix check
         ' is case-sensitive, although the regex ignores case.

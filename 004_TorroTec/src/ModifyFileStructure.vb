@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.IO
 Imports System.Text.RegularExpressions
-Imports dBASE_Library
+Imports TorroTec.dBASE_Library
 Imports TorroTec.DataManipulation
 
 ''' <summary>
@@ -341,9 +341,9 @@ Public Class ModifyFileStructure : Inherits FormTemplate
         ' ---Get the table schema
         Dim schema As List(Of KeyValuePair(Of String, dBASE_Field))
         If IsSQLite(TargetFile.FileName) Then
-            Using dbConnection As New SQLiteConnection(GetSQLiteConnectionString(TargetFile.FilePath & TargetFile.FileName, False))
+            Using dbConnection As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(TargetFile.FilePath & TargetFile.FileName, False))
                 dbConnection.Open()
-                schema = GetTableSchema(dbConnection, AccessManipulationLibrary.IsolatesTableName, True)
+                schema = SQLite_Database.GetTableSchema(dbConnection, AccessManipulationLibrary.IsolatesTableName, True)
             End Using
         Else
             Using dbFile As New Reader(TargetFile.FilePath & TargetFile.FileName, dBaseEncoding, Nothing, False, False, Nothing)
@@ -502,10 +502,10 @@ Public Class ModifyFileStructure : Inherits FormTemplate
                     If File.Exists(newFilePath) Then File.Delete(newFilePath) 'Will prompt user if about to delete
 
                     ' ---Create the new empty file
-                    CreateDatabase(newFilePath)
+                    SQLite_Database.CreateDatabase(newFilePath)
 
                     ' ---Create the table
-                    CreateSQLiteTableDef(newFilePath, AccessManipulationLibrary.IsolatesTableName, newSchema)
+                    SQLite_Database.CreateSQLiteTableDef(newFilePath, AccessManipulationLibrary.IsolatesTableName, newSchema)
 
                     ' ---Write the records
                     Dim newColumns As String = String.Join(", ", columnDataMap.Select(Function(f)
@@ -524,9 +524,9 @@ Public Class ModifyFileStructure : Inherits FormTemplate
                                                                                                              newColumns)
                     ' The source file is opened and the new file attached as OutputDB, so a single
                     ' statement copies every record.
-                    Using newDB As New SQLiteConnection(GetSQLiteConnectionString(TargetFile.FilePath & TargetFile.FileName, False))
+                    Using newDB As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(TargetFile.FilePath & TargetFile.FileName, False))
                         newDB.Open()
-                        AttachDatabase(newDB, newFilePath, "OutputDB")
+                        SQLite_Database.AttachDatabase(newDB, newFilePath, "OutputDB")
 
                         Using cmd As New SQLiteCommand(insertInto, newDB)
                             cmd.ExecuteNonQuery()

@@ -5,10 +5,12 @@ Public Module NumericExtensions
     ''' Invariant culture keeps stored and exported text independent of the user's regional
     ''' settings.
     ''' </summary>
+    <Extension()>
     Function ToInvariant(n As Int32) As String
         Return n.ToString(CultureInfo.InvariantCulture)
     End Function
 
+    <Extension()>
     Function ToInvariant(n As Int64) As String
         Return n.ToString(CultureInfo.InvariantCulture)
     End Function
@@ -28,6 +30,7 @@ Public Module NumericExtensions
         Return Long.Parse(n, CultureInfo.InvariantCulture)
     End Function
 
+    <Extension()>
     Function ToInvariant(n As Single) As String
         Return n.ToString(CultureInfo.InvariantCulture)
     End Function
@@ -40,6 +43,7 @@ Public Module NumericExtensions
         Return Single.TryParse(n, System.Globalization.NumberStyles.Number, CultureInfo.InvariantCulture, result)
     End Function
 
+    <Extension()>
     Function ToInvariant(n As Double, Optional ByVal formatString As String = "") As String
         If String.IsNullOrEmpty(formatString) Then
             Return n.ToString(CultureInfo.InvariantCulture)
@@ -50,12 +54,14 @@ Public Module NumericExtensions
         Return Double.Parse(n, CultureInfo.InvariantCulture)
     End Function
 
+    <Extension()>
     Function ToInvariant(n As Decimal, Optional ByVal formatString As String = "") As String
         If String.IsNullOrEmpty(formatString) Then
             Return n.ToString(CultureInfo.InvariantCulture)
         End If
         Return n.ToString(formatString, CultureInfo.InvariantCulture)
     End Function
+    <Extension()>
     Function ToInvariantDecimal(n As String) As Decimal
         Return Decimal.Parse(n, CultureInfo.InvariantCulture)
     End Function
@@ -66,6 +72,7 @@ Public Module NumericExtensions
     ''' 1. Example {2,4,6}: mean 4, squared sum 8; population sqrt(8/3)≈1.633, sample
     ''' sqrt(8/2)=2.
     ''' </summary>
+    <Extension()>
     Public Function StandardDeviation(values As IEnumerable(Of Long), samplePopulation As Boolean) As Double
         Dim count As Long = values.LongCount
 

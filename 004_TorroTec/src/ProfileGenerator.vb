@@ -186,13 +186,13 @@ Public Class ProfileGenerator
         Using db As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(InputDatabase, False))
             db.Open()
 
-            Dim tables As DataTable = TorroTec.DataManipulation.SQLite_Database.GetTables(db)
+            Dim tables As DataTable = TorroTec.SQLite_Database.GetTables(db)
             Dim tablesAndFields As Dictionary(Of String, List(Of String)) = New Dictionary(Of String, List(Of String))()
             ' Fields are read per table because the optional PERC_ columns vary between
             ' tables.
             DatabaseHelper.GetTablesMatchingPattern(tables, "[%]RIS").ForEach(
                 Sub(t)
-                    Dim risFields As List(Of KeyValuePair(Of String, dBASE_Field)) = TorroTec.DataManipulation.SQLite_Database.GetTableSchema(db, t, True)
+                    Dim risFields As List(Of KeyValuePair(Of String, dBASE_Field)) = TorroTec.SQLite_Database.GetTableSchema(db, t, True)
                     ' Dictionary.Add throws on a repeated table name.
                     tablesAndFields.Add(t, risFields.Select(Function(kvp) kvp.Key).ToList())
                 End Sub)

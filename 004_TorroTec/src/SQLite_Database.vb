@@ -657,14 +657,14 @@ Public Class SQLite_Database
 	''' <remarks></remarks>
 	Public Shared Sub ConvertFileToSQLite(inputFile As FileName, outputFile As String, multithreadingEnabled As Boolean, dBaseEncoding As Encoding)
 
-		If inputFile.Extension.IsSQLite Then
+		If inputFile.FileName.IsSQLite Then
 			' SQLite input is rejected; only Access is handled here, and everything else goes to
 			' the dBASE conversion.
 			Throw New ArgumentException
-		ElseIf inputFile.Extension.IsAccess Then
+		ElseIf inputFile.FileName.IsAccess Then
 			'Create table schema
 			Dim fields(-1) As DataField, initialFieldCount As Int32 = 0
-			ManipulationLibrary.GetFileStructure(inputFile.FilePath, inputFile.Extension, fields, initialFieldCount, Nothing)
+			ManipulationLibrary.GetFileStructure(inputFile.FilePath, inputFile.FileName, fields, initialFieldCount, Nothing)
 
 			'Ensure file contains a UNIQUE, non-nullable, autoincrementing IntegerID column named "_RowIndex"
 			If Not fields.Skip(1).Any(Function(f) f.dbName = ManipulationLibrary.RowIndexColumnName) Then
@@ -679,7 +679,7 @@ Public Class SQLite_Database
 			End If
 		Else
 			' FilePath and Extension are joined to form the full source path.
-			dBASE_Library.ConvertToSQLite(inputFile.FilePath & inputFile.Extension, outputFile, multithreadingEnabled, dBaseEncoding)
+			dBASE_Library.ConvertToSQLite(inputFile.FilePath & inputFile.FileName, outputFile, multithreadingEnabled, dBaseEncoding)
 		End If
 
 	End Sub
@@ -709,7 +709,7 @@ Public Class SQLite_Database
 														   Select String.Format("[{0}]", f))
 		Dim paramList As String = String.Join(", ", paramNames)
 		Dim insertQuery As String = String.Format("INSERT INTO [{0}] ({1}) VALUES ({2})", AccessManipulationLibrary.IsolatesTableName, SQLiteFieldNames, paramList)
-		Dim inputConnectionString = DatabaseHelper.GetConnectionString(inputFile.FilePath & inputFile.Extension, False)
+		Dim inputConnectionString = DatabaseHelper.GetConnectionString(inputFile.FilePath & inputFile.FileName, False)
 		Using connection As New OleDbConnection(inputConnectionString)
 			connection.Open()
 
@@ -838,7 +838,7 @@ Public Class SQLite_Database
 	''' <param name="searchTerm"></param>
 	''' <returns></returns>
 	''' <remarks>SQLite LIKE clauses seem to blow up with escape characters of characters longer than 1.</remarks>
-	Public Shared Function LikeEscapeRequired(searchTerm As String, ByRef escapeChar As String) As Boolean
+	Public Shared Function LikeEscapeRequired(searchTerm As String, Optional ByRef escapeChar As String = Nothing) As Boolean
 		' escapeChar is left unchanged when the term has no underscore or percent sign.
 		Dim escapeCharFound As Boolean = searchTerm.Contains(UnderscoreChar) OrElse searchTerm.Contains(PercentChar)
 		If escapeCharFound Then escapeChar = GetEscapeChar(searchTerm)

@@ -2,6 +2,7 @@ Imports System.Globalization
 Imports System.IO
 
 Public Module String_Ext
+    <Extension()>
     Public Function NullSafeUpperInvariant(s As String) As String
         Dim safeString As String = DatabaseHelper.NullSafeString(s)
         ' Invariant upper-casing keeps results the same under any culture, e.g. Turkish dotted
@@ -9,6 +10,7 @@ Public Module String_Ext
         Return safeString.ToUpperInvariant()
     End Function
 
+    <Extension()>
     Public Function NullSafeLowerInvariant(s As String) As String
         Dim safeString As String = DatabaseHelper.NullSafeString(s)
         Return safeString.ToLowerInvariant()
@@ -18,6 +20,7 @@ Public Module String_Ext
     ''' <summary>
     ''' Extension match ignores case; null or empty names are never a match.
     ''' </summary>
+    <Extension()>
     Public Function IsAccess(fileName As String) As Boolean
         If String.IsNullOrEmpty(fileName) Then
             Return False
@@ -32,6 +35,7 @@ Public Module String_Ext
 
         Return fileName.EndsWith(FileExtensions.dBASE, StringComparison.InvariantCultureIgnoreCase)
     End Function
+    <Extension()>
     Public Function IsSQLite(fileName As String) As Boolean
         If String.IsNullOrEmpty(fileName) Then
             Return False
@@ -62,6 +66,7 @@ Public Module String_Ext
         End If
     End Function
 
+    <Extension()>
     Public Function TrimBackslash(str As String) As String
         If String.IsNullOrEmpty(str) Then
             Return String.Empty
@@ -81,6 +86,7 @@ Public Module String_Ext
     ''' quoted at both ends; inner quotes are left as they are. An empty disallowedCharacter
     ''' matches any non-empty input.
     ''' </summary>
+    <Extension()>
     Public Function Quote(input As String, disallowedCharacter As String) As String
         If Not String.IsNullOrEmpty(input) AndAlso input.Contains(disallowedCharacter) Then
             If input.Length < 2 OrElse Not input.StartsWith(TextConstants.DoubleQuote) OrElse Not input.EndsWith(TextConstants.DoubleQuote) Then
@@ -124,10 +130,10 @@ Public Module String_Ext
         Return DecodeDoubleQuotes(encodedString, ","c)
     End Function
     Public Function EncodeTabDelimited(rawString As String) As String
-        Return EncodeDoubleQuotes(rawString, TextConstants.TAB)
+        Return EncodeDoubleQuotes(rawString, TextConstants.TabChar)
     End Function
     Public Function DecodeTabDelimited(encodedString As String) As String
-        Return DecodeDoubleQuotes(encodedString, TextConstants.TAB)
+        Return DecodeDoubleQuotes(encodedString, TextConstants.TabChar)
     End Function
 
 
@@ -135,6 +141,7 @@ Public Module String_Ext
     ''' Null or empty gives Date.MinValue; other text must match "yyyy-MM-dd HH:mm:ss" exactly
     ''' or ParseExact throws.
     ''' </summary>
+    <Extension()>
     Public Function FromSQLiteDate(sqliteDateString As String) As DateTime
         If String.IsNullOrEmpty(sqliteDateString) Then
             Return Date.MinValue
@@ -149,6 +156,7 @@ Public Module String_Ext
     ' [ ] Represent one character in the brackets. T[ru]e represents only "Tre" and "Tue".
     ' * For files with a .dbf extension, use an asterisk (*), not the percent (%) sign. T * represents all entries that contain a T.
 
+    <Extension()>
     Public Function EscapeRowFilterTerm(term As String) As String
         ' Escape a term for use in a RowFilter, which must be done manually or an InvalidParameterException may be thrown
         ' Single quote	'	Double single marks ('')
@@ -185,6 +193,7 @@ Public Module String_Ext
     ''' with an underscore.
     ''' </summary>
     Private ReadOnly InvalidPathChars As HashSet(Of Char) = New HashSet(Of Char)(Path.GetInvalidFileNameChars.Concat(Path.GetInvalidFileNameChars).Distinct)
+    <Extension()>
     Public Function ToParameterName(fieldName As String) As String
         If String.IsNullOrWhiteSpace(fieldName) Then
             Throw New ArgumentException($"{TorroTec_Resources.Resources.InvalidEntry} '{fieldName}'")

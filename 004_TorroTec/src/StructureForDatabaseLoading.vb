@@ -51,6 +51,14 @@ Public Structure FileName
     Public DisplayPath As String
     Public FilePath As String
     Public _FileName As String
+    Public Property FileName As String
+        Get
+            Return _FileName
+        End Get
+        Set(value As String)
+            _FileName = value
+        End Set
+    End Property
 
     Public Sub New(Optional DisplayName_ As String = "", Optional DisplayPath_ As String = "", Optional FilePath_ As String = "", Optional FileName_ As String = "")
         DisplayName = DisplayName_

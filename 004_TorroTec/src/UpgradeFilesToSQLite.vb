@@ -9,20 +9,20 @@ Public Class UpgradeFilesToSQLite
     Inherits FormTemplate
 
     Protected Overrides Sub ApplyTranslations()
-        Text = TorroTec_Resources.UpdateDataFilesToSQLite
-        MoveTheOriginalFilesToBackupFoldersRadioButton.Text = TorroTec_Resources.MoveTheOriginalFilesToBackupFolders
-        DoNotMoveTheOriginalFilesRadioButton.Text = TorroTec_Resources.DoNotMoveTheOriginalFiles
-        DataFilesButton.Text = TorroTec_Resources.DataFiles1
-        BeginConversionButton.Text = TorroTec_Resources.BeginConversion1
-        Cancel_Button.Text = TorroTec_Resources.Cancel1
+        Text = TorroTec_Resources.Resources.UpdateDataFilesToSQLite
+        MoveTheOriginalFilesToBackupFoldersRadioButton.Text = TorroTec_Resources.Resources.MoveTheOriginalFilesToBackupFolders
+        DoNotMoveTheOriginalFilesRadioButton.Text = TorroTec_Resources.Resources.DoNotMoveTheOriginalFiles
+        DataFilesButton.Text = TorroTec_Resources.Resources.DataFiles1
+        BeginConversionButton.Text = TorroTec_Resources.Resources.BeginConversion1
+        Cancel_Button.Text = TorroTec_Resources.Resources.Cancel1
         SQLitePageLinkLabel.Text = NonTranslatedResources.WHONETSQLitePageLink
         ' The link area covers the whole text. LinkData holds the address that
         ' SQLitePageLinkLabel_LinkClicked opens.
         Dim SqliteLink = New LinkLabel.Link(0, NonTranslatedResources.WHONETSQLitePageLink.Length, NonTranslatedResources.WHONETSQLitePageLink)
         SQLitePageLinkLabel.Links.Add(SqliteLink)
-        SQLiteTopInfoLabel.Text = TorroTec_Resources.ForManyYearsCalnevioHasUsedASimpleFileStructure
-        YouCanChooseDataFromMultipleFoldersLabel.Text = TorroTec_Resources.YouCanChooseDataFilesFromOneFolderOrFromManyFolders
-        YouCanUseTheOptionsBelowLabel.Text = TorroTec_Resources.YouCanUseTheBelowOptionsToConvertYourExisting
+        SQLiteTopInfoLabel.Text = TorroTec_Resources.Resources.ForManyYearsCalnevioHasUsedASimpleFileStructure
+        YouCanChooseDataFromMultipleFoldersLabel.Text = TorroTec_Resources.Resources.YouCanChooseDataFilesFromOneFolderOrFromManyFolders
+        YouCanUseTheOptionsBelowLabel.Text = TorroTec_Resources.Resources.YouCanUseTheBelowOptionsToConvertYourExisting
     End Sub
 
     'Stores the names of columns in the SelectedFilesDataTable to prevent name misspelling.
@@ -51,10 +51,10 @@ Public Class UpgradeFilesToSQLite
         ' on this line coming first.
         SelectedFilesDataGrid.DataSource = SelectedFilesDataTable
 
-        SelectedFilesDataGrid.Columns(ColumnNames.InputFile).HeaderText = $"{TorroTec_Resources.CALNEVIOData} - {NonTranslatedResources.dBASE}"
+        SelectedFilesDataGrid.Columns(ColumnNames.InputFile).HeaderText = $"{TorroTec_Resources.Resources.CALNEVIOData} - {NonTranslatedResources.dBASE}"
         SelectedFilesDataGrid.Columns(ColumnNames.InputFile).ReadOnly = True
 
-        SelectedFilesDataGrid.Columns(ColumnNames.OutputFile).HeaderText = $"{TorroTec_Resources.CALNEVIOData} - {NonTranslatedResources.SQLite}"
+        SelectedFilesDataGrid.Columns(ColumnNames.OutputFile).HeaderText = $"{TorroTec_Resources.Resources.CALNEVIOData} - {NonTranslatedResources.SQLite}"
         SelectedFilesDataGrid.Columns(ColumnNames.OutputFile).ReadOnly = False
 
         'BackgroundWorker initializations
@@ -127,7 +127,7 @@ Public Class UpgradeFilesToSQLite
 
             'Revert the changes if no filename is specified by the user.
             If String.IsNullOrEmpty(newValue) Then
-                MessageBox.Show(TorroTec_Resources.ThisIsNotAValidFileName)
+                MessageBox.Show(TorroTec_Resources.Resources.ThisIsNotAValidFileName)
 
                 ' An empty name reverts to the default: the input name with its dBASE or Access
                 ' extension replaced by the SQLite one.
@@ -167,14 +167,14 @@ Public Class UpgradeFilesToSQLite
             End If
         Next
 
-        If filesToOverwrite.Count > 0 AndAlso MessageBox.Show(String.Join(ControlChars.NewLine, filesToOverwrite), TorroTec_Resources.OverwriteTheFollowingOutputFiles, MessageBoxButtons.YesNo) = DialogResult.No Then
+        If filesToOverwrite.Count > 0 AndAlso MessageBox.Show(String.Join(ControlChars.NewLine, filesToOverwrite), TorroTec_Resources.Resources.OverwriteTheFollowingOutputFiles, MessageBoxButtons.YesNo) = DialogResult.No Then
             Exit Sub
         End If
 
         ' A Count of 1 means only the leading entry is present and no data files are chosen. The
         ' overwrite prompt above has already run by this point.
         If FileSelections.Count = 1 Then
-            MessageBox.Show(TorroTec_Resources.SelectDataFiles)
+            MessageBox.Show(TorroTec_Resources.Resources.SelectDataFiles)
         Else
             ToggleInterface(False)
 
@@ -212,16 +212,16 @@ Public Class UpgradeFilesToSQLite
         Else
             'Evaluate the outcome of the form.
             If e.Error IsNot Nothing Then
-                ConversionProgressMessageLabel.Text = TorroTec_Resources.ThereWasAnErrorDuringTheConversion
-                MessageBox.Show(TorroTec_Resources.TheFollowingFilesCouldNotBeConverted & ControlChars.NewLine & e.Error.Message, TorroTec_Resources.ThereWasAnErrorDuringTheConversion, MessageBoxButtons.OK)
+                ConversionProgressMessageLabel.Text = TorroTec_Resources.Resources.ThereWasAnErrorDuringTheConversion
+                MessageBox.Show(TorroTec_Resources.Resources.TheFollowingFilesCouldNotBeConverted & ControlChars.NewLine & e.Error.Message, TorroTec_Resources.Resources.ThereWasAnErrorDuringTheConversion, MessageBoxButtons.OK)
                 ' On error the rows are kept, so the user can try again with the same list.
                 ToggleInterface(True)
             Else
                 'The converion was successful.
-                ConversionProgressMessageLabel.Text = TorroTec_Resources.TheConversionHasBeenCompleted
+                ConversionProgressMessageLabel.Text = TorroTec_Resources.Resources.TheConversionHasBeenCompleted
                 FileConversionProgressBar.Value = 100
 
-                MessageBox.Show(TorroTec_Resources.TheConversionHasBeenCompleted)
+                MessageBox.Show(TorroTec_Resources.Resources.TheConversionHasBeenCompleted)
 
                 SelectedFilesDataTable.Rows.Clear()
                 ' This resets to the single leading entry that every index in this form skips.
@@ -236,13 +236,13 @@ Public Class UpgradeFilesToSQLite
     'This event handler will also be executed if the form is closed after the worker process has been cancelled via 'FormCloseRequestedByUser' setting to True.
     Private Sub FormClosingHandler(s As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If WorkerThread.IsBusy Then
-            If MessageBox.Show(TorroTec_Resources.DoYouWantToCancelTheConversion, TorroTec_Resources.Cancel, MessageBoxButtons.YesNo) = DialogResult.Yes Then
+            If MessageBox.Show(TorroTec_Resources.Resources.DoYouWantToCancelTheConversion, TorroTec_Resources.Resources.Cancel, MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 'The form will be closed after the background process has been cancelled.
                 FormCloseRequestedByUser = True
                 'Disable the cancel button, which is now irrelevant to the process, to avoid confusion.
                 Cancel_Button.Enabled = False
                 WorkerThread.CancelAsync()
-                ConversionProgressMessageLabel.Text = TorroTec_Resources.PleaseWait
+                ConversionProgressMessageLabel.Text = TorroTec_Resources.Resources.PleaseWait
             End If
             ' Closing is blocked while the worker runs, whatever the answer. After Yes, the actual
             ' close comes from HandleWorkerCompletion, and after No the conversion carries on.
@@ -282,7 +282,7 @@ Public Class UpgradeFilesToSQLite
             End If
         Next
         If skipList.Count > 0 Then
-            MessageBox.Show($"{TorroTec_Resources.TheFollowingFilesAlreadyHaveTheSQLiteStructureNoConversionIsNecessary}{ControlChars.NewLine}{ControlChars.NewLine}{String.Join(ControlChars.NewLine, skipList)}")
+            MessageBox.Show($"{TorroTec_Resources.Resources.TheFollowingFilesAlreadyHaveTheSQLiteStructureNoConversionIsNecessary}{ControlChars.NewLine}{ControlChars.NewLine}{String.Join(ControlChars.NewLine, skipList)}")
         End If
     End Sub
 
@@ -375,7 +375,7 @@ Public Class UpgradeFilesToSQLite
                                                                                                              SyncLock [syncLock]
                                                                                                                  ' The list is shared across the parallel bodies, so
                                                                                                                  ' adds are made under the same lock.
-                                                                                                                 unsuccessfulConversions.Add($"{currentFile.FilePath}{currentFile.Extension}")
+                                                                                                                 unsuccessfulConversions.Add($"{currentFile.FilePath}{currentFile.FileName}")
                                                                                                              End SyncLock
                                                                                                          End Try
                                                                                                      End Sub)

@@ -31,7 +31,7 @@ Namespace DHIS2
         ''' Eleven characters with a letter first, which is the shape GenerateUIDFromGUID always
         ''' produces.
         ''' </summary>
-        Public ReadOnly Property ValidUidRegex As New Text.RegularExpressions.Regex("^[A-Za-z][A-Za-z0-9]{10}$", Text.RegularExpressions.RegexOptions.Compiled)
+        Public ReadOnly Property ValidUidRegex As New System.Text.RegularExpressions.Regex("^[A-Za-z][A-Za-z0-9]{10}$", System.Text.RegularExpressions.RegexOptions.Compiled)
         Private ReadOnly Property LongDateString As String = "yyyy-MM-ddTHH:mm:ss.fff"
         Private ReadOnly Property ShortDateString As String = "yyyy-MM-dd"
         Private ReadOnly Property ShortDateStringCompact As String = "yyyyMMdd"
@@ -216,7 +216,7 @@ Namespace DHIS2
         ''' Mod 62 = 7 = 'H' elsewhere. The result always matches ValidUidRegex.
         ''' </summary>
         Private Function GenerateUIDFromGUID(guid As String) As String
-            Dim uidBuilder As New Text.StringBuilder
+            Dim uidBuilder As New System.Text.StringBuilder
             For i = 0 To 10
                 Dim pair As String = guid.Substring(i * 2, 2)
                 Dim pairAsInteger As Integer = Integer.Parse(pair, Globalization.NumberStyles.HexNumber)
@@ -2023,11 +2023,11 @@ Namespace DHIS2
                 ' An unlisted sex code keeps an empty name, which AppendCategoryOptions turns into
                 ' its code plus "[Blank]".
                 Select Case sex
-                    Case StratifierCodes.Sex.Male.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Sex.Male.ToLowerInvariant
                         sexName = "Male"
-                    Case StratifierCodes.Sex.Female.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Sex.Female.ToLowerInvariant
                         sexName = "Female"
-                    Case StratifierCodes.UNKNOWN.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.UNKNOWN.ToLowerInvariant
                         sexName = "UNKNOWN"
                 End Select
 
@@ -2044,11 +2044,11 @@ Namespace DHIS2
                 ' Origin options are named from the English descriptions, and unlisted codes get
                 ' an empty name. This variable holds the option's name here.
                 Select Case infOrigin
-                    Case StratifierCodes.Origin.Hospital.ToLowerInvariant
-                        categoryOptionComboName = StratifierCodes.Origin.HospitalDescEnglish
-                    Case StratifierCodes.Origin.Community.ToLowerInvariant
-                        categoryOptionComboName = StratifierCodes.Origin.CommunityDescEnglish
-                    Case StratifierCodes.UNKNOWN.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Origin.Hospital.ToLowerInvariant
+                        categoryOptionComboName = GLASS.Library.StratifierCodes.Origin.HospitalDescEnglish
+                    Case GLASS.Library.StratifierCodes.Origin.Community.ToLowerInvariant
+                        categoryOptionComboName = GLASS.Library.StratifierCodes.Origin.CommunityDescEnglish
+                    Case GLASS.Library.StratifierCodes.UNKNOWN.ToLowerInvariant
                         categoryOptionComboName = UnknownCode
                 End Select
                 If Not disaggregationCategoryOptions(CommonFields.Location.PAHO_BloodCultureStudy.InfectionOrigin).ContainsKey(infOrigin) Then
@@ -2121,7 +2121,7 @@ Namespace DHIS2
                         Using dv As New DataView(antibioticsTable)
                             ' The key is escaped before it goes into the RowFilter expression, so
                             ' quotes in a code do not break the filter.
-                            dv.RowFilter = String.Format("[WHON5_CODE] = '{0}'", DataManipulation.String_Ext.EscapeRowFilterTerm(key))
+                            dv.RowFilter = String.Format("[WHON5_CODE] = '{0}'", String_Ext.EscapeRowFilterTerm(key))
                             If dv.Count > 0 Then
                                 name = NullSafeString(dv(0).Item("ANTIBIOTIC"))
                             End If
@@ -2297,11 +2297,11 @@ Namespace DHIS2
 
                 'SEX DESC
                 Select Case sex
-                    Case StratifierCodes.Sex.Male.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Sex.Male.ToLowerInvariant
                         sexName = "Male"
-                    Case StratifierCodes.Sex.Female.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Sex.Female.ToLowerInvariant
                         sexName = "Female"
-                    Case StratifierCodes.UNKNOWN.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.UNKNOWN.ToLowerInvariant
                         sexName = "UNKNOWN"
                 End Select
 
@@ -2316,11 +2316,11 @@ Namespace DHIS2
                 categoryOptionComboName = String.Empty
 
                 Select Case infOrigin
-                    Case StratifierCodes.Origin.Hospital.ToLowerInvariant
-                        categoryOptionComboName = StratifierCodes.Origin.HospitalDescEnglish
-                    Case StratifierCodes.Origin.Community.ToLowerInvariant
-                        categoryOptionComboName = StratifierCodes.Origin.CommunityDescEnglish
-                    Case StratifierCodes.UNKNOWN.ToLowerInvariant
+                    Case GLASS.Library.StratifierCodes.Origin.Hospital.ToLowerInvariant
+                        categoryOptionComboName = GLASS.Library.StratifierCodes.Origin.HospitalDescEnglish
+                    Case GLASS.Library.StratifierCodes.Origin.Community.ToLowerInvariant
+                        categoryOptionComboName = GLASS.Library.StratifierCodes.Origin.CommunityDescEnglish
+                    Case GLASS.Library.StratifierCodes.UNKNOWN.ToLowerInvariant
                         categoryOptionComboName = UnknownCode
                 End Select
                 If Not disaggregationCategoryOptions(CommonFields.Location.PAHO_BloodCultureStudy.InfectionOrigin).ContainsKey(infOrigin) Then

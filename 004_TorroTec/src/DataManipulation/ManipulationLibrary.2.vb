@@ -138,7 +138,7 @@ Namespace DataManipulation
 
                 ' Here writer holds the Reader over the input file and reader holds the Writer to
                 ' the output file.
-                Using writer As New Reader(inputFile,
+                Using writer As New dBASE_Library.Reader(inputFile,
                                            dBaseEncoding,
                                            Nothing,
                                            False,
@@ -147,8 +147,8 @@ Namespace DataManipulation
 
                     ' The written layout comes from the existing output file's schema, not from
                     ' the input, so the output file must already exist.
-                    Using reader As New Writer(outputFile,
-                                               ConvertDataFieldRepresentation(GetSchema(outputFile, 0, 0)),
+                    Using reader As New dBASE_Library.Writer(outputFile,
+                                               ConvertDataFieldRepresentation(dBASE_Library.GetSchema(outputFile, 0, 0)),
                                                dBaseEncoding)
 
                         Dim currentRecord As Dictionary(Of String, Object) = writer.GetNextRecord(False,
@@ -254,7 +254,7 @@ Namespace DataManipulation
                                                                   AccessManipulationLibrary.IsolatesTableName,
                                                                   True)
                 Else
-                    sourceFields = ConvertDataFieldRepresentation(GetSchema(source, 0, 0))
+                    sourceFields = ConvertDataFieldRepresentation(dBASE_Library.GetSchema(source, 0, 0))
                 End If
 
             Else
@@ -274,7 +274,7 @@ Namespace DataManipulation
             Else
 
                 ' Create an empty table in the output database with the same structure
-                Using writer As New Writer(dest,
+                Using writer As New dBASE_Library.Writer(dest,
                                            sourceFields,
                                            dBaseEncoding)
                 End Using
@@ -307,7 +307,7 @@ Namespace DataManipulation
                     existingFields = SQLite_Database.GetTableSchema(dataConnection, AccessManipulationLibrary.IsolatesTableName, True)
                 End Using
             Else
-                existingFields = ConvertDataFieldRepresentation(GetSchema(destFile, 0, 0))
+                existingFields = ConvertDataFieldRepresentation(dBASE_Library.GetSchema(destFile, 0, 0))
             End If
 
             If additionalFields.Count > 0 Then ' Add new field(s) to database and copy data
@@ -391,14 +391,14 @@ Namespace DataManipulation
                 ' below only renames it into place.
                 Dim newDBFFilePath As String = GetTempFileName(Path.GetDirectoryName(destFile))
 
-                Using writer As New Reader(destFile,
+                Using writer As New dBASE_Library.Reader(destFile,
                                            dBaseEncoding,
                                            Nothing,
                                            False,
                                            False,
                                            Nothing)
 
-                    Using reader As New Writer(newDBFFilePath,
+                    Using reader As New dBASE_Library.Writer(newDBFFilePath,
                                                existingFields,
                                                dBaseEncoding)
 
@@ -561,7 +561,7 @@ Namespace DataManipulation
                                                                       AccessManipulationLibrary.IsolatesTableName,
                                                                       True)
                     Else
-                        sourceFields = ConvertDataFieldRepresentation(GetSchema(inputFile, 0, 0))
+                        sourceFields = ConvertDataFieldRepresentation(dBASE_Library.GetSchema(inputFile, 0, 0))
                     End If
 
                 Else
@@ -576,7 +576,7 @@ Namespace DataManipulation
                         destFields = SQLite_Database.GetTableSchema(dataConnection, AccessManipulationLibrary.IsolatesTableName, True)
                     End Using
                 Else
-                    destFields = ConvertDataFieldRepresentation(GetSchema(outputFile, 0, 0))
+                    destFields = ConvertDataFieldRepresentation(dBASE_Library.GetSchema(outputFile, 0, 0))
                 End If
 
                 Dim newFields As List(Of KeyValuePair(Of String, dBASE_Field)) = DetermineNewFields(sourceFields, destFields)
@@ -736,7 +736,7 @@ Namespace DataManipulation
 
             Else ' DBase
 
-                fields = GetSchema(filePath & fileName, 0, 0)
+                fields = dBASE_Library.GetSchema(filePath & fileName, 0, 0)
 
                 ' Starting at 1 skips <ROW_IDX>. Text fields with antibiotic names are retyped,
                 ' and dates get a fixed length of 8.

@@ -1299,5 +1299,251 @@ Namespace TorroTec_Resources
             End Get
         End Property
 
+        Public Shared ReadOnly Property Fish() As String
+            Get
+                Return ResourceManager.GetString("Fish", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FishTank() As String
+            Get
+                Return ResourceManager.GetString("FishTank", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FixedValue() As String
+            Get
+                Return ResourceManager.GetString("FixedValue", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FollowUp() As String
+            Get
+                Return ResourceManager.GetString("FollowUp", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FoodDistributer() As String
+            Get
+                Return ResourceManager.GetString("FoodDistributer", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FoodManufacturer() As String
+            Get
+                Return ResourceManager.GetString("FoodManufacturer", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property FoodStore() As String
+            Get
+                Return ResourceManager.GetString("FoodStore", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ForExportation() As String
+            Get
+                Return ResourceManager.GetString("ForExportation", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ForManyYearsCalnevioHasUsedASimpleFileStructure() As String
+            Get
+                Return ResourceManager.GetString("ForManyYearsCalnevioHasUsedASimpleFileStructure", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Fungi() As String
+            Get
+                Return ResourceManager.GetString("Fungi", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Fur() As String
+            Get
+                Return ResourceManager.GetString("Fur", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Gamefowl() As String
+            Get
+                Return ResourceManager.GetString("Gamefowl", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Geriatric() As String
+            Get
+                Return ResourceManager.GetString("Geriatric", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Goat() As String
+            Get
+                Return ResourceManager.GetString("Goat", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Goose() As String
+            Get
+                Return ResourceManager.GetString("Goose", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property GramNegativeOrganisms() As String
+            Get
+                Return ResourceManager.GetString("GramNegativeOrganisms", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property GramPositiveOrganisms() As String
+            Get
+                Return ResourceManager.GetString("GramPositiveOrganisms", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Hare() As String
+            Get
+                Return ResourceManager.GetString("Hare", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Hematology_Oncology() As String
+            Get
+                Return ResourceManager.GetString("Hematology_Oncology", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Hinny() As String
+            Get
+                Return ResourceManager.GetString("Hinny", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Home() As String
+            Get
+                Return ResourceManager.GetString("Home", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Horse() As String
+            Get
+                Return ResourceManager.GetString("Horse", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property HospitalOrigin() As String
+            Get
+                Return ResourceManager.GetString("HospitalOrigin", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Hour() As String
+            Get
+                Return ResourceManager.GetString("Hour", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Hours() As String
+            Get
+                Return ResourceManager.GetString("Hours", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Human() As String
+            Get
+                Return ResourceManager.GetString("Human", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Imported() As String
+            Get
+                Return ResourceManager.GetString("Imported", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Include() As String
+            Get
+                Return ResourceManager.GetString("Include", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property InducibleClindamycinResistance() As String
+            Get
+                Return ResourceManager.GetString("InducibleClindamycinResistance", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property InfectiousDiseases() As String
+            Get
+                Return ResourceManager.GetString("InfectiousDiseases", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Inpatient() As String
+            Get
+                Return ResourceManager.GetString("Inpatient", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property InpatientNonICU() As String
+            Get
+                Return ResourceManager.GetString("InpatientNonICU", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Insect() As String
+            Get
+                Return ResourceManager.GetString("Insect", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Insects() As String
+            Get
+                Return ResourceManager.GetString("Insects", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Institution() As String
+            Get
+                Return ResourceManager.GetString("Institution", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Institution1() As String
+            Get
+                Return ResourceManager.GetString("Institution1", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property IntensiveCareUnit() As String
+            Get
+                Return ResourceManager.GetString("IntensiveCareUnit", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property IntermediateCareUnit() As String
+            Get
+                Return ResourceManager.GetString("IntermediateCareUnit", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property InvalidDataValues() As String
+            Get
+                Return ResourceManager.GetString("InvalidDataValues", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property InvalidEntry() As String
+            Get
+                Return ResourceManager.GetString("InvalidEntry", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Invertebrate() As String
+            Get
+                Return ResourceManager.GetString("Invertebrate", resourceCulture)
+            End Get
+        End Property
+
     End Class
 End Namespace

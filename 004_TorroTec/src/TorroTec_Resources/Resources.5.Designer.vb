@@ -1346,5 +1346,191 @@ Namespace TorroTec_Resources
                 Return ResourceManager.GetString("SeparateAnalyses", resourceCulture)
             End Get
         End Property
+        Public Shared ReadOnly Property SeparateAnalysisForEachFile() As String
+            Get
+                Return ResourceManager.GetString("SeparateAnalysisForEachFile", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Sheep() As String
+            Get
+                Return ResourceManager.GetString("Sheep", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Shellfish() As String
+            Get
+                Return ResourceManager.GetString("Shellfish", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Show() As String
+            Get
+                Return ResourceManager.GetString("Show", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Shrimp() As String
+            Get
+                Return ResourceManager.GetString("Shrimp", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Size() As String
+            Get
+                Return ResourceManager.GetString("Size", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Slaughterhouse() As String
+            Get
+                Return ResourceManager.GetString("Slaughterhouse", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Snake() As String
+            Get
+                Return ResourceManager.GetString("Snake", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property SomeFilesHaveIncompatibleFieldsAndWereNotMerged() As String
+            Get
+                Return ResourceManager.GetString("SomeFilesHaveIncompatibleFieldsAndWereNotMerged", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property SpecialScreening() As String
+            Get
+                Return ResourceManager.GetString("SpecialScreening", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property SpecimenType() As String
+            Get
+                Return ResourceManager.GetString("SpecimenType", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Store_Market() As String
+            Get
+                Return ResourceManager.GetString("Store_Market", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Surgery() As String
+            Get
+                Return ResourceManager.GetString("Surgery", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Surveillance() As String
+            Get
+                Return ResourceManager.GetString("Surveillance", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Swamp() As String
+            Get
+                Return ResourceManager.GetString("Swamp", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Swine() As String
+            Get
+                Return ResourceManager.GetString("Swine", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Switzerland() As String
+            Get
+                Return ResourceManager.GetString("Switzerland", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TechnicalSupport() As String
+            Get
+                Return ResourceManager.GetString("TechnicalSupport", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Terrestrial() As String
+            Get
+                Return ResourceManager.GetString("Terrestrial", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TestMethod() As String
+            Get
+                Return ResourceManager.GetString("TestMethod", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Text() As String
+            Get
+                Return ResourceManager.GetString("Text", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TextFiles() As String
+            Get
+                Return ResourceManager.GetString("TextFiles", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheConversionHasBeenCompleted() As String
+            Get
+                Return ResourceManager.GetString("TheConversionHasBeenCompleted", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheDiskPotencyIsOnlyImportantIfYourFileIncludesDiskDiffusionData() As String
+            Get
+                Return ResourceManager.GetString("TheDiskPotencyIsOnlyImportantIfYourFileIncludesDiskDiffusionData", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFileAlreadyExists() As String
+            Get
+                Return ResourceManager.GetString("TheFileAlreadyExists", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFileIncludesLettersThatAreNotInTheStandardLatinAlphabetForEnglish() As String
+            Get
+                Return ResourceManager.GetString("TheFileIncludesLettersThatAreNotInTheStandardLatinAlphabetForEnglish", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFileIsAlreadyOpenPleaseCloseTheFileAndTryAgain() As String
+            Get
+                Return ResourceManager.GetString("TheFileIsAlreadyOpenPleaseCloseTheFileAndTryAgain", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFolderWasNotFound() As String
+            Get
+                Return ResourceManager.GetString("TheFolderWasNotFound", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFollowingFilesAlreadyHaveTheSQLiteStructureNoConversionIsNecessary() As String
+            Get
+                Return ResourceManager.GetString("TheFollowingFilesAlreadyHaveTheSQLiteStructureNoConversionIsNecessary", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheFollowingFilesCouldNotBeConverted() As String
+            Get
+                Return ResourceManager.GetString("TheFollowingFilesCouldNotBeConverted", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TheMaximumLengthIs200Characters() As String
+            Get
+                Return ResourceManager.GetString("TheMaximumLengthIs200Characters", resourceCulture)
+            End Get
+        End Property
+
     End Class
 End Namespace

@@ -1148,5 +1148,113 @@ Namespace TorroTec_Resources
                 Return ResourceManager.GetString("WhatIsYourCountryCode", resourceCulture)
             End Get
         End Property
+        Public Shared ReadOnly Property WHOCollaboratingCentreForTheSurveillanceOfAntimicrobialResistance() As String
+            Get
+                Return ResourceManager.GetString("WHOCollaboratingCentreForTheSurveillanceOfAntimicrobialResistance", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Wild() As String
+            Get
+                Return ResourceManager.GetString("Wild", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Wool() As String
+            Get
+                Return ResourceManager.GetString("Wool", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Working() As String
+            Get
+                Return ResourceManager.GetString("Working", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property WorldHealthOrganization() As String
+            Get
+                Return ResourceManager.GetString("WorldHealthOrganization", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property WorldHealthOrganizationsCALNEVIOPage() As String
+            Get
+                Return ResourceManager.GetString("WorldHealthOrganizationsCALNEVIOPage", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Yes1() As String
+            Get
+                Return ResourceManager.GetString("Yes1", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouCanChooseDataFilesFromOneFolderOrFromManyFolders() As String
+            Get
+                Return ResourceManager.GetString("YouCanChooseDataFilesFromOneFolderOrFromManyFolders", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouCanUseTheBelowOptionsToConvertYourExisting() As String
+            Get
+                Return ResourceManager.GetString("YouCanUseTheBelowOptionsToConvertYourExisting", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouHaveNotYetSelectedACode() As String
+            Get
+                Return ResourceManager.GetString("YouHaveNotYetSelectedACode", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouHaveNotYetSelectedAnAntibioticTestMethod() As String
+            Get
+                Return ResourceManager.GetString("YouHaveNotYetSelectedAnAntibioticTestMethod", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouMayNotDeleteEveryDataField() As String
+            Get
+                Return ResourceManager.GetString("YouMayNotDeleteEveryDataField", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouMustChooseASpecificColumnWhenReplacingEmptyValues() As String
+            Get
+                Return ResourceManager.GetString("YouMustChooseASpecificColumnWhenReplacingEmptyValues", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YouMustEnterACodeBetweenX_1AndX99() As String
+            Get
+                Return ResourceManager.GetString("YouMustEnterACodeBetweenX_1AndX99", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Young() As String
+            Get
+                Return ResourceManager.GetString("Young", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property YourDocumentHasBeenSentToThePrinter() As String
+            Get
+                Return ResourceManager.GetString("YourDocumentHasBeenSentToThePrinter", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Zoo() As String
+            Get
+                Return ResourceManager.GetString("Zoo", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ZooAnimal() As String
+            Get
+                Return ResourceManager.GetString("ZooAnimal", resourceCulture)
+            End Get
+        End Property
+
     End Class
 End Namespace

@@ -2,7 +2,312 @@ Namespace TorroTec_Resources
     
     Partial Public Class Resources
         
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+        
         Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+        
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("TorroTec.Resources", GetType(Resources).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+        
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+        
+        Public Shared ReadOnly Property _Error() As String
+            Get
+                Return ResourceManager.GetString("_Error", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Abattoir() As String
+            Get
+                Return ResourceManager.GetString("Abattoir", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AccessDenied() As String
+            Get
+                Return ResourceManager.GetString("AccessDenied", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AddFolderToFavorites() As String
+            Get
+                Return ResourceManager.GetString("AddFolderToFavorites", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Additionalinformation() As String
+            Get
+                Return ResourceManager.GetString("Additionalinformation", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Adult() As String
+            Get
+                Return ResourceManager.GetString("Adult", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AdultIntensiveCareUnit() As String
+            Get
+                Return ResourceManager.GetString("AdultIntensiveCareUnit", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Aerial() As String
+            Get
+                Return ResourceManager.GetString("Aerial", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AerobicGramNegativeBacteria() As String
+            Get
+                Return ResourceManager.GetString("AerobicGramNegativeBacteria", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AerobicGramPositiveBacteria() As String
+            Get
+                Return ResourceManager.GetString("AerobicGramPositiveBacteria", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AllColumns() As String
+            Get
+                Return ResourceManager.GetString("AllColumns", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AllFiles() As String
+            Get
+                Return ResourceManager.GetString("AllFiles", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AmpCProduction() As String
+            Get
+                Return ResourceManager.GetString("AmpCProduction", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Amphibian() As String
+            Get
+                Return ResourceManager.GetString("Amphibian", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AmrSurveillanceInAnimalEnvironment() As String
+            Get
+                Return ResourceManager.GetString("AmrSurveillanceInAnimalEnvironment", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AmrSurveillanceInAquaticAnimals() As String
+            Get
+                Return ResourceManager.GetString("AmrSurveillanceInAquaticAnimals", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AmrSurveillanceInDiseasedLivestockAndPoultry() As String
+            Get
+                Return ResourceManager.GetString("AmrSurveillanceInDiseasedLivestockAndPoultry", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AmrSurveillanceInHealthyAnimals() As String
+            Get
+                Return ResourceManager.GetString("AmrSurveillanceInHealthyAnimals", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Anaerobes() As String
+            Get
+                Return ResourceManager.GetString("Anaerobes", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Antibiotic() As String
+            Get
+                Return ResourceManager.GetString("Antibiotic", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AntimicrobialDrugResistance() As String
+            Get
+                Return ResourceManager.GetString("AntimicrobialDrugResistance", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Aquatic() As String
+            Get
+                Return ResourceManager.GetString("Aquatic", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property ARequiredFieldIsMissing() As String
+            Get
+                Return ResourceManager.GetString("ARequiredFieldIsMissing", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property AreYouSureThatYouWantToReplaceTheFile() As String
+            Get
+                Return ResourceManager.GetString("AreYouSureThatYouWantToReplaceTheFile", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Ascending() As String
+            Get
+                Return ResourceManager.GetString("Ascending", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Bee() As String
+            Get
+                Return ResourceManager.GetString("Bee", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property BeginConversion1() As String
+            Get
+                Return ResourceManager.GetString("BeginConversion1", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property BetaLactamase() As String
+            Get
+                Return ResourceManager.GetString("BetaLactamase", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Bird() As String
+            Get
+                Return ResourceManager.GetString("Bird", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Birds() As String
+            Get
+                Return ResourceManager.GetString("Birds", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Blank() As String
+            Get
+                Return ResourceManager.GetString("Blank", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property BLNARHInfluenzae() As String
+            Get
+                Return ResourceManager.GetString("BLNARHInfluenzae", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Bovine() As String
+            Get
+                Return ResourceManager.GetString("Bovine", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Breeding() As String
+            Get
+                Return ResourceManager.GetString("Breeding", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Buffalo() As String
+            Get
+                Return ResourceManager.GetString("Buffalo", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property BuildDate() As String
+            Get
+                Return ResourceManager.GetString("BuildDate", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property BuildNumber() As String
+            Get
+                Return ResourceManager.GetString("BuildNumber", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Burn() As String
+            Get
+                Return ResourceManager.GetString("Burn", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Cafeteria() As String
+            Get
+                Return ResourceManager.GetString("Cafeteria", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property CALNEVIOCode1() As String
+            Get
+                Return ResourceManager.GetString("CALNEVIOCode1", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property CALNEVIOData() As String
+            Get
+                Return ResourceManager.GetString("CALNEVIOData", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Camel() As String
+            Get
+                Return ResourceManager.GetString("Camel", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Camelidae() As String
+            Get
+                Return ResourceManager.GetString("Camelidae", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Cancel() As String
+            Get
+                Return ResourceManager.GetString("Cancel", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Cancel1() As String
+            Get
+                Return ResourceManager.GetString("Cancel1", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Canine() As String
+            Get
+                Return ResourceManager.GetString("Canine", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Caprine() As String
+            Get
+                Return ResourceManager.GetString("Caprine", resourceCulture)
+            End Get
+        End Property
         
         Public Shared ReadOnly Property CapturaEpidemiologyReport() As String
             Get

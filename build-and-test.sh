@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds the four parts, the stand-ins and the tests, then runs every test assembly under Mono.
+set -o pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build AutomationSuite.slnx -nologo -v quiet || exit 1
+runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+passed=0; failed=0; status=0
+for dll in tests/bin/Debug/net48/Tests.dll; do
+  out=$(cd "$(dirname "$dll")" && xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
+  rc=$?
+  echo "$out"
+  line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
+  total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
+  failures=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
+  errors=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+  skipped=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  if [ -z "$line" ]; then status=1; continue; fi
+  passed=$((passed + total - failures - skipped))
+  failed=$((failed + failures + errors))
+  [ $rc -ne 0 ] && status=1
+done
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ] || status=1
+exit $status

@@ -1,0 +1,33 @@
+Imports Parser_Library
+
+Public Class ProcessConfigurationTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub ParseArgumentsExpandsDateTokensAndFindsTheNewestMatchingFile()
+        Dim runDate As New Date(2024, 3, 1)
+        Assert.Equal("-i in_20240301.txt -o 29-Feb-2024",
+                     ProcessConfiguration.ParseArguments("-i <in_{yyyy}{MM}{dd}.txt> -o <{dd-1}-{MMM}-{yyyy}>", runDate))
+
+        File.WriteAllText(Path.Combine(Folder, "lab_2024-02-28.txt"), "")
+        File.WriteAllText(Path.Combine(Folder, "lab_2024-03-01.txt"), "")
+        Dim found As String = ProcessConfiguration.ParseArguments($"<{Folder}\lab_{{yyyy}}-*.txt>", runDate)
+        Assert.Equal("lab_2024-03-01.txt", Path.GetFileName(found.Replace("\", "/")))
+    End Sub
+
+    <Fact>
+    Public Sub ParseArgumentsThrowsWhenNoFileMatches()
+        Dim ex = Assert.Throws(Of Exception)(Function() ProcessConfiguration.ParseArguments($"<{Folder}\none_*.txt>", Date.Today))
+        Assert.Equal("No matching file found.", ex.Message)
+    End Sub
+End Class
