@@ -121,6 +121,7 @@ Public Class ProfileExporter
                                 newDrug.Initialize()
                                 newDrug.DrugCodeComplete = drugCodeComplete
                                 newDrug.DrugNameCompleteEnglish = drugNameComplete
+                                newDrug.DrugNameEnglish = drugNameComplete
                                 newDrug.DrugNameComplete = drugNameComplete
                                 newDrug.DrugName = drugNameComplete
                                 availableDrugs.Add(drugCodeComplete, newDrug)
