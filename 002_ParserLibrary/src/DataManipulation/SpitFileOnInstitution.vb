@@ -81,14 +81,14 @@ Namespace DataManipulation
         ''' </summary>
         Private Function GetInstitutionCodes(sqliteConn As SQLiteConnection) As List(Of String)
             If sqliteConn IsNot Nothing Then
-                Return SQLite_Database.GetDistinctValues(sqliteConn, AccessManipulationLibrary.IsolatesTableName, InstitutionColumnHeader).Select(Function(v) v.Trim()).Distinct().ToList()
+                Return SQLite_Database.GetDistinctValues(sqliteConn, AccessManipulationLibrary.IsolatesTableName, InstitutionColumnHeader).ToList()
             End If
 
             Dim codes As New SortedSet(Of String)
             Using reader As New dBASE_Library.Reader(InputFile, Text.Encoding.GetEncoding(437))
                 Dim record As Dictionary(Of String, Object) = reader.GetNextRecord()
                 While record IsNot Nothing
-                    codes.Add(DatabaseHelper.NullSafeString(record(InstitutionColumnHeader)).Trim())
+                    codes.Add(DatabaseHelper.NullSafeString(record(InstitutionColumnHeader)))
                     record = reader.GetNextRecord()
                 End While
             End Using
