@@ -81,7 +81,7 @@ Namespace DataManipulation
         ''' </summary>
         Private Function GetInstitutionCodes(sqliteConn As SQLiteConnection) As List(Of String)
             If sqliteConn IsNot Nothing Then
-                Return SQLite_Database.GetDistinctValues(sqliteConn, AccessManipulationLibrary.IsolatesTableName, InstitutionColumnHeader).ToList()
+                Return SQLite_Database.GetDistinctValues(sqliteConn, AccessManipulationLibrary.IsolatesTableName, InstitutionColumnHeader).Distinct().ToList()
             End If
 
             Dim codes As New SortedSet(Of String)
