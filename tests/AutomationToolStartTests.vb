@@ -1,0 +1,99 @@
+Imports Automation_Tool
+
+''' <summary>
+''' Tests that change Automation_Tool's My.Settings share this collection, so they never run at
+''' the same time. In this process the settings file is the test assembly's, not the tool's.
+''' </summary>
+<Collection("Automation_Tool settings")>
+Public Class AutomationToolStartTests
+
+    Public Sub New()
+        ' Each test starts from the default settings.
+        Automation_Tool.My.MySettings.Default.Reset()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsLoadIntoTheControlsAndSaveWritesThemBack()
+        Dim settings = Automation_Tool.My.MySettings.Default
+        ' Some controls and settings differ in name.
+        settings.ParserPath = "parser.exe"
+        settings.PreParserCleanupMicroFileName = "micro.txt"
+        settings.CopySecondaryInputFile = "adt.txt"
+        settings.ExecuteOnFirstOfMonthOnly = True
+        settings.EmailResults_FileEncryptionPassword = "pw"
+        Using form As New MainForm
+            form.Show()
+            Assert.Equal("parser.exe", form.ParserPathTextBox.Text)
+            Assert.Equal("micro.txt", form.PreParserInputFileTextBox.Text)
+            Assert.Equal("adt.txt", form.CopyADTInputTextBox.Text)
+            Assert.True(form.NhsnReportingCheckbox.Checked)
+            Assert.Equal("pw", form.EmailResults_Password2.Text)
+            ' The designer starts every checkbox checked; the stored False wins.
+            Assert.False(form.EnableCopyInput.Checked)
+
+            form.EnableCopyInput.Checked = True
+            form.RowCount_BacLinkOutputFileTextBox.Text = "baclink.dbf"
+            form.SplitInputFileTextBox.Text = "split.dbf"
+            form.NhsnReportingCheckbox.Checked = False
+            form.SaveButton.PerformClick()
+        End Using
+        ' Reload reads back what Save wrote to the user.config file.
+        settings.Reload()
+        Assert.True(settings.CopyInputEnabled)
+        Assert.Equal("baclink.dbf", settings.RowCount_BacLinkFileTemplate)
+        Assert.Equal("split.dbf", settings.SplitInputPattern)
+        Assert.False(settings.ExecuteOnFirstOfMonthOnly)
+        Assert.Equal("parser.exe", settings.ParserPath)
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesSplitAndConcatenateTogether()
+        ' The refusal shows a message box; the timer closes it from inside its modal loop.
+        Using form As New MainForm, closer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(f) f IsNot form).ToList()
+                                            box.Close()
+                                        Next
+                                    End Sub
+            form.Show()
+            form.EnableSplit.Checked = True
+            form.EnableConcatenate.Checked = True
+            closer.Start()
+            form.SaveButton.PerformClick()
+        End Using
+        Assert.False(Automation_Tool.My.MySettings.Default.SplitOnInstitutionEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub AnEnableCheckboxGovernsItsPanel()
+        Using form As New MainForm
+            form.Show()
+            Assert.False(form.ParserPanel.Enabled)
+            form.EnableParser.Checked = True
+            Assert.True(form.ParserPanel.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABatchRunWithNoStepEnabledExitsWithNoSystemsEnabledAndOpensNoWindow()
+        ' A fresh settings folder for the child process, so it starts from the defaults and the
+        ' user's own settings are untouched; without DISPLAY any window would fail.
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim start As New ProcessStartInfo(GetType(MainForm).Assembly.Location, Parser_Library.Automation.BatchArgument) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            start.EnvironmentVariables("XDG_DATA_HOME") = folder
+            start.EnvironmentVariables("XDG_CONFIG_HOME") = folder
+            start.EnvironmentVariables.Remove("DISPLAY")
+            Using child As Process = Process.Start(start)
+                Dim output As String = child.StandardOutput.ReadToEnd()
+                child.WaitForExit()
+                Assert.Equal(ExitCodes.NoSystemsEnabled, CType(child.ExitCode, ExitCodes))
+                Assert.Contains("At least one system must be enabled", output)
+            End Using
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class
