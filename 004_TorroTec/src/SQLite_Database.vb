@@ -481,7 +481,7 @@ Public Class SQLite_Database
 
 			For Each fld In newFields
 				' Each new column is nullable, so existing rows get NULL. GetSQLiteDataType throws
-				' for any type other than integer, text, antibiotic, date or boolean.
+				' for any type other than integer, text, antibiotic, date, boolean or double.
 				cmd.CommandText = String.Format("ALTER TABLE [{0}] ADD COLUMN [{1}] {2} NULL", tableName, fld.dbName, GetSQLiteDataType(fld))
 				cmd.ExecuteNonQuery()
 			Next
@@ -878,6 +878,8 @@ Public Class SQLite_Database
 				Return "date"
 			Case FieldTypes.Boolean_
 				Return "boolean"
+			Case FieldTypes.Double_
+				Return "real"
 			Case Else
 				Throw New Exception
 		End Select
