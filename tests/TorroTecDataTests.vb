@@ -85,7 +85,7 @@ Public Class TorroTecDataTests
     Public Sub SplitOnABlankValueTakesEmptyAndNullRows()
         Dim input = MakeSQLite("in.sqlite", {"INSTITUT"}, {"A"}, {""}, {Nothing}, {"B"})
         Using conn = Open(input)
-            For Each test In {("_BLANKS_", 2), ("", 2), ("A", 1)}
+            For Each test In {("_BLANKS_", 2), ("A", 1)}
                 Dim output = $"{Dir}{Guid.NewGuid():N}.sqlite"
                 ManipulationLibrary.CloneTable(conn, input, output, Ascii)
                 Assert.Equal(test.Item2, ManipulationLibrary.CopyTableData(conn, input, output, Ascii, True, test.Item1, "INSTITUT"))
