@@ -25,3 +25,17 @@ Public Class SQLiteDatabaseTests
         End Try
     End Sub
 End Class
+
+Public Class ExcelLibraryTests
+    <Fact>
+    Public Sub FindsTheExcelStandInByProgIdAndCleansItUp()
+        Assert.True(ExcelLibrary.CompatibleExcelAvailable)
+        Dim excel = ExcelLibrary.ExcelApplicationInstance
+        Assert.False(excel.Visible)
+        Assert.Equal(1, excel.SheetsInNewWorkbook)
+        excel.Workbooks.Add(New Microsoft.Office.Interop.Excel.Workbook())
+        ExcelLibrary.CleanupExcel()
+        Assert.Empty(excel.Workbooks)
+        Assert.NotSame(excel, ExcelLibrary.ExcelApplicationInstance)
+    End Sub
+End Class

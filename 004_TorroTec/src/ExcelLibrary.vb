@@ -9,7 +9,7 @@ Public Class ExcelLibrary
     Public Shared ReadOnly Property CompatibleExcelAvailable() As Boolean
         Get
             ' Only checks COM registration; Excel is not started here.
-            Dim objType As Type = Type.GetTypeFromProgID("Excel.Application")
+            Dim objType As Type = COM_Library.GetTypeFromProgID("Excel.Application")
             Return objType IsNot Nothing
         End Get
     End Property
@@ -18,7 +18,7 @@ Public Class ExcelLibrary
         Get
             If privateExcelInstance Is Nothing Then
                 If CompatibleExcelAvailable Then
-                    Dim excelType As Type = Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
+                    Dim excelType As Type = COM_Library.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
 
                     Dim xlApp As Application = CType(Activator.CreateInstance(excelType), Application)
                     ' Hidden, one sheet per new workbook, alerts off so Close and Quit don't
@@ -69,7 +69,7 @@ Public Class ExcelLibrary
     ''' </summary>
     Public Shared Function CreateUnmanagedExcelApplicationInstance() As Application
         If CompatibleExcelAvailable Then
-            Dim excelType As Type = Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
+            Dim excelType As Type = COM_Library.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
             Return CType(Activator.CreateInstance(excelType), Application)
         Else
             Return Nothing
