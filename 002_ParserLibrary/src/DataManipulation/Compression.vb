@@ -52,7 +52,7 @@ Public Module Compression
                 fileCount += 1
                 ' Removes the folder prefix, then the leading separator. For example, "C:\in" and
                 ' "C:\in\sub\a.txt" give the entry "sub\a.txt".
-                Dim entryName As String = fileToAdd.Replace(inputFolder, String.Empty).Trim("\"c)
+                Dim entryName As String = fileToAdd.Replace(inputFolder, String.Empty).Trim("\"c, "/"c)
                 archive.CreateEntryFromFile(fileToAdd, entryName, CompressionLevel.Optimal)
             Next
         End Using
