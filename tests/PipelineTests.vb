@@ -1,6 +1,8 @@
 Imports System.Configuration
 Imports System.Data.SQLite
 Imports System.IO.Compression
+Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
 Imports Automation_Tool
 
 ' Every test here sets the process-wide My.Settings of 003, so no two tests may run at once.
@@ -59,6 +61,48 @@ Public Class PipelineTests
         Using connection As New SQLiteConnection($"Data Source={file};Version=3;Pooling=False;"), command As New SQLiteCommand(text, connection)
             connection.Open()
             Return command.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Starts the built AutomationTool.exe with /batch, as the schedule service does, with the
+    ''' settings set here written as its saved settings in a data folder of its own (Mono keeps
+    ''' them under a hash of the exe's path); a local SMTP server (aiosmtpd) takes its e-mails.
+    ''' Gives the exit code and the messages received, their encoded words decoded.
+    ''' </summary>
+    Private Function RunBatch(ByRef mails As String()) As Integer
+        Dim exe As String = Path.GetFullPath(Path.Combine(Stubs, "../003_AutomationTool/src/bin/Debug/net48/AutomationTool.exe"))
+        Dim hash As String = String.Concat(Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & exe)).Select(Function(b) b.ToString("x2")))
+        Dim configFolder As String = F("home/AutomationTool/AutomationTool.exe_Url_" & hash)
+        Directory.CreateDirectory(configFolder)
+        Dim listener As New TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        SetUp("UpgradeSettings", False, "EMailSmtpHost", "127.0.0.1", "EMailSmtpPort", CDec(port), "EMailUseSslEncryption", False, "EMailSendingAddress", "tool@example.org")
+        File.WriteAllText(Path.Combine(configFolder, "user.config"), "<configuration><configSections><sectionGroup name=""userSettings"" type=""System.Configuration.UserSettingsGroup, System""><section name=""Automation_Tool.My.MySettings"" type=""System.Configuration.ClientSettingsSection, System"" /></sectionGroup></configSections><userSettings><Automation_Tool.My.MySettings>" &
+            String.Concat(From p As SettingsProperty In Settings.Properties Where Settings(p.Name) IsNot Nothing Select $"<setting name=""{p.Name}"" serializeAs=""String""><value>{Security.SecurityElement.Escape(Settings.PropertyValues(p.Name).SerializedValue)}</value></setting>") &
+            "</Automation_Tool.My.MySettings></userSettings></configuration>")
+        Using smtp As Process = Process.Start("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{port} -c aiosmtpd.handlers.Mailbox {F("mail")}")
+            Try
+                For i As Integer = 1 To 50
+                    Try
+                        Call New TcpClient("127.0.0.1", port).Close()
+                        Exit For
+                    Catch ex As SocketException
+                        Threading.Thread.Sleep(100)
+                    End Try
+                Next
+                Dim start As New ProcessStartInfo(exe, Parser_Library.Automation.BatchArgument) With {.UseShellExecute = False}
+                start.EnvironmentVariables("XDG_DATA_HOME") = F("home")
+                Using tool As Process = Process.Start(start)
+                    tool.WaitForExit()
+                    mails = If(Directory.Exists(F("mail/new")), Directory.GetFiles(F("mail/new")), {}).Select(Function(m) Regex.Replace(File.ReadAllText(m), "=\?utf-8\?Q\?(.*?)\?=", Function(w) Uri.UnescapeDataString(w.Groups(1).Value.Replace("=", "%")), RegexOptions.IgnoreCase)).ToArray()
+                    Return tool.ExitCode
+                End Using
+            Finally
+                smtp.Kill()
+            End Try
         End Using
     End Function
 
@@ -195,5 +239,41 @@ Public Class PipelineTests
               "CopyOutputEnabled", True, "CopyOutputInputFile", F("report.csv"), "CopyOutputOutputFile", F("copy.csv"))
         Assert.Equal(ExitCodes.PrimaryInputFileNotFound, Run())
         Assert.False(File.Exists(F("copy.csv")))
+    End Sub
+
+    <Fact>
+    Public Sub BatchRunMailsResultsWithEncryptedAttachmentAlertsWithChartsOutputChangeSummaryAndNewCodes()
+        File.WriteAllText(F("report.csv"), "INSTITUT,ORGANISM" & vbLf & "LAB1,eco" & vbLf)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PipelineTests).Assembly.Location), "MonitoringTemplate/AutomationMonitoring.sqlite"), F("monitor.sqlite"))
+        Sql(F("monitor.sqlite"), "WITH RECURSIVE n(v) AS (SELECT 0 UNION ALL SELECT v + 1 FROM n WHERE v < 10) INSERT INTO RowCounts (Institution, DataDate, RowCount) SELECT 'LAB1', date('2024-02-01', v || ' days'), CASE v WHEN 10 THEN 500 ELSE 100 END FROM n")
+        SetUp("CopyInputEnabled", True, "CopyInputInputFile", F("report.csv"), "CopyInputOutputFile", F("copy.csv"),
+              "EmailResultsEnabled", True, "EmailResults_Recipients", "lab@example.org", "EmailResults_Body", "Results attached.",
+              "EmailResults_AttachFileEnabled", True, "EmailResults_FileEncryptionPassword", "secret", "EmailResults_FileTemplate", F("copy.csv"),
+              "EnableEmailNotifications", True, "EMailNotifyOnNewCodesEnabled", True, "EMailNotifyOnNewCodesAddressList", "codes@example.org",
+              "EmailNewCodeNotificationPending", True, "EMailLastNewCodeNotificationSent", #1/1/2000#,
+              "AutomationMonitoringEnabled", True, "AutomationMonitoringDatabase", F("monitor.sqlite"), "MonitoringAlerts_Enabled", True,
+              "MonitoringAlerts_Recipients", "monitor@example.org", "MonitoringAlerts_SendDailySummaryReport", True,
+              "MonitoringAlerts_MonitorOutputFileEnabled", True, "MonitoringAlerts_MonitorOutputFileName", F("copy.csv"), "MonitoringAlerts_MonitorOutputFileRecipients", "share@example.org")
+        Dim mails As String() = Nothing
+        Assert.Equal(0, RunBatch(mails))
+        Assert.Equal(5, mails.Length)
+        Dim zip As Byte() = Convert.FromBase64String(Regex.Match(mails.Single(Function(m) m.Contains("CALNEVIO Automation process results")), "filename=EncryptedArchive_\S+\s+([\w+/=\s]+?)\s+--").Groups(1).Value)
+        Assert.Equal("copy.csv", Text.Encoding.ASCII.GetString(zip, 30, zip(26)))
+        Assert.Equal(1, zip(6) And 1) ' The zip entry is encrypted.
+        Assert.Contains("filename=""20240211 - High row count LAB1.png""", mails.Single(Function(m) m.Contains("Automation monitor alerts")))
+        Assert.Contains("Runtime summary.png", mails.Single(Function(m) m.Contains("Daily automation report")))
+        Assert.Single(mails, Function(m) m.Contains("New output detected."))
+        Assert.Single(mails, Function(m) m.Contains("New unmatched codes detected"))
+    End Sub
+
+    <Fact>
+    Public Sub BatchRunWithAFailingStepExitsWithItsCodeAndMailsTheError()
+        SetUp("CopyInputEnabled", True, "CopyInputInputFile", F("missing.txt"), "CopyInputOutputFile", F("lab.txt"),
+              "EnableEmailNotifications", True, "EMailNotifyOnErrorsEnabled", True, "EMailNotifyOnErrorsAddressList", "admin@example.org")
+        Dim mails As String() = Nothing
+        Assert.Equal(ExitCodes.PrimaryInputFileNotFound, CType(RunBatch(mails), ExitCodes))
+        Dim mail As String = mails.Single()
+        Assert.Contains("Automation Tool did not complete successfully", mail)
+        Assert.Contains("PrimaryInputFileNotFound", mail)
     End Sub
 End Class
