@@ -5,8 +5,6 @@ Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
 Imports Automation_Tool
 
-' Every test here sets the process-wide My.Settings of 003, so no two tests may run at once.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Each step of 003's pipeline, run through ProcessManager.RunProcessUsingSavedSettings with that
