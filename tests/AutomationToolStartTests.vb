@@ -92,6 +92,9 @@ Public Class AutomationToolStartTests
                 Assert.Equal(ExitCodes.NoSystemsEnabled, CType(child.ExitCode, ExitCodes))
                 Assert.Contains("At least one system must be enabled", output)
             End Using
+            ' The start's settings upgrade saved the settings; their defaults survive the save.
+            Dim saved As String = File.ReadAllText(Directory.GetFiles(folder, "user.config", SearchOption.AllDirectories).Single())
+            Assert.Contains("<value>INSTITUT</value>", saved)
         Finally
             Directory.Delete(folder, True)
         End Try
