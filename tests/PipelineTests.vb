@@ -3,8 +3,6 @@ Imports System.Data.SQLite
 Imports System.IO.Compression
 Imports Automation_Tool
 
-' Every test here sets the process-wide My.Settings of 003, so no two tests may run at once.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Each step of 003's pipeline, run through ProcessManager.RunProcessUsingSavedSettings with that
