@@ -3,7 +3,6 @@ Imports System.Data.SQLite
 Imports System.IO.Compression
 Imports Automation_Tool
 
-
 ''' <summary>
 ''' Each step of 003's pipeline, run through ProcessManager.RunProcessUsingSavedSettings with that
 ''' step enabled, on small files made in a temp folder; the outside programs are the stand-ins in
