@@ -103,8 +103,8 @@ Public Class ProfileExporter
                 Dim newLine As String = confReader.ReadLine()
                 If newLine = "[Antibiotics]" Then
                     Dim profileLine As String = confReader.ReadLine()
-                    ' The section ends at a blank line or at end of stream.
-                    While Not confReader.EndOfStream AndAlso Not String.IsNullOrWhiteSpace(profileLine)
+                    ' The section ends at a blank line or at end of stream (ReadLine gives Nothing).
+                    While Not String.IsNullOrWhiteSpace(profileLine)
                         Dim abxDef() As String = profileLine.Split(CChar(","))
                         ' Lines without 4 or 5 comma fields are skipped without notice. The code
                         ' is kept untrimmed and the name is trimmed.
