@@ -284,7 +284,7 @@ Public Class BacLinkDefineAntibiotic
             ' A row stays visible only if every term is a case- and accent-insensitive prefix of
             ' some word in its code or name. For example, "amp" matches the word "Ampicillin" but
             ' not "Piperacillin". An empty search shows every row.
-            dataRow.Visible = (searchTerms.Count = 0) OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, CompareOptions.IgnoreCase Or CompareOptions.IgnoreNonSpace) = 0))
+            AntibioticsDataGrid.SetRowVisible(dataRow, (searchTerms.Count = 0) OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, CompareOptions.IgnoreCase Or CompareOptions.IgnoreNonSpace) = 0)))
 
             If firstVisibleIndex = -1 AndAlso dataRow.Visible Then
                firstVisibleIndex = dataRow.Index
@@ -305,8 +305,8 @@ Public Class BacLinkDefineAntibiotic
       End SyncLock
 
       If visibleRowCount = 1 Then
-         ' After scrolling to the first match, the first displayed row is the single visible one.
-         AntibioticsDataGrid.Rows(AntibioticsDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Displayed)).Selected = True
+         ' The first visible row is the single match (no row is displayed before the grid is shown).
+         AntibioticsDataGrid.Rows(AntibioticsDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Selected = True
       End If
 
       ' Filtering changes the set of shown rows, so the column widths are fitted again.

@@ -204,7 +204,7 @@ Public Class BacLinkDefineGenericCode
                                                                    Distinct().ToList()
 
                 ' Hide all rows that don't contain every search term
-                availableCodesRow.Visible = (searchTerms.Count = 0 OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) (searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, System.Globalization.CompareOptions.IgnoreNonSpace Or CompareOptions.IgnoreCase) = 0))))
+                AvailableCodesDataGrid.SetRowVisible(availableCodesRow, searchTerms.Count = 0 OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) (searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, System.Globalization.CompareOptions.IgnoreNonSpace Or CompareOptions.IgnoreCase) = 0))))
 
                 ' A row stays visible only when every search term is a case- and
                 ' accent-insensitive prefix of some word in its code or description. For example,
@@ -227,9 +227,9 @@ Public Class BacLinkDefineGenericCode
 
         ' Select valid row
         If resultCount = 1 Then
-            ' Only one row is visible, and it was scrolled to the top, so the first displayed row
-            ' is the match. Selecting it applies its code to every local code.
-            AvailableCodesDataGrid.Rows(AvailableCodesDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Displayed)).Selected = True
+            ' Only one row is visible, so the first visible row is the match (the first displayed
+            ' row is -1 before the grid is shown). Selecting it applies its code to every local code.
+            AvailableCodesDataGrid.Rows(AvailableCodesDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Selected = True
         End If
 
         ' Resizing columns

@@ -325,7 +325,7 @@ Public Class BacLinkDefineOrganismCode
     If OrganismsDataTable.Rows.Count = 1 Then
 
       OrganismsDataGrid.ClearSelection()
-      OrganismsDataGrid.Rows(OrganismsDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Displayed)).Selected = True
+      OrganismsDataGrid.Rows(OrganismsDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Selected = True
 
     End If
 

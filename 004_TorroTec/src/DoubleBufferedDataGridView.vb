@@ -29,6 +29,21 @@ Public Class DoubleBufferedDataGridView
         Return MyBase.ProcessDialogKey(keyData)
     End Function
 
+    ''' <summary>
+    ''' Mono will not hide the row at the currency manager's position, even with no current cell, so
+    ''' that position first moves on to a later row (or the first) and the selection this makes is
+    ''' cleared. Where every other row is hidden already, the row stays shown.
+    ''' </summary>
+    Public Sub SetRowVisible(row As DataGridViewRow, visible As Boolean)
+        Dim manager As BindingManagerBase = BindingContext(DataSource, DataMember)
+        If Not visible AndAlso manager.Position = row.Index Then
+            manager.Position = If(row.Index + 1 < RowCount, row.Index + 1, 0)
+            ClearSelection()
+            CurrentCell = Nothing
+        End If
+        If visible OrElse manager.Position <> row.Index Then row.Visible = visible
+    End Sub
+
     Public Sub CopyDataGridToClipboard()
         ' Copy the DataGridView to the clipboard.
 
