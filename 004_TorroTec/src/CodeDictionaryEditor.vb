@@ -408,9 +408,11 @@ Public Class CodeDictionaryEditor
                               MessageBoxButtons.YesNo) = DialogResult.Yes Then
 
                 ' Only the row of the first selected cell is removed, even when several rows are
-                ' selected. Removing a bound row deletes its DataRow, which GetChanges then
-                ' reports.
-                TableDisplayGrid.Rows.Remove(TableDisplayGrid.SelectedCells(0).OwningRow)
+                ' selected. Its DataRow is deleted, which GetChanges then reports. Mono's
+                ' Rows.Remove leaves a bound row in the table, and its cell in edit must be let go.
+                Dim selectedRow As DataRowView = CType(TableDisplayGrid.SelectedCells(0).OwningRow.DataBoundItem, DataRowView)
+                TableDisplayGrid.CurrentCell = Nothing
+                selectedRow.Delete()
             End If
         End If
     End Sub
