@@ -784,10 +784,10 @@ Public Class FileSelection
         Else
             For Each aNode As TreeNode In thisNode.Nodes
                 Dim foundDirInfo As DirectoryInfo = CType(aNode.Tag, DirectoryInfo)
-                ' Both sides get a trailing backslash so sibling folders with a shared prefix stay
-                ' apart. For the target C:\Data2\x the test string is C:\DATA2\X\, which contains
-                ' C:\DATA2\ but not C:\DATA\, so the walk goes into Data2 and not Data.
-                If (String_Ext.TrimBackslash(targetDirectory.FullName) & "\").ToUpperInvariant.Contains(String_Ext.TrimBackslash(foundDirInfo.FullName).ToUpperInvariant & "\") Then
+                ' Both sides get a trailing separator (a backslash on Windows) so sibling folders with
+                ' a shared prefix stay apart. For the target C:\Data2\x the test string is C:\DATA2\X\,
+                ' which contains C:\DATA2\ but not C:\DATA\, so the walk goes into Data2 and not Data.
+                If (String_Ext.TrimBackslash(targetDirectory.FullName) & Path.DirectorySeparatorChar).ToUpperInvariant.Contains(String_Ext.TrimBackslash(foundDirInfo.FullName).ToUpperInvariant & Path.DirectorySeparatorChar) Then
                     Return SearchTreeForDirectory(tree, aNode, targetDirectory)
                 End If
             Next

@@ -390,10 +390,10 @@ Public Class SelectFolderDialog
         Else
             For Each Child As TreeNode In thisNode.Nodes
                 Dim childDI As DirectoryInfo = DirectCast(Child.Tag, DirectoryInfo)
-                ' Both sides get a trailing backslash so a sibling with a common prefix cannot
-                ' match. Target "C:\Data2\x" does not contain "C:\DATA\", so only the "C:\Data2"
-                ' node is followed. Case is ignored.
-                If (targetDirectory.FullName.TrimBackslash() & "\").ToUpperInvariant.Contains(childDI.FullName.TrimBackslash.ToUpperInvariant & "\") Then
+                ' Both sides get a trailing separator (a backslash on Windows) so a sibling with a
+                ' common prefix cannot match. Target "C:\Data2\x" does not contain "C:\DATA\", so
+                ' only the "C:\Data2" node is followed. Case is ignored.
+                If (targetDirectory.FullName.TrimBackslash() & Path.DirectorySeparatorChar).ToUpperInvariant.Contains(childDI.FullName.TrimBackslash.ToUpperInvariant & Path.DirectorySeparatorChar) Then
                     ' Our directory is a subdirectory to this one, recurse
                     Return Me.SearchTreeForDirectory(Child, targetDirectory)
                 End If
