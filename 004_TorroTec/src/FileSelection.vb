@@ -765,7 +765,8 @@ Public Class FileSelection
             End If
         End If
 
-        If String_Ext.TrimBackslash(dirInfo.FullName).Equals(String_Ext.TrimBackslash(targetDirectory.FullName),
+        ' A trailing separator other than a backslash is trimmed too.
+        If String_Ext.TrimBackslash(dirInfo.FullName).TrimEnd(Path.DirectorySeparatorChar).Equals(String_Ext.TrimBackslash(targetDirectory.FullName).TrimEnd(Path.DirectorySeparatorChar),
             StringComparison.InvariantCultureIgnoreCase) Then
             ' EnsureVisible expands the ancestors. They were already scanned on the way down, so
             ' FolderExpanded does not read them again.
