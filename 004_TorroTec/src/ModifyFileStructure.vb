@@ -541,7 +541,8 @@ Public Class ModifyFileStructure : Inherits FormTemplate
                         Using oldDB As New Reader(TargetFile.FilePath & TargetFile.FileName, dBaseEncoding, Nothing, False, False, Nothing)
                             Dim nextRecord As Dictionary(Of String, Object) = oldDB.GetNextRecord(False, Nothing, False)
                             While Not nextRecord Is Nothing
-                                targetDB.UpdateOrAppendRecord(True, nextRecord)
+                                ' Each value is read under its original field name and written under the new one.
+                                targetDB.UpdateOrAppendRecord(True, columnDataMap.Where(Function(f) nextRecord.ContainsKey(f.Item1)).ToDictionary(Function(f) f.Item2, Function(f) nextRecord(f.Item1)))
                                 nextRecord = oldDB.GetNextRecord(False, Nothing, False)
                             End While
                         End Using
