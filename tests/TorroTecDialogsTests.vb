@@ -1,0 +1,406 @@
+Imports System.Data.SQLite
+Imports System.Windows.Forms
+Imports TorroTec
+Imports TorroTec.DataManipulation
+
+''' <summary>
+''' 004's dialogs opened as a host opens them (ShowDialog), on small files made here. Each step runs
+''' on the next dialog that opens and uses its own controls and buttons; message boxes are answered Yes.
+''' </summary>
+Public Class TorroTecDialogsTests
+    Implements IDisposable
+
+    ' Folders end with a backslash, as the code joins them.
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & "\"
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SQLiteConnection.ClearAllPools()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub CodePickersReturnTheCodeChosen()
+        Using generic As New BacLinkDefineGenericCode(New List(Of String) From {"BLOOD"}, {Tuple.Create("bl", "Blood"), Tuple.Create("ur", "Urine")}.ToList(), "Specimen")
+            ' The search made from the local code shows Blood; a new search hides it and picks the one match.
+            Show(generic, Sub(d)
+                              Ctl(Of TextBox)(d, "SearchTextBox").Text = "uri"
+                              Click(d, "OkButton")
+                          End Sub)
+            Assert.Equal("ur", generic.RetrieveResults().Rows(0)("Code"))
+        End Using
+        Dim config = Configuration()
+        Dim drugs As New DataTable
+        drugs.Columns.AddRange({"WHON5_CODE", "ANTIBIOTIC", "GUIDELINES", "POTENCY"}.Select(Function(c) New DataColumn(c)).ToArray())
+        drugs.Rows.Add("AMP", "Ampicillin", "CLSI", "10")
+        Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "X_2"}}}
+        Using antibiotic As New BacLinkDefineAntibiotic(config, fields, drugs, New List(Of String) From {"LOCAL"})
+            ' X_2 is taken, so UserDefinedAntibiotics offers X_3.
+            Assert.Equal(DialogResult.OK, Show(antibiotic, Sub(d)
+                                                                Click(d, "UserDefinedAntibioticButton")
+                                                                Click(d, "OkButton")
+                                                            End Sub, Sub(u) Click(u, "cmdOK")))
+            Assert.Equal("X_3", antibiotic.RetrieveResults(0).Rows(0)("AbxCode"))
+        End Using
+        Using location As New BacLinkDefineLocationCode(config, New List(Of String) From {"W1"})
+            Show(location, Sub(d)
+                               Ctl(Of TextBox)(d, "DepartmentSearchTextBox").Text = "surg"
+                               Click(d, "OkButton")
+                           End Sub)
+            Dim codes As DataTable = Nothing, entry As DictionaryInfoEntry
+            location.RetrieveResults(codes, entry)
+            Assert.Equal({"LAB", "sur", ""}, {entry.DictCalnevioInstitutionCode, entry.DictCalnevioDepartmentCode, entry.DictCalnevioLocationType})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OrganismPickerSavesTheFlagFieldItAddsToTheConfigurationFile()
+        Dim organisms = {New Type_Organism, New Type_Organism With {.CalnevioOrganismCode = "sau", .CalnevioOrganismName = "Staphylococcus aureus", .CalnevioOrganismStatus = "C", .CalnevioOrganismGenus = "STA"},
+                         New Type_Organism With {.CalnevioOrganismCode = "eco", .CalnevioOrganismName = "Escherichia coli", .CalnevioOrganismStatus = "C", .CalnevioOrganismGroup = "EBC"}}
+        Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "ORGANISM", .dbType = "TEXT", .dbLength = 6}}}
+        Using organism As New BacLinkDefineOrganismCode(New List(Of String) From {"STAPH AUREUS"}, Configuration(), New Type_StandardFields, organisms, fields, {New Criteria}, {New Type_ImportAntibioticFields})
+            Show(organism, Sub(d)
+                               Ctl(Of TextBox)(d, "SearchTextBox").Text = "sta aur"
+                               Ctl(Of ComboBox)(d, "MrsaComboBox").SelectedIndex = 1
+                               Click(d, "OkButton")
+                           End Sub)
+            Dim codes As DataTable = Nothing, entry As DictionaryInfoEntry, newFields As Type_ImportExportFields() = Nothing
+            organism.RetrieveResults(codes, entry, newFields)
+            Assert.Equal({"sau", "MRSA(+)", "MRSA"}, {CStr(codes.Rows(0)("OrgCode")), entry.DictCalnevioOrganismFlags, newFields(1).ExportField.dbName})
+        End Using
+        Assert.Contains("MRSA (MRSA,Text,1,Display,Export) = None", File.ReadAllLines(Folder & "LAB.cfg"))
+    End Sub
+
+    <Fact>
+    Public Sub CodeDictionaryEditorSavesTextSQLiteAndDBaseDictionaries()
+        File.WriteAllText(Folder & "codes.txt", "LOCAL,DESCRIPTION" & vbCrLf & "a,Alpha" & vbCrLf & "b,Beta" & vbCrLf)
+        EditDictionary("TEXT-COMMA", "codes.txt", "CODES", Sub(d) Ctl(Of DataGridView)(d, "TableDisplayGrid").Rows(1).Cells(1).Value = "Bravo")
+        Assert.Equal({"LOCAL,DESCRIPTION", "a,Alpha", "b,Bravo"}, File.ReadAllLines(Folder & "codes.txt"))
+
+        ' The specimen dictionary is special: its row is mapped through the code picker.
+        Query("dict.sqlite", "CREATE TABLE SPEC_TYPE ([Local Specimen Code], [CALNEVIO Specimen Code], [CALNEVIO Specimen Number], [Specimen Name]); INSERT INTO SPEC_TYPE VALUES ('URINE', NULL, NULL, NULL)")
+        EditDictionary(DataFileFormats.SQLite, "dict.sqlite", CommonFields.Specimen.SpecimenType, Sub(d) Click(d, "EditButton"),
+                       Sub(picker)
+                           Ctl(Of TextBox)(picker, "SearchTextBox").Text = "uri"
+                           Click(picker, "OkButton")
+                       End Sub)
+        Assert.Equal({"URINE|ur|7|Urine"}, Query("dict.sqlite", "SELECT * FROM SPEC_TYPE"))
+
+        Dbf("dict.dbf", "CODE:6,DESCRIPTION:20", {"a", "Alpha"}, {"b", "Beta"})
+        EditDictionary(DataFileFormats.dBASE, "dict.dbf", "CODES", Sub(d) Click(d, "DeleteButton"))
+        Assert.Equal({"b|Beta"}, DbfRows("dict.dbf"))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseVisualizerFiltersByColumnAndReplacesInTheRowsShown()
+        dBASE_Library.ConvertToSQLite(Isolates(), Folder & "LAB.sqlite", False, Text.Encoding.UTF8)
+        Using viewer As New DatabaseVisualizer(Folder & "LAB.sqlite")
+            Dim busy = True
+            AddHandler viewer.BackgroundOperationStarted, Sub() busy = True
+            AddHandler viewer.BackgroundOperationCompleted, Sub(r) busy = False
+            viewer.Show()
+            Dim page = Function()
+                           WaitFor(Function() Not busy)
+                           Return Ctl(Of Label)(viewer, "PageNumberLabel").Text.Split(" "c)(3)
+                       End Function
+            Assert.Equal("4", page())
+            Dim grid = Ctl(Of DataGridView)(viewer, "VisualizerDataGrid")
+            Dim filter = Sub(column As String, [step] As Action(Of Form))
+                             Using Answer([step])
+                                 GetType(DatabaseVisualizer).GetMethod("ColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer,
+                                     {grid, New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                             End Using
+                         End Sub
+            filter("LABORATORY", Sub(d)
+                                     CType(Ctl(Of DataGridView)(d, "FilterOptionsDataGrid").DataSource, DataTable).Rows(2)(0) = False ' L2
+                                     Click(d, "OkButton")
+                                 End Sub)
+            Assert.Equal("3", page())
+            filter("SPEC_DATE", Sub(d)
+                                    Ctl(Of CheckBox)(d, "StartDateCheckbox").Checked = True
+                                    Ctl(Of DateTimePicker)(d, "StartDatePicker").Value = #3/1/2024#
+                                    Click(d, "OkButton")
+                                End Sub)
+            Assert.Equal("2", page())
+            filter("PATIENT_ID", Sub(d)
+                                     Ctl(Of DataGridView)(d, "ManualEntriesDataGrid").Rows.Add("3")
+                                     Click(d, "OkButton")
+                                 End Sub)
+            Assert.Equal("1", page())
+            Using Answer(Sub(d)
+                             Ctl(Of TabControl)(d, "MainTabContainer").SelectedIndex = 1
+                             Ctl(Of TextBox)(d, "ReplaceSearchTextBox").Text = "eco"
+                             Ctl(Of TextBox)(d, "ReplaceReplaceWithTextBox").Text = "esc"
+                             Ctl(Of ComboBox)(d, "ReplaceSearchInComboBox").SelectedValue = "ORGANISM"
+                             Click(d, "ReplaceAllButton") ' finds the matches
+                             WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
+                             Click(d, "ReplaceAllButton")
+                             WaitFor(Function() Not busy)
+                             Click(d, "Cancel_Button")
+                         End Sub)
+                Click(viewer, "FindAndReplaceButton")
+            End Using
+            Click(viewer, "ResetTableButton")
+            Assert.Equal("4", page())
+        End Using
+        Assert.Equal({"eco", "sau", "esc", "eco"}, Query("LAB.sqlite", "SELECT ORGANISM FROM Isolates ORDER BY ROW_IDX"))
+    End Sub
+
+    <Fact>
+    Public Sub FolderAndFileNameDialogsReturnThePlaceChosen()
+        Using folderDialog As New SelectFolderDialog(Folder)
+            Show(folderDialog, Sub(d)
+                                   Click(d, "CreateANewFolderButton")
+                                   Click(d, "OkButton")
+                               End Sub, Sub(n)
+                                            Ctl(Of TextBox)(n, "NewDirectoryTextBox").Text = "sub"
+                                            Click(n, "OkButton")
+                                        End Sub)
+            Assert.Equal(New DirectoryInfo(Folder & "sub").FullName & "\", folderDialog.SelectedPath)
+        End Using
+        ' GetFileName shows its SaveFileDialog on a thread of its own.
+        Dim filePath = Folder, fileName = "out", fileFormat = ""
+        Using Answer(Sub(d) SaveAs(d, "new.dbf", 2)) ' dBASE
+            Dim chosen = Threading.Tasks.Task.Run(Function() NewCALNEVIOFileDialog.GetFileName(filePath, fileName, "DATA", fileFormat))
+            WaitFor(Function() chosen.IsCompleted)
+            Assert.True(chosen.Result)
+        End Using
+        Assert.Equal({Folder, "new.dbf", DataFileFormats.dBASE}, {filePath, fileName, fileFormat})
+    End Sub
+
+    <Fact>
+    Public Sub UpgradeFilesToSQLiteConvertsTheFileChosenInFileSelectionAndBacksItUp()
+        Isolates()
+        Using upgrade As New UpgradeFilesToSQLite(Folder, "Lab", "LAB", New Dictionary(Of String, Boolean), Folder, New List(Of Tuple(Of String, String)), Text.Encoding.UTF8)
+            Show(upgrade, Sub(d)
+                              Click(d, "DataFilesButton")
+                              Ctl(Of RadioButton)(d, "MoveTheOriginalFilesToBackupFoldersRadioButton").Checked = True
+                              Click(d, "BeginConversionButton")
+                              WaitFor(Function() Ctl(Of Button)(d, "BeginConversionButton").Enabled)
+                              Click(d, "Cancel_Button")
+                          End Sub, Sub(selection)
+                                       ' The file list shows the start folder's files that match the lab's filter.
+                                       Ctl(Of ListView)(selection, "FileListView").Items(0).Selected = True
+                                       Click(selection, "AddSelectionButton")
+                                       Click(selection, "OkButton")
+                                   End Sub)
+        End Using
+        Assert.Equal({"P1", "P2", "P3", "P4"}, Query("LAB.sqlite", "SELECT PATIENT_ID FROM Isolates"))
+        Assert.False(File.Exists(Folder & "LAB.dbf"))
+        Assert.True(File.Exists(Folder & "Backup\LAB.dbf"))
+    End Sub
+
+    <Fact>
+    Public Sub ModifyFileStructureSavesACopyWithFieldsMovedRenamedResizedAndDeleted()
+        Isolates()
+        Dim fieldList As New DataTable
+        fieldList.Columns.AddRange({New DataColumn("FIELD_NAME"), New DataColumn("FIELD_DESC")})
+        Using modify As New ModifyFileStructure(New FileName("LAB.dbf", Folder, Folder, "LAB.dbf"), fieldList, "Lab", "LAB", Text.Encoding.UTF8)
+            Show(modify, Sub(d)
+                             Dim grid = Ctl(Of DataGridView)(d, "FieldDataGrid")
+                             WaitFor(Function() grid.RowCount = 4)
+                             Click(d, "EditTableButton")
+                             Dim fields = CType(grid.DataSource, DataTable)
+                             fields.Rows(0)("FieldLength") = 1
+                             fields.Rows(1)("DeleteField") = True
+                             fields.Rows(2)("FieldName") = "ORG_CODE"
+                             grid.CurrentCell = grid.Rows(3).Cells(1)
+                             Click(d, "MoveUpButton")
+                             Click(d, "SaveAsButton")
+                             Click(d, "Cancel_Button")
+                         End Sub, Sub(save) SaveAs(save, Path.GetFullPath(Folder & "NEW.dbf"), 1))
+        End Using
+        Assert.Equal({"L|01-05|eco", "L|02-10|sau", "L|03-15|eco", "L|04-20|eco"}, DbfRows("NEW.dbf", "MM-dd"))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationFileUpgradeRewritesTheFileAsUtf8AndKeepsTheOriginal()
+        File.WriteAllText(Folder & "LAB.cfg", "BACLINK VERSION = B" & vbCrLf & "LABORATORY NAME = Hôpital" & vbCrLf, Text.Encoding.GetEncoding(1252))
+        Using upgrade As New ConfigurationFileUpgrade(Folder & "LAB.cfg", Text.Encoding.GetEncoding(850), Text.Encoding.GetEncoding(1252))
+            Dim sample As String = Nothing
+            Assert.Equal(DialogResult.OK, Show(upgrade, Sub(d)
+                                                            sample = Ctl(Of TextBox)(d, "SampleText").Text
+                                                            Click(d, "UpgradeButton")
+                                                        End Sub))
+            ' The dialog opens on the Windows code page and shows the lines that need it.
+            Assert.Equal("LABORATORY NAME = Hôpital", sample)
+        End Using
+        Assert.Equal({"BACLINK VERSION = B", ConfigurationHelper.UTF8EncodingLine, "LABORATORY NAME = Hôpital"}, File.ReadAllLines(Folder & "LAB.cfg", Text.Encoding.UTF8))
+        Assert.Single(Directory.GetFiles(Folder & "Backup"))
+    End Sub
+
+    <Fact>
+    Public Sub ProfileSelectionTakesTheDrugsChosenInEditIndividualProfile()
+        File.WriteAllText(Folder & "LABXYZ.ABC", "[Antibiotics]" & vbCrLf & "AMP,Ampicillin,a,b" & vbCrLf & "GEN,Gentamicin,a,b" & vbCrLf & "OXA,Oxacillin,a,b" & vbCrLf & "TCY,Tetracycline,a,b" & vbCrLf & vbCrLf)
+        Dim profiles As New DataTable
+        profiles.Columns.AddRange({New DataColumn("Lab"), New DataColumn("Profile"), New DataColumn("Drug code"), New DataColumn("% Int", GetType(Double)), New DataColumn("Tested", GetType(Long)),
+                                   New DataColumn("% Tested", GetType(Double)), New DataColumn("Max Num Tested", GetType(Long))})
+        For Each drug In {({"AMP", 95}), ({"GEN", 80}), ({"OXA", 75}), ({"TCY", 40})}
+            profiles.Rows.Add("ABC", "Staphylococcus aureus", drug(0), 0, 10, drug(1), 10)
+        Next
+        Using selection As New ProfileSelectionForm(profiles, Folder)
+            Dim selected = Function() CStr(selection.RetrieveGroupings().Rows(0)("Selected Abx"))
+            Assert.Equal("AMP,GEN,OXA", selected()) ' three drugs tested on at least 70%
+            Assert.Equal(DialogResult.OK, Show(selection, Sub(d)
+                                                              Dim grid = Ctl(Of DataGridView)(d, "SummaryDataGrid")
+                                                              GetType(ProfileSelectionForm).GetMethod("OpenEditForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selection,
+                                                                  {grid, New DataGridViewCellEventArgs(grid.Columns("Edit").Index, 0)})
+                                                              Click(d, "ContinueButton")
+                                                          End Sub, Sub(edit)
+                                                                       Dim drugs = CType(Ctl(Of DataGridView)(edit, "ProfileDataGrid").DataSource, DataTable)
+                                                                       drugs.Rows(1)("Included") = False
+                                                                       drugs.Rows(3)("Included") = True
+                                                                       Click(edit, "OkButton")
+                                                                   End Sub))
+            Assert.Equal("AMP,OXA,TCY", selected())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DHIS2DialogFillsTheOptionsAndErrorDialogAnswersYes()
+        Dim options As New DHIS2.Options
+        DHIS2.Options.Initailize(options)
+        Using dialog As New DHIS2AdditionalInputDialog(options, 1, Folder)
+            Show(dialog, Sub(d)
+                             Ctl(Of TextBox)(d, "ParentOrgUnitUIDTextBox").Text = "Abcdefghij1"
+                             Ctl(Of TextBox)(d, "OutputFile1TextBox").Text = "data"
+                             Ctl(Of TextBox)(d, "MetadataOutputFileTextBox").Text = "meta"
+                             Click(d, "OkButton")
+                         End Sub)
+            dialog.RetrieveFormOptions(options)
+        End Using
+        Assert.Equal({"Abcdefghij1", Path.GetFullPath(Folder & "data.csv"), Path.GetFullPath(Folder & "meta.xml")}, {options.ParentOrgUnitID, options.OutputFileName1, options.MetadataFileName})
+        Using dialog As New ErrorDialog("Error text", "log.txt", "LAB.cfg", True)
+            Assert.Equal(DialogResult.OK, Show(dialog, Sub(d) Click(d, "YesButton")))
+        End Using
+    End Sub
+
+#Region "Files and dialogs"
+    Private Function Configuration() As Type_BacLinkConfiguration
+        Dim config As New Type_BacLinkConfiguration With {.LaboratoryCode = "LAB", .LaboratoryName = "Lab one", .ConfigurationFilePath = Folder, .ConfigurationFileName = "LAB.cfg"}
+        config.Initialize()
+        Return config
+    End Function
+
+    ' Opens the editor on a dictionary in the folder, runs the change on the first row, saves and closes.
+    Private Sub EditDictionary(format As String, file As String, table As String, change As Action(Of Form), ParamArray more As Action(Of Form)())
+        Dim info As New DictionaryInfo With {.DictFileFormat = format, .DictFilePath = Folder, .DictFileName = file, .DictFieldName = table}
+        Dim specimens = {New Type_Specimen, New Type_Specimen With {.SpecimenCode = "ur", .SpecimenName = "Urine", .SpecimenTypeNumber = "7"}, New Type_Specimen With {.SpecimenCode = "bl", .SpecimenName = "Blood"}}
+        Using editor As New CodeDictionaryEditor(info, New Dictionary(Of String, Boolean), Folder, {"CODE", "DESCRIPTION"}, Text.Encoding.UTF8, bacLinkCalnevioSpecimenTypes_:=specimens)
+            Dim edit As Action(Of Form) = Sub(d)
+                                              Ctl(Of DataGridView)(d, "TableDisplayGrid").Rows(0).Cells(0).Selected = True
+                                              change(d)
+                                              Click(d, "SaveChangesButton")
+                                              Click(d, "ExitButton")
+                                          End Sub
+            Show(editor, {edit}.Concat(more).ToArray())
+        End Using
+    End Sub
+
+    Private Function Isolates() As String
+        Return Dbf("LAB.dbf", "LABORATORY:3,PATIENT_ID:10,ORGANISM:6,SPEC_DATE:0", {"L1", "P1", "eco", #1/5/2024#}, {"L2", "P2", "sau", #2/10/2024#},
+                   {"L1", "P3", "eco", #3/15/2024#}, {"L1", "P4", "eco", #4/20/2024#})
+    End Function
+
+    ' Writes a dBASE file with text fields of the widths given, or a date field for width 0.
+    Private Function Dbf(file As String, fields As String, ParamArray records As Object()()) As String
+        Dim schema = fields.Split(","c).Select(Function(f) f.Split(":"c)).Select(Function(f) New KeyValuePair(Of String, dBASE_Field)(f(0),
+            If(f(1) = "0", New dBASE_Field(GetType(Date), 8, 0, 0), New dBASE_Field(GetType(String), CInt(f(1)), 0, 0)))).ToList()
+        Using writer As New dBASE_Library.Writer(Folder & file, schema, Text.Encoding.UTF8)
+            For Each record In records
+                writer.UpdateOrAppendRecord(True, schema.Select(Function(f, i) Tuple.Create(f.Key, record(i))).ToDictionary(Function(v) v.Item1, Function(v) v.Item2))
+            Next
+        End Using
+        Return Folder & file
+    End Function
+
+    Private Function DbfRows(file As String, Optional dateFormat As String = "") As List(Of String)
+        Using reader As New dBASE_Library.Reader(Folder & file, Text.Encoding.UTF8)
+            Return reader.GetDataTable().Select().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToString(dateFormat), v)))).ToList()
+        End Using
+    End Function
+
+    Private Function Query(file As String, sql As String) As List(Of String)
+        Using connection As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(Folder & file)), command As New SQLiteCommand(sql, connection)
+            connection.Open()
+            Using reader = command.ExecuteReader()
+                Dim rows As New List(Of String)
+                While reader.Read()
+                    rows.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) reader(i))))
+                End While
+                Return rows
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function Show(dialog As Form, ParamArray steps As Action(Of Form)()) As DialogResult
+        Using Answer(steps)
+            Return dialog.ShowDialog()
+        End Using
+    End Function
+
+    ' Runs each step on the next form that opens over the others; message boxes are answered Yes.
+    Private Shared Function Answer(ParamArray steps As Action(Of Form)()) As IDisposable
+        Return Watch(New Queue(Of Action(Of Form))(steps), New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)))
+    End Function
+
+    ' A step may open a dialog of its own, so a new timer watches while it runs.
+    Private Shared Function Watch(queue As Queue(Of Action(Of Form)), seen As HashSet(Of Form)) As Timer
+        Dim ticker As New Timer With {.Interval = 50}
+        AddHandler ticker.Tick, Sub()
+                                    Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                                    If top Is Nothing OrElse seen.Contains(top) Then Return
+                                    If top.GetType().Name = "MessageBoxForm" Then
+                                        top.DialogResult = DialogResult.Yes
+                                    ElseIf queue.Count > 0 Then
+                                        seen.Add(top)
+                                        ticker.Stop()
+                                        Using Watch(queue, seen)
+                                            queue.Dequeue()(top)
+                                        End Using
+                                        ticker.Start()
+                                    End If
+                                End Sub
+        ticker.Start()
+        Return ticker
+    End Function
+
+    ' Picks the file type and types the name into Mono's file dialog, on the dialog's own thread, and accepts.
+    Private Shared Sub SaveAs(dialog As Form, file As String, type As Integer)
+        dialog.Invoke(Sub()
+                          Dim boxes = All(dialog).OfType(Of ComboBox).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                          boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = type
+                          boxes.First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
+                          CType(dialog.AcceptButton, Button).PerformClick()
+                      End Sub)
+    End Sub
+
+    Private Shared Sub WaitFor(done As Func(Of Boolean))
+        Dim giveUp = Date.Now.AddSeconds(30)
+        While Not done() AndAlso Date.Now < giveUp
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(form As Control, name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Sub Click(form As Control, name As String)
+        Ctl(Of Button)(form, name).PerformClick()
+    End Sub
+
+    Private Shared Iterator Function All(parent As Control) As IEnumerable(Of Control)
+        For Each child As Control In parent.Controls
+            Yield child
+            For Each grandchild In All(child)
+                Yield grandchild
+            Next
+        Next
+    End Function
+#End Region
+End Class
