@@ -26,30 +26,33 @@ Public Class TorroTecDialogsTests
     Public Sub CodePickersReturnTheCodeChosen()
         Using generic As New BacLinkDefineGenericCode(New List(Of String) From {"BLOOD"}, {Tuple.Create("bl", "Blood"), Tuple.Create("ur", "Urine")}.ToList(), "Specimen")
             ' The search made from the local code shows Blood; a new search hides it and picks the one match.
-            Show(generic, Sub(d)
-                              Ctl(Of TextBox)(d, "SearchTextBox").Text = "uri"
-                              Click(d, "OkButton")
-                          End Sub)
+            Show(generic,
+                Sub(d)
+                    Fill(d, "SearchTextBox", "uri")
+                    Click(d, "OkButton")
+                End Sub)
             Assert.Equal("ur", generic.RetrieveResults().Rows(0)("Code"))
         End Using
-        Dim config = Configuration()
         Dim drugs As New DataTable
         drugs.Columns.AddRange({"WHON5_CODE", "ANTIBIOTIC", "GUIDELINES", "POTENCY"}.Select(Function(c) New DataColumn(c)).ToArray())
         drugs.Rows.Add("AMP", "Ampicillin", "CLSI", "10")
         Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "X_2"}}}
-        Using antibiotic As New BacLinkDefineAntibiotic(config, fields, drugs, New List(Of String) From {"LOCAL"})
+        Using antibiotic As New BacLinkDefineAntibiotic(Configuration(), fields, drugs, New List(Of String) From {"LOCAL"})
             ' X_2 is taken, so UserDefinedAntibiotics offers X_3.
-            Assert.Equal(DialogResult.OK, Show(antibiotic, Sub(d)
-                                                                Click(d, "UserDefinedAntibioticButton")
-                                                                Click(d, "OkButton")
-                                                            End Sub, Sub(u) Click(u, "cmdOK")))
+            Assert.Equal(DialogResult.OK, Show(antibiotic,
+                Sub(d)
+                    Click(d, "UserDefinedAntibioticButton")
+                    Click(d, "OkButton")
+                End Sub,
+                Sub(u) Click(u, "cmdOK")))
             Assert.Equal("X_3", antibiotic.RetrieveResults(0).Rows(0)("AbxCode"))
         End Using
-        Using location As New BacLinkDefineLocationCode(config, New List(Of String) From {"W1"})
-            Show(location, Sub(d)
-                               Ctl(Of TextBox)(d, "DepartmentSearchTextBox").Text = "surg"
-                               Click(d, "OkButton")
-                           End Sub)
+        Using location As New BacLinkDefineLocationCode(Configuration(), New List(Of String) From {"W1"})
+            Show(location,
+                Sub(d)
+                    Fill(d, "DepartmentSearchTextBox", "surg")
+                    Click(d, "OkButton")
+                End Sub)
             Dim codes As DataTable = Nothing, entry As DictionaryInfoEntry
             location.RetrieveResults(codes, entry)
             Assert.Equal({"LAB", "sur", ""}, {entry.DictCalnevioInstitutionCode, entry.DictCalnevioDepartmentCode, entry.DictCalnevioLocationType})
@@ -59,14 +62,15 @@ Public Class TorroTecDialogsTests
     <Fact>
     Public Sub OrganismPickerSavesTheFlagFieldItAddsToTheConfigurationFile()
         Dim organisms = {New Type_Organism, New Type_Organism With {.CalnevioOrganismCode = "sau", .CalnevioOrganismName = "Staphylococcus aureus", .CalnevioOrganismStatus = "C", .CalnevioOrganismGenus = "STA"},
-                         New Type_Organism With {.CalnevioOrganismCode = "eco", .CalnevioOrganismName = "Escherichia coli", .CalnevioOrganismStatus = "C", .CalnevioOrganismGroup = "EBC"}}
+                         New Type_Organism With {.CalnevioOrganismCode = "sep", .CalnevioOrganismName = "Staphylococcus epidermidis", .CalnevioOrganismStatus = "C", .CalnevioOrganismGenus = "STA"}}
         Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "ORGANISM", .dbType = "TEXT", .dbLength = 6}}}
         Using organism As New BacLinkDefineOrganismCode(New List(Of String) From {"STAPH AUREUS"}, Configuration(), New Type_StandardFields, organisms, fields, {New Criteria}, {New Type_ImportAntibioticFields})
-            Show(organism, Sub(d)
-                               Ctl(Of TextBox)(d, "SearchTextBox").Text = "sta aur"
-                               Ctl(Of ComboBox)(d, "MrsaComboBox").SelectedIndex = 1
-                               Click(d, "OkButton")
-                           End Sub)
+            Show(organism,
+                Sub(d)
+                    Fill(d, "SearchTextBox", "sta aur")
+                    Ctl(Of ComboBox)(d, "MrsaComboBox").SelectedIndex = 1
+                    Click(d, "OkButton")
+                End Sub)
             Dim codes As DataTable = Nothing, entry As DictionaryInfoEntry, newFields As Type_ImportExportFields() = Nothing
             organism.RetrieveResults(codes, entry, newFields)
             Assert.Equal({"sau", "MRSA(+)", "MRSA"}, {CStr(codes.Rows(0)("OrgCode")), entry.DictCalnevioOrganismFlags, newFields(1).ExportField.dbName})
@@ -83,10 +87,10 @@ Public Class TorroTecDialogsTests
         ' The specimen dictionary is special: its row is mapped through the code picker.
         Query("dict.sqlite", "CREATE TABLE SPEC_TYPE ([Local Specimen Code], [CALNEVIO Specimen Code], [CALNEVIO Specimen Number], [Specimen Name]); INSERT INTO SPEC_TYPE VALUES ('URINE', NULL, NULL, NULL)")
         EditDictionary(DataFileFormats.SQLite, "dict.sqlite", CommonFields.Specimen.SpecimenType, Sub(d) Click(d, "EditButton"),
-                       Sub(picker)
-                           Ctl(Of TextBox)(picker, "SearchTextBox").Text = "uri"
-                           Click(picker, "OkButton")
-                       End Sub)
+            Sub(picker)
+                Fill(picker, "SearchTextBox", "uri")
+                Click(picker, "OkButton")
+            End Sub)
         Assert.Equal({"URINE|ur|7|Urine"}, Query("dict.sqlite", "SELECT * FROM SPEC_TYPE"))
 
         Dbf("dict.dbf", "CODE:6,DESCRIPTION:20", {"a", "Alpha"}, {"b", "Beta"})
@@ -102,49 +106,52 @@ Public Class TorroTecDialogsTests
             AddHandler viewer.BackgroundOperationStarted, Sub() busy = True
             AddHandler viewer.BackgroundOperationCompleted, Sub(r) busy = False
             viewer.Show()
-            Dim page = Function()
-                           WaitFor(Function() Not busy)
-                           Return Ctl(Of Label)(viewer, "PageNumberLabel").Text.Split(" "c)(3)
-                       End Function
-            Assert.Equal("4", page())
+            Dim rowCount = Function()
+                               WaitFor(Function() Not busy)
+                               Return Ctl(Of Label)(viewer, "PageNumberLabel").Text.Split(" "c)(3)
+                           End Function
+            Assert.Equal("4", rowCount())
             Dim grid = Ctl(Of DataGridView)(viewer, "VisualizerDataGrid")
             Dim filter = Sub(column As String, [step] As Action(Of Form))
                              Using Answer([step])
-                                 GetType(DatabaseVisualizer).GetMethod("ColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer,
-                                     {grid, New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                                 CallHandler(viewer, "ColumnClick", grid, New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
                              End Using
                          End Sub
-            filter("LABORATORY", Sub(d)
-                                     CType(Ctl(Of DataGridView)(d, "FilterOptionsDataGrid").DataSource, DataTable).Rows(2)(0) = False ' L2
-                                     Click(d, "OkButton")
-                                 End Sub)
-            Assert.Equal("3", page())
-            filter("SPEC_DATE", Sub(d)
-                                    Ctl(Of CheckBox)(d, "StartDateCheckbox").Checked = True
-                                    Ctl(Of DateTimePicker)(d, "StartDatePicker").Value = #3/1/2024#
-                                    Click(d, "OkButton")
-                                End Sub)
-            Assert.Equal("2", page())
-            filter("PATIENT_ID", Sub(d)
-                                     Ctl(Of DataGridView)(d, "ManualEntriesDataGrid").Rows.Add("3")
-                                     Click(d, "OkButton")
-                                 End Sub)
-            Assert.Equal("1", page())
-            Using Answer(Sub(d)
-                             Ctl(Of TabControl)(d, "MainTabContainer").SelectedIndex = 1
-                             Ctl(Of TextBox)(d, "ReplaceSearchTextBox").Text = "eco"
-                             Ctl(Of TextBox)(d, "ReplaceReplaceWithTextBox").Text = "esc"
-                             Ctl(Of ComboBox)(d, "ReplaceSearchInComboBox").SelectedValue = "ORGANISM"
-                             Click(d, "ReplaceAllButton") ' finds the matches
-                             WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
-                             Click(d, "ReplaceAllButton")
-                             WaitFor(Function() Not busy)
-                             Click(d, "Cancel_Button")
-                         End Sub)
+            filter("LABORATORY",
+                Sub(d)
+                    CType(Ctl(Of DataGridView)(d, "FilterOptionsDataGrid").DataSource, DataTable).Rows(2)(0) = False ' L2
+                    Click(d, "OkButton")
+                End Sub)
+            Assert.Equal("3", rowCount())
+            filter("SPEC_DATE",
+                Sub(d)
+                    Ctl(Of CheckBox)(d, "StartDateCheckbox").Checked = True
+                    Ctl(Of DateTimePicker)(d, "StartDatePicker").Value = #3/1/2024#
+                    Click(d, "OkButton")
+                End Sub)
+            Assert.Equal("2", rowCount())
+            filter("PATIENT_ID",
+                Sub(d)
+                    Ctl(Of DataGridView)(d, "ManualEntriesDataGrid").Rows.Add("3")
+                    Click(d, "OkButton")
+                End Sub)
+            Assert.Equal("1", rowCount())
+            Using Answer(
+                Sub(d)
+                    Ctl(Of TabControl)(d, "MainTabContainer").SelectedIndex = 1
+                    Fill(d, "ReplaceSearchTextBox", "eco")
+                    Fill(d, "ReplaceReplaceWithTextBox", "esc")
+                    Ctl(Of ComboBox)(d, "ReplaceSearchInComboBox").SelectedValue = "ORGANISM"
+                    Click(d, "ReplaceAllButton") ' finds the matches
+                    WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
+                    Click(d, "ReplaceAllButton")
+                    WaitFor(Function() Not busy)
+                    Click(d, "Cancel_Button")
+                End Sub)
                 Click(viewer, "FindAndReplaceButton")
             End Using
             Click(viewer, "ResetTableButton")
-            Assert.Equal("4", page())
+            Assert.Equal("4", rowCount())
         End Using
         Assert.Equal({"eco", "sau", "esc", "eco"}, Query("LAB.sqlite", "SELECT ORGANISM FROM Isolates ORDER BY ROW_IDX"))
     End Sub
@@ -152,13 +159,15 @@ Public Class TorroTecDialogsTests
     <Fact>
     Public Sub FolderAndFileNameDialogsReturnThePlaceChosen()
         Using folderDialog As New SelectFolderDialog(Folder)
-            Show(folderDialog, Sub(d)
-                                   Click(d, "CreateANewFolderButton")
-                                   Click(d, "OkButton")
-                               End Sub, Sub(n)
-                                            Ctl(Of TextBox)(n, "NewDirectoryTextBox").Text = "sub"
-                                            Click(n, "OkButton")
-                                        End Sub)
+            Show(folderDialog,
+                Sub(d)
+                    Click(d, "CreateANewFolderButton")
+                    Click(d, "OkButton")
+                End Sub,
+                Sub(n)
+                    Fill(n, "NewDirectoryTextBox", "sub")
+                    Click(n, "OkButton")
+                End Sub)
             Assert.Equal(New DirectoryInfo(Folder & "sub").FullName & "\", folderDialog.SelectedPath)
         End Using
         ' GetFileName shows its SaveFileDialog on a thread of its own.
@@ -175,18 +184,20 @@ Public Class TorroTecDialogsTests
     Public Sub UpgradeFilesToSQLiteConvertsTheFileChosenInFileSelectionAndBacksItUp()
         Isolates()
         Using upgrade As New UpgradeFilesToSQLite(Folder, "Lab", "LAB", New Dictionary(Of String, Boolean), Folder, New List(Of Tuple(Of String, String)), Text.Encoding.UTF8)
-            Show(upgrade, Sub(d)
-                              Click(d, "DataFilesButton")
-                              Ctl(Of RadioButton)(d, "MoveTheOriginalFilesToBackupFoldersRadioButton").Checked = True
-                              Click(d, "BeginConversionButton")
-                              WaitFor(Function() Ctl(Of Button)(d, "BeginConversionButton").Enabled)
-                              Click(d, "Cancel_Button")
-                          End Sub, Sub(selection)
-                                       ' The file list shows the start folder's files that match the lab's filter.
-                                       Ctl(Of ListView)(selection, "FileListView").Items(0).Selected = True
-                                       Click(selection, "AddSelectionButton")
-                                       Click(selection, "OkButton")
-                                   End Sub)
+            Show(upgrade,
+                Sub(d)
+                    Click(d, "DataFilesButton")
+                    Ctl(Of RadioButton)(d, "MoveTheOriginalFilesToBackupFoldersRadioButton").Checked = True
+                    Click(d, "BeginConversionButton")
+                    WaitFor(Function() Ctl(Of Button)(d, "BeginConversionButton").Enabled)
+                    Click(d, "Cancel_Button")
+                End Sub,
+                Sub(selection)
+                    ' The file list shows the start folder's files that match the lab's filter.
+                    Ctl(Of ListView)(selection, "FileListView").Items(0).Selected = True
+                    Click(selection, "AddSelectionButton")
+                    Click(selection, "OkButton")
+                End Sub)
         End Using
         Assert.Equal({"P1", "P2", "P3", "P4"}, Query("LAB.sqlite", "SELECT PATIENT_ID FROM Isolates"))
         Assert.False(File.Exists(Folder & "LAB.dbf"))
@@ -199,19 +210,21 @@ Public Class TorroTecDialogsTests
         Dim fieldList As New DataTable
         fieldList.Columns.AddRange({New DataColumn("FIELD_NAME"), New DataColumn("FIELD_DESC")})
         Using modify As New ModifyFileStructure(New FileName("LAB.dbf", Folder, Folder, "LAB.dbf"), fieldList, "Lab", "LAB", Text.Encoding.UTF8)
-            Show(modify, Sub(d)
-                             Dim grid = Ctl(Of DataGridView)(d, "FieldDataGrid")
-                             WaitFor(Function() grid.RowCount = 4)
-                             Click(d, "EditTableButton")
-                             Dim fields = CType(grid.DataSource, DataTable)
-                             fields.Rows(0)("FieldLength") = 1
-                             fields.Rows(1)("DeleteField") = True
-                             fields.Rows(2)("FieldName") = "ORG_CODE"
-                             grid.CurrentCell = grid.Rows(3).Cells(1)
-                             Click(d, "MoveUpButton")
-                             Click(d, "SaveAsButton")
-                             Click(d, "Cancel_Button")
-                         End Sub, Sub(save) SaveAs(save, Path.GetFullPath(Folder & "NEW.dbf"), 1))
+            Show(modify,
+                Sub(d)
+                    Dim grid = Ctl(Of DataGridView)(d, "FieldDataGrid")
+                    WaitFor(Function() grid.RowCount = 4)
+                    Click(d, "EditTableButton")
+                    Dim fields = CType(grid.DataSource, DataTable)
+                    fields.Rows(0)("FieldLength") = 1
+                    fields.Rows(1)("DeleteField") = True
+                    fields.Rows(2)("FieldName") = "ORG_CODE"
+                    grid.CurrentCell = grid.Rows(3).Cells(1)
+                    Click(d, "MoveUpButton")
+                    Click(d, "SaveAsButton")
+                    Click(d, "Cancel_Button")
+                End Sub,
+                Sub(save) SaveAs(save, Path.GetFullPath(Folder & "NEW.dbf"), 1))
         End Using
         Assert.Equal({"L|01-05|eco", "L|02-10|sau", "L|03-15|eco", "L|04-20|eco"}, DbfRows("NEW.dbf", "MM-dd"))
     End Sub
@@ -219,15 +232,16 @@ Public Class TorroTecDialogsTests
     <Fact>
     Public Sub ConfigurationFileUpgradeRewritesTheFileAsUtf8AndKeepsTheOriginal()
         File.WriteAllText(Folder & "LAB.cfg", "BACLINK VERSION = B" & vbCrLf & "LABORATORY NAME = Hôpital" & vbCrLf, Text.Encoding.GetEncoding(1252))
+        Dim sample As String = Nothing
         Using upgrade As New ConfigurationFileUpgrade(Folder & "LAB.cfg", Text.Encoding.GetEncoding(850), Text.Encoding.GetEncoding(1252))
-            Dim sample As String = Nothing
-            Assert.Equal(DialogResult.OK, Show(upgrade, Sub(d)
-                                                            sample = Ctl(Of TextBox)(d, "SampleText").Text
-                                                            Click(d, "UpgradeButton")
-                                                        End Sub))
-            ' The dialog opens on the Windows code page and shows the lines that need it.
-            Assert.Equal("LABORATORY NAME = Hôpital", sample)
+            Assert.Equal(DialogResult.OK, Show(upgrade,
+                Sub(d)
+                    sample = Ctl(Of TextBox)(d, "SampleText").Text
+                    Click(d, "UpgradeButton")
+                End Sub))
         End Using
+        ' The dialog opens on the Windows code page and shows the lines that need it.
+        Assert.Equal("LABORATORY NAME = Hôpital", sample)
         Assert.Equal({"BACLINK VERSION = B", ConfigurationHelper.UTF8EncodingLine, "LABORATORY NAME = Hôpital"}, File.ReadAllLines(Folder & "LAB.cfg", Text.Encoding.UTF8))
         Assert.Single(Directory.GetFiles(Folder & "Backup"))
     End Sub
@@ -244,17 +258,18 @@ Public Class TorroTecDialogsTests
         Using selection As New ProfileSelectionForm(profiles, Folder)
             Dim selected = Function() CStr(selection.RetrieveGroupings().Rows(0)("Selected Abx"))
             Assert.Equal("AMP,GEN,OXA", selected()) ' three drugs tested on at least 70%
-            Assert.Equal(DialogResult.OK, Show(selection, Sub(d)
-                                                              Dim grid = Ctl(Of DataGridView)(d, "SummaryDataGrid")
-                                                              GetType(ProfileSelectionForm).GetMethod("OpenEditForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(selection,
-                                                                  {grid, New DataGridViewCellEventArgs(grid.Columns("Edit").Index, 0)})
-                                                              Click(d, "ContinueButton")
-                                                          End Sub, Sub(edit)
-                                                                       Dim drugs = CType(Ctl(Of DataGridView)(edit, "ProfileDataGrid").DataSource, DataTable)
-                                                                       drugs.Rows(1)("Included") = False
-                                                                       drugs.Rows(3)("Included") = True
-                                                                       Click(edit, "OkButton")
-                                                                   End Sub))
+            Assert.Equal(DialogResult.OK, Show(selection,
+                Sub(d)
+                    Dim grid = Ctl(Of DataGridView)(d, "SummaryDataGrid")
+                    CallHandler(selection, "OpenEditForm", grid, New DataGridViewCellEventArgs(grid.Columns("Edit").Index, 0))
+                    Click(d, "ContinueButton")
+                End Sub,
+                Sub(edit)
+                    Dim drugs = CType(Ctl(Of DataGridView)(edit, "ProfileDataGrid").DataSource, DataTable)
+                    drugs.Rows(1)("Included") = False
+                    drugs.Rows(3)("Included") = True
+                    Click(edit, "OkButton")
+                End Sub))
             Assert.Equal("AMP,OXA,TCY", selected())
         End Using
     End Sub
@@ -264,12 +279,13 @@ Public Class TorroTecDialogsTests
         Dim options As New DHIS2.Options
         DHIS2.Options.Initailize(options)
         Using dialog As New DHIS2AdditionalInputDialog(options, 1, Folder)
-            Show(dialog, Sub(d)
-                             Ctl(Of TextBox)(d, "ParentOrgUnitUIDTextBox").Text = "Abcdefghij1"
-                             Ctl(Of TextBox)(d, "OutputFile1TextBox").Text = "data"
-                             Ctl(Of TextBox)(d, "MetadataOutputFileTextBox").Text = "meta"
-                             Click(d, "OkButton")
-                         End Sub)
+            Show(dialog,
+                Sub(d)
+                    Fill(d, "ParentOrgUnitUIDTextBox", "Abcdefghij1")
+                    Fill(d, "OutputFile1TextBox", "data")
+                    Fill(d, "MetadataOutputFileTextBox", "meta")
+                    Click(d, "OkButton")
+                End Sub)
             dialog.RetrieveFormOptions(options)
         End Using
         Assert.Equal({"Abcdefghij1", Path.GetFullPath(Folder & "data.csv"), Path.GetFullPath(Folder & "meta.xml")}, {options.ParentOrgUnitID, options.OutputFileName1, options.MetadataFileName})
@@ -290,12 +306,13 @@ Public Class TorroTecDialogsTests
         Dim info As New DictionaryInfo With {.DictFileFormat = format, .DictFilePath = Folder, .DictFileName = file, .DictFieldName = table}
         Dim specimens = {New Type_Specimen, New Type_Specimen With {.SpecimenCode = "ur", .SpecimenName = "Urine", .SpecimenTypeNumber = "7"}, New Type_Specimen With {.SpecimenCode = "bl", .SpecimenName = "Blood"}}
         Using editor As New CodeDictionaryEditor(info, New Dictionary(Of String, Boolean), Folder, {"CODE", "DESCRIPTION"}, Text.Encoding.UTF8, bacLinkCalnevioSpecimenTypes_:=specimens)
-            Dim edit As Action(Of Form) = Sub(d)
-                                              Ctl(Of DataGridView)(d, "TableDisplayGrid").Rows(0).Cells(0).Selected = True
-                                              change(d)
-                                              Click(d, "SaveChangesButton")
-                                              Click(d, "ExitButton")
-                                          End Sub
+            Dim edit As Action(Of Form) =
+                Sub(d)
+                    Ctl(Of DataGridView)(d, "TableDisplayGrid").Rows(0).Cells(0).Selected = True
+                    change(d)
+                    Click(d, "SaveChangesButton")
+                    Click(d, "ExitButton")
+                End Sub
             Show(editor, {edit}.Concat(more).ToArray())
         End Using
     End Sub
@@ -350,32 +367,34 @@ Public Class TorroTecDialogsTests
     ' A step may open a dialog of its own, so a new timer watches while it runs.
     Private Shared Function Watch(queue As Queue(Of Action(Of Form)), seen As HashSet(Of Form)) As Timer
         Dim ticker As New Timer With {.Interval = 50}
-        AddHandler ticker.Tick, Sub()
-                                    Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                                    If top Is Nothing OrElse seen.Contains(top) Then Return
-                                    If top.GetType().Name = "MessageBoxForm" Then
-                                        top.DialogResult = DialogResult.Yes
-                                    ElseIf queue.Count > 0 Then
-                                        seen.Add(top)
-                                        ticker.Stop()
-                                        Using Watch(queue, seen)
-                                            queue.Dequeue()(top)
-                                        End Using
-                                        ticker.Start()
-                                    End If
-                                End Sub
+        AddHandler ticker.Tick,
+            Sub()
+                Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
+                If top Is Nothing OrElse seen.Contains(top) Then Return
+                If top.GetType().Name = "MessageBoxForm" Then
+                    top.DialogResult = DialogResult.Yes
+                ElseIf queue.Count > 0 Then
+                    seen.Add(top)
+                    ticker.Stop()
+                    Using Watch(queue, seen)
+                        queue.Dequeue()(top)
+                    End Using
+                    ticker.Start()
+                End If
+            End Sub
         ticker.Start()
         Return ticker
     End Function
 
-    ' Picks the file type and types the name into Mono's file dialog, on the dialog's own thread, and accepts.
+    ' Picks the type and types the name into Mono's file dialog, on the dialog's own thread, and accepts.
     Private Shared Sub SaveAs(dialog As Form, file As String, type As Integer)
-        dialog.Invoke(Sub()
-                          Dim boxes = All(dialog).OfType(Of ComboBox).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                          boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = type
-                          boxes.First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
-                          CType(dialog.AcceptButton, Button).PerformClick()
-                      End Sub)
+        dialog.Invoke(
+            Sub()
+                Dim boxes = All(dialog).OfType(Of ComboBox).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = type
+                boxes.First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
+                CType(dialog.AcceptButton, Button).PerformClick()
+            End Sub)
     End Sub
 
     Private Shared Sub WaitFor(done As Func(Of Boolean))
@@ -386,9 +405,17 @@ Public Class TorroTecDialogsTests
         End While
     End Sub
 
+    Private Shared Sub CallHandler(form As Form, name As String, ParamArray arguments As Object())
+        form.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, arguments)
+    End Sub
+
     Private Shared Function Ctl(Of T As Control)(form As Control, name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
+
+    Private Shared Sub Fill(form As Control, name As String, text As String)
+        Ctl(Of TextBox)(form, name).Text = text
+    End Sub
 
     Private Shared Sub Click(form As Control, name As String)
         Ctl(Of Button)(form, name).PerformClick()
