@@ -32,7 +32,7 @@ Public Class DoubleBufferedDataGridView
     ''' <summary>
     ''' Mono will not hide the row at the currency manager's position, even with no current cell, so
     ''' that position first moves on to a later row (or the first) and the selection this makes is
-    ''' cleared. Where every other row is hidden already, the row stays shown.
+    ''' cleared. The last row stays shown when all the rows before it are hidden.
     ''' </summary>
     Public Sub SetRowVisible(row As DataGridViewRow, visible As Boolean)
         Dim manager As BindingManagerBase = BindingContext(DataSource, DataMember)
