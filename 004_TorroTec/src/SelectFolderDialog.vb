@@ -375,8 +375,8 @@ Public Class SelectFolderDialog
         End If
 
         ' We loop through all the TreeNodes and we recurse through each node until we find our directory.
-        ' If found, make sure it is visible.
-        If thisDir.FullName.TrimBackslash.Equals(targetDirectory.FullName.TrimBackslash, StringComparison.InvariantCultureIgnoreCase) Then
+        ' If found, make sure it is visible. A trailing separator other than a backslash is trimmed too.
+        If thisDir.FullName.TrimBackslash.TrimEnd(Path.DirectorySeparatorChar).Equals(targetDirectory.FullName.TrimBackslash.TrimEnd(Path.DirectorySeparatorChar), StringComparison.InvariantCultureIgnoreCase) Then
             thisNode.EnsureVisible()
             ' AfterSelect does not fire when the node is already selected, so FolderClicked is
             ' called directly to refresh CurrentDirectory and the text box.
@@ -390,10 +390,10 @@ Public Class SelectFolderDialog
         Else
             For Each Child As TreeNode In thisNode.Nodes
                 Dim childDI As DirectoryInfo = DirectCast(Child.Tag, DirectoryInfo)
-                ' Both sides get a trailing backslash so a sibling with a common prefix cannot
-                ' match. Target "C:\Data2\x" does not contain "C:\DATA\", so only the "C:\Data2"
-                ' node is followed. Case is ignored.
-                If (targetDirectory.FullName.TrimBackslash() & "\").ToUpperInvariant.Contains(childDI.FullName.TrimBackslash.ToUpperInvariant & "\") Then
+                ' Both sides get a trailing separator (a backslash on Windows) so a sibling with a
+                ' common prefix cannot match. Target "C:\Data2\x" does not contain "C:\DATA\", so
+                ' only the "C:\Data2" node is followed. Case is ignored.
+                If (targetDirectory.FullName.TrimBackslash() & Path.DirectorySeparatorChar).ToUpperInvariant.Contains(childDI.FullName.TrimBackslash.ToUpperInvariant & Path.DirectorySeparatorChar) Then
                     ' Our directory is a subdirectory to this one, recurse
                     Return Me.SearchTreeForDirectory(Child, targetDirectory)
                 End If
