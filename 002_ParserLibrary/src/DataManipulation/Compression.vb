@@ -9,8 +9,8 @@ Public Module Compression
     ''' level and stores only the file name rather than the full path.
     ''' </summary>
     Public Sub CreateArchive(ByVal fileToCompress As String, ByVal archiveName As String, ByVal archiveOutputDirectory As String)
-        ' A blank name falls back to the source file name without extension. That name is also the
-        ' entry name, so "lab.txt" is stored as entry "lab".
+        ' A blank name falls back to the source file name without extension. The entry keeps the
+        ' file's own name, so "lab.txt" is stored as entry "lab.txt".
         If String.IsNullOrWhiteSpace(archiveName) Then
             archiveName = Path.GetFileNameWithoutExtension(fileToCompress)
         End If
@@ -25,7 +25,7 @@ Public Module Compression
         Dim fullFileName As String = String.Format("{0}\{1}_{2}.zip", archiveOutputDirectory, archiveName, Date.Now.ToString("yyyy-MM-dd_HH-mm-ss"))
         Console.WriteLine(String.Format("Creating zip archive: '{0}'", fullFileName))
         Using archive As ZipArchive = ZipFile.Open(fullFileName, ZipArchiveMode.Create)
-            archive.CreateEntryFromFile(fileToCompress, archiveName, CompressionLevel.Optimal)
+            archive.CreateEntryFromFile(fileToCompress, Path.GetFileName(fileToCompress), CompressionLevel.Optimal)
         End Using
     End Sub
 
@@ -52,7 +52,7 @@ Public Module Compression
                 fileCount += 1
                 ' Removes the folder prefix, then the leading separator. For example, "C:\in" and
                 ' "C:\in\sub\a.txt" give the entry "sub\a.txt".
-                Dim entryName As String = fileToAdd.Replace(inputFolder, String.Empty).Trim("\"c)
+                Dim entryName As String = fileToAdd.Replace(inputFolder, String.Empty).Trim("\"c, "/"c)
                 archive.CreateEntryFromFile(fileToAdd, entryName, CompressionLevel.Optimal)
             Next
         End Using

@@ -32,10 +32,10 @@ Public Class Record
     Private Shared ReadOnly DateOnlyRegex As New System.Text.RegularExpressions.Regex("^\d+$", System.Text.RegularExpressions.RegexOptions.Compiled)
     Private Shared ReadOnly DateAndTimeRegex As New System.Text.RegularExpressions.Regex("^\d+\.\d+$", System.Text.RegularExpressions.RegexOptions.Compiled)
     ''' <summary>
-    ''' Day counts are added to this base, so "31" becomes 1900-02-01 and "1.5" becomes 1900-01-02
-    ''' 12:00:00.
+    ''' Day counts are the workbook's serial dates, counted from this base, so "36526" becomes
+    ''' 2000-01-01 and "36526.5" becomes 2000-01-01 12:00:00.
     ''' </summary>
-    Private Shared ReadOnly OffsetDate As Date = New Date(1900, 1, 1)
+    Private Shared ReadOnly OffsetDate As Date = New Date(1899, 12, 30)
 
     ''' <summary>
     ''' Written as the organism for no-growth results, but an identified organism still takes

@@ -1,0 +1,162 @@
+Imports System.IO.Compression
+Imports System.Reflection
+Imports System.Threading
+Imports Parser_Library
+Imports Parser_Library.GALROVIA_Feed_Integrator
+Imports Parser_Library.STARLIMS
+
+Public Class ParserLibraryJobsTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub ParseArgumentsShortFormsCrossAYearEndAndQuotedWildcardsStayQuoted()
+        Assert.Equal("1.01.24 31", ProcessConfiguration.ParseArguments("<{d+1}.{MM}.{yy}> <{d}>", New Date(2023, 12, 31)))
+
+        File.WriteAllText(Path.Combine(Folder, "q_1.txt"), "")
+        File.WriteAllText(Path.Combine(Folder, "q_2.txt"), "")
+        Dim found As String = ProcessConfiguration.ParseArguments($"-i <""{Folder}\q_*.txt"">", Date.Today)
+        Assert.Matches("^-i "".*q_2\.txt""$", found)
+    End Sub
+
+    <Fact>
+    Public Sub RunWritesTheOutputAndTheExitCode()
+        Dim output As New StringWriter()
+        Dim previous As TextWriter = System.Console.Out
+        System.Console.SetOut(output)
+        Try
+            Assert.False(New ProcessConfiguration("/bin/sh", "-c ""echo out; echo err >&2; exit 3""", Date.Today).Run())
+        Finally
+            System.Console.SetOut(previous)
+        End Try
+        Assert.Equal({"out", "err", "Exit code: 3"}, output.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+
+    <Fact>
+    Public Sub ArchivesHoldTheFileAndTheFolderTree()
+        Dim input As String = Path.Combine(Folder, "in")
+        Directory.CreateDirectory(Path.Combine(input, "sub"))
+        File.WriteAllText(Path.Combine(input, "lab.txt"), "a")
+        File.WriteAllText(Path.Combine(input, "sub", "b.txt"), "b")
+        Dim fileZips As String = Path.Combine(Folder, "file"), folderZips As String = Path.Combine(Folder, "folder")
+        Directory.CreateDirectory(fileZips)
+        Directory.CreateDirectory(folderZips)
+
+        DataManipulation.Compression.CreateArchive(Path.Combine(input, "lab.txt"), "", fileZips)
+        DataManipulation.Compression.CreateFolderArchive(input, folderZips, "backup")
+
+        Assert.Matches("lab_\d{4}-\d\d-\d\d_\d\d-\d\d-\d\d\.zip$", Directory.GetFiles(fileZips).Single())
+        Assert.Equal({"lab.txt"}, ZipEntries(Directory.GetFiles(fileZips).Single()))
+        Assert.Equal({"lab.txt", "sub/b.txt"}, ZipEntries(Directory.GetFiles(folderZips, "backup_*.zip").Single()))
+    End Sub
+
+    Private Shared Function ZipEntries(zip As String) As String()
+        Using archive As ZipArchive = ZipFile.OpenRead(zip)
+            Return archive.Entries.Select(Function(e) e.FullName.Replace("\", "/")).OrderBy(Function(n) n).ToArray()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ParsersStopAtTheWorkbookConnectionThroughTheirErrorPath()
+        Dim workbook As String = Path.Combine(Folder, "export.xlsx")
+        File.WriteAllText(workbook, "")
+        For Each parser As ParserBase In {New STARLIMSParser(), New ExcelParser.ExcelParser()}
+            Dim args As New ParserArguments(workbook, Path.Combine(Folder, "out.txt"), True)
+            Dim direct As Exception = Xunit.Record.Exception(Sub() parser.StartParserNoThread(args))
+            Assert.NotNull(direct)
+
+            Dim reported As Exception = Nothing, cancelled As Boolean = True
+            Dim done As New ManualResetEventSlim()
+            AddHandler parser.ParsingComplete, Sub(lines, elapsed, userCancelled, err)
+                                                   reported = err
+                                                   cancelled = userCancelled
+                                                   done.Set()
+                                               End Sub
+            parser.StartParserAsync(args)
+            Assert.True(done.Wait(10000))
+            Assert.False(cancelled)
+            Assert.Equal(direct.Message, reported.Message)
+            Assert.False(File.Exists(args.OutputFile))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Reads until it is cancelled, as the parsers' loops do.
+    ''' </summary>
+    Private Class WaitingParser
+        Inherits ParserBase
+        Protected Overrides Sub ReadData()
+            LineCount = 2
+            Do Until Worker.CancellationPending
+                Thread.Sleep(10)
+            Loop
+        End Sub
+        Protected Overrides Sub WriteData()
+        End Sub
+        Public Overrides Sub Reset()
+        End Sub
+        Public Overrides Function CreateInterface() As ParserInterface
+            Return Nothing
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub CancellingAThreadedParseReportsItAsCancelled()
+        Dim parser As New WaitingParser()
+        Dim result As Tuple(Of Long, Boolean, Exception) = Nothing
+        Dim done As New ManualResetEventSlim()
+        AddHandler parser.ParsingComplete, Sub(lines, elapsed, userCancelled, err)
+                                               result = Tuple.Create(lines, userCancelled, err)
+                                               done.Set()
+                                           End Sub
+        parser.StartParserAsync(New ParserArguments("in.txt", "out.txt", False))
+        Assert.True(parser.IsAlive)
+        parser.CancelParsing()
+        Assert.True(done.Wait(10000))
+        Assert.Equal(Tuple.Create(2L, True, CType(Nothing, Exception)), result)
+    End Sub
+
+    <Fact>
+    Public Sub STARLIMSRecordsWriteTheHeaderAndOneLinePerAntibiotic()
+        Dim sheet As New DataTable()
+        For Each column As String In {"Birth Date", "Entry Date", "First Name", "Folder #", "Last Name", "Submitting Org#", "Sex", "NHN", "Tests",
+                                      "Results", "REPORTSECTION", "SECTIONCAPTION", "Lab", "Panel", "Race", "Religion", "Department"}
+            sheet.Columns.Add(column)
+        Next
+        Dim parser As New STARLIMSParser() With {.OutputFile = Path.Combine(Folder, "out.txt")}
+        Dim processRow As MethodInfo = GetType(STARLIMSParser).GetMethod("ProcessRow", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each row As String() In {({"", "Isolate", "E. coli"}), ({"05 Ampicillin", "Antimicrobial", "R"}), ({"Gentamicin", "ANTIMICROBIALS", "S"}),
+                                     ({"", "Sample Type", "Urine"}), ({"", "Isolate", "QC"})}
+            Dim nhn As String = If(row(2) = "QC", "990032531", "123")
+            processRow.Invoke(parser, {sheet.Rows.Add("36526", "36526.5", "Ann", "F1", "Lee", "Org", "F", nhn, row(0), row(2), row(1), "", "L1", "Culture", "R", "None", "Dept")})
+        Next
+        GetType(STARLIMSParser).GetMethod("WriteData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(parser, Nothing)
+
+        Dim fields = File.ReadAllLines(parser.OutputFile).Select(Function(l) l.Replace("""", "").Split(CChar(vbTab))).ToArray()
+        Assert.Equal(4L, parser.LineCount)
+        Assert.Equal({"Lab", "NHN", "FirstName", "LastName", "DOB", "Sex", "Race", "Religion", "EntryDate", "Department", "SubmittingOrg",
+                      "FolderNumber", "Panel", "SpecimenType", "Organism", "TestName", "TestResult"}, fields(0))
+        Dim sample As String() = {"L1", "123", "Ann", "Lee", "2000-01-01", "F", "R", "None", "2000-01-01 12:00:00", "Dept", "Org", "F1", "Culture", "Urine", "E. coli"}
+        Assert.Equal(sample.Concat({"Ampicillin", "R"}), fields(1))
+        Assert.Equal(sample.Concat({"Gentamicin", "S"}), fields(2))
+        Assert.Equal(3, fields.Length)
+    End Sub
+
+    <Fact>
+    Public Sub ReflectionHeaderAndValuesAgree()
+        Dim values As New CalculatedAdtValues("Lee|Ann ""Jr""", "2000-01-01", "W1", "MED", "2024-01-02", "W2", "SUR", "")
+        Assert.Equal("CalculatedAdmissionDate|CurrentLocation|CurrentService|DOB|LocationTwoDaysPrior|Name|PreviousDischargeDate|ServiceTwoDaysPrior",
+                     ReflectionOperations.GetOrderedHeader(GetType(CalculatedAdtValues), "|", False))
+        Assert.Equal("""2024-01-02""|""W1""|""MED""|""2000-01-01""|""W2""|""Lee_Ann Jr""|""""|""SUR""",
+                     ReflectionOperations.GetOrderedValues("|", values, True))
+    End Sub
+End Class
