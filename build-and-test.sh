@@ -3,11 +3,14 @@
 set -o pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# The tests' settings files go to a folder of this run's own, not the user's.
+export XDG_DATA_HOME="$(mktemp -d)" XDG_CONFIG_HOME="$XDG_DATA_HOME"
+trap 'rm -rf "$XDG_DATA_HOME"' EXIT
 dotnet build AutomationSuite.slnx -nologo -v quiet || exit 1
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0; failed=0; status=0
 for dll in tests/bin/Debug/net48/Tests.dll; do
-  out=$(cd "$(dirname "$dll")" && xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
+  out=$(cd "$(dirname "$dll")" && timeout 1800 xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
   rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
