@@ -678,7 +678,7 @@ Public Class SQLite_Database
 				Throw New Exception
 			End If
 		Else
-			' FilePath and Extension are joined to form the full source path.
+			' FilePath and FileName are joined to form the full source path.
 			dBASE_Library.ConvertToSQLite(inputFile.FilePath & inputFile.FileName, outputFile, multithreadingEnabled, dBaseEncoding)
 		End If
 

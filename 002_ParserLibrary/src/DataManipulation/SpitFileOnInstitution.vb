@@ -55,7 +55,7 @@ Namespace DataManipulation
                     sqliteConn.Open()
                 End If
 
-                For Each institution As String In GetInstitutionCodes(sqliteConn)
+                For Each institution As String In GetInstitutionCodes(sqliteConn, dBaseEncoding)
                     Dim splitValue As String = If(String.IsNullOrWhiteSpace(institution), ManipulationLibrary.BlankInstitutionCodeReplacement, institution)
                     Dim outputName As String = splitValue
                     If crosswalk.ContainsKey(splitValue) Then outputName = crosswalk(splitValue)
@@ -79,13 +79,13 @@ Namespace DataManipulation
         ''' The distinct values of the institution column; NULL and empty values become one blank
         ''' entry.
         ''' </summary>
-        Private Function GetInstitutionCodes(sqliteConn As SQLiteConnection) As List(Of String)
+        Private Function GetInstitutionCodes(sqliteConn As SQLiteConnection, dBaseEncoding As Text.Encoding) As List(Of String)
             If sqliteConn IsNot Nothing Then
                 Return SQLite_Database.GetDistinctValues(sqliteConn, AccessManipulationLibrary.IsolatesTableName, InstitutionColumnHeader).Distinct().ToList()
             End If
 
             Dim codes As New SortedSet(Of String)
-            Using reader As New dBASE_Library.Reader(InputFile, Text.Encoding.GetEncoding(437))
+            Using reader As New dBASE_Library.Reader(InputFile, dBaseEncoding)
                 Dim record As Dictionary(Of String, Object) = reader.GetNextRecord()
                 While record IsNot Nothing
                     codes.Add(DatabaseHelper.NullSafeString(record(InstitutionColumnHeader)))
