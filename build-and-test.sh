@@ -3,14 +3,17 @@
 set -o pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
-# The tests' settings files go to a folder of this run's own, not the user's.
-export XDG_DATA_HOME="$(mktemp -d)" XDG_CONFIG_HOME="$XDG_DATA_HOME"
-trap 'rm -rf "$XDG_DATA_HOME"' EXIT
+runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 dotnet build AutomationSuite.slnx -nologo -v quiet || exit 1
-runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# The tests' settings files and the memory of Mono's file dialogs (~/.mono, ~/.recently-used,
+# which wants ~/Desktop) go to a home of this run's own, not the user's, removed at the end.
+run="$(mktemp -d)"
+trap 'rm -rf "$run"' EXIT
+mkdir -p "$run/Desktop"
+export XDG_DATA_HOME="$run" XDG_CONFIG_HOME="$run"
 passed=0; failed=0; status=0
 for dll in tests/bin/Debug/net48/Tests.dll; do
-  out=$(cd "$(dirname "$dll")" && timeout 1800 xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
+  out=$(cd "$(dirname "$dll")" && HOME="$run" timeout 1800 xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow 2>&1)
   rc=$?
   echo "$out"
   line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)

@@ -33,41 +33,24 @@ Public Class AutomationToolDialogsTests
 
     ''' <summary>
     ''' Clicks a menu item of MainForm. When the dialog it opens is shown, act runs on it and the
-    ''' dialog is closed. Message boxes are closed as they appear; Mono's file dialog (a form with
-    ''' an editable file name box) is answered with answerFile.
+    ''' dialog is closed; Mono's file dialog is answered with answerFile.
     ''' </summary>
     Private Shared Sub ThroughMenu(Of T As Form)(pick As Func(Of MainForm, ToolStripMenuItem), act As Action(Of T), Optional answerFile As String = Nothing)
-        Dim dialog As T = Nothing, failure As Exception = Nothing
-        Using main As New MainForm, ticker As New Timer With {.Interval = 100}
-            AddHandler ticker.Tick,
-                Sub()
-                    For Each shown In Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot main AndAlso o IsNot dialog).ToList()
-                        Dim fileName = shown.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                        If TypeOf shown Is T Then
-                            dialog = shown
-                            ' Mono ticks no timer again while its handler runs, so act runs after it.
-                            main.BeginInvoke(Sub()
-                                                 Try
-                                                     act(dialog)
-                                                 Catch ex As Exception
-                                                     failure = ex
-                                                 End Try
-                                                 dialog.Close()
-                                             End Sub)
-                        ElseIf fileName IsNot Nothing Then
-                            fileName.Text = answerFile
-                            shown.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
-                        Else
-                            shown.Close()
-                        End If
-                    Next
-                End Sub
+        Dim shown As Boolean
+        Using main As New MainForm
             main.Show()
-            ticker.Start()
-            pick(main).PerformClick()
+            Using New DialogAnswers(Sub(d)
+                                        shown = True
+                                        Try
+                                            act(DirectCast(d, T))
+                                        Finally
+                                            d.Close()
+                                        End Try
+                                    End Sub, DialogAnswers.ChooseFile(answerFile))
+                pick(main).PerformClick()
+            End Using
         End Using
-        Assert.NotNull(dialog)
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.True(shown)
     End Sub
 
     <Fact>

@@ -48,18 +48,14 @@ Public Class AutomationToolStartTests
 
     <Fact>
     Public Sub SaveRefusesSplitAndConcatenateTogether()
-        ' The refusal shows a message box; the timer closes it from inside its modal loop.
-        Using form As New MainForm, closer As New Windows.Forms.Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(f) f IsNot form).ToList()
-                                            box.Close()
-                                        Next
-                                    End Sub
+        Using form As New MainForm
             form.Show()
             form.EnableSplit.Checked = True
             form.EnableConcatenate.Checked = True
-            closer.Start()
-            form.SaveButton.PerformClick()
+            ' The refusal shows a message box.
+            Using New DialogAnswers()
+                form.SaveButton.PerformClick()
+            End Using
         End Using
         Assert.False(Automation_Tool.My.MySettings.Default.SplitOnInstitutionEnabled)
     End Sub

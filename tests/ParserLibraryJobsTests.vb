@@ -109,54 +109,12 @@ Public Class ParserLibraryJobsTests
         End Function
     End Class
 
-    ''' <summary>
-    ''' Once a modal window (a file dialog or a message box) is open, hands it to act.
-    ''' </summary>
-    Private Shared Sub OnNextDialog(act As Action(Of WinForms.Form))
-        Dim timer As New WinForms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = WinForms.Application.OpenForms.Cast(Of WinForms.Form)().LastOrDefault(Function(f) f.Modal)
-                                   If dialog Is Nothing Then Return
-                                   timer.Dispose()
-                                   Try
-                                       act(dialog)
-                                   Catch
-                                       dialog.Close() ' a failed step leaves no modal window to hang the run
-                                   End Try
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Sub CloseNextMessage(captions As List(Of String))
-        OnNextDialog(Sub(d)
-                         captions.Add(d.Text)
-                         d.Close()
-                     End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Types the file into Mono's file dialog and presses Open.
-    ''' </summary>
-    Private Shared Sub ChooseFile(dialog As WinForms.Form, file As String)
-        dialog.Controls.OfType(Of WinForms.ComboBox)().First(Function(c) c.GetType() Is GetType(WinForms.ComboBox) AndAlso c.DropDownStyle = WinForms.ComboBoxStyle.DropDown).Text = file
-        dialog.Controls.OfType(Of WinForms.Button)().First(Function(b) b.Text = "Open").PerformClick()
-    End Sub
-
     Private Shared Function Find(window As WinForms.Form, name As String) As WinForms.Control
         Return window.Controls.Find(name, True).Single()
     End Function
 
     Private Shared Sub Click(window As WinForms.Form, name As String)
         DirectCast(Find(window, name), WinForms.Button).PerformClick()
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim timeout As Date = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > timeout
-            WinForms.Application.DoEvents()
-            Thread.Sleep(10)
-        Loop
-        Assert.True(condition())
     End Sub
 
     <Fact>
@@ -167,20 +125,20 @@ Public Class ParserLibraryJobsTests
         Dim workbook As String = Path.Combine(Folder, "export.xlsx"), adt As String = Path.Combine(Folder, "adt.txt")
         File.WriteAllText(workbook, "")
         File.WriteAllText(adt, "")
-        Dim captions As New List(Of String)
         Try
             Using window As WinForms.Form = New STARLIMSParser().CreateInterface()
                 window.Show()
-                OnNextDialog(Sub(d) ChooseFile(d, workbook))
-                Click(window, "InputBrowseButton")
-                Assert.Equal(workbook, Find(window, "InputTextBox").Text)
-                Assert.Equal(Path.Combine(Folder, "export_STARLIMS.txt"), Find(window, "OutputTextBox").Text.Replace("\", "/"))
-                Assert.Equal(Folder, settings("DefaultInputPath"))
+                Using answers As New DialogAnswers(DialogAnswers.ChooseFile(workbook))
+                    Click(window, "InputBrowseButton")
+                    Assert.Equal(workbook, Find(window, "InputTextBox").Text)
+                    Assert.Equal(Path.Combine(Folder, "export_STARLIMS.txt"), Find(window, "OutputTextBox").Text.Replace("\", "/"))
+                    Assert.Equal(Folder, settings("DefaultInputPath"))
 
-                CloseNextMessage(captions)
-                Click(window, "BeginParsingButton")
-                Assert.False(Find(window, "InputBrowseButton").Enabled)
-                WaitFor(Function() captions.Count = 1)
+                    Click(window, "BeginParsingButton")
+                    Assert.False(Find(window, "InputBrowseButton").Enabled)
+                    DialogAnswers.WaitFor(Function() answers.Messages.Count = 1)
+                    Assert.Equal("Parsing error", answers.Messages(0))
+                End Using
                 Assert.True(Find(window, "BeginParsingButton").Enabled)
                 Click(window, "ExitButton")
                 Assert.True(window.IsDisposed)
@@ -189,21 +147,21 @@ Public Class ParserLibraryJobsTests
             Dim parser As New WaitingParser()
             Using window As New MainInterface(parser)
                 window.Show()
-                OnNextDialog(Sub(d) ChooseFile(d, adt))
-                Click(window, "BrowseADTFile")
-                Assert.Equal(Folder, settings("AdtInputPath"))
-                Find(window, "InputTextBox").Text = workbook
-                Find(window, "OutputTextBox").Text = Path.Combine(Folder, "out.txt")
-                Click(window, "BeginParsingButton")
-                WaitFor(Function() parser.AdtFile = adt)
-                Assert.False(Find(window, "BrowseADTFile").Enabled)
+                Using answers As New DialogAnswers(DialogAnswers.ChooseFile(adt))
+                    Click(window, "BrowseADTFile")
+                    Assert.Equal(Folder, settings("AdtInputPath"))
+                    Find(window, "InputTextBox").Text = workbook
+                    Find(window, "OutputTextBox").Text = Path.Combine(Folder, "out.txt")
+                    Click(window, "BeginParsingButton")
+                    DialogAnswers.WaitFor(Function() parser.AdtFile = adt)
+                    Assert.False(Find(window, "BrowseADTFile").Enabled)
 
-                CloseNextMessage(captions)
-                Click(window, "ParsingCancelButton")
-                WaitFor(Function() captions.Count = 2)
+                    Click(window, "ParsingCancelButton")
+                    DialogAnswers.WaitFor(Function() answers.Messages.Count = 1)
+                    Assert.Equal("Cancelled", answers.Messages(0))
+                End Using
                 Assert.True(Find(window, "BrowseADTFile").Enabled)
             End Using
-            Assert.Equal({"Parsing error", "Cancelled"}, captions)
         Finally
             settings.Reset()
             SynchronizationContext.SetSynchronizationContext(previous)

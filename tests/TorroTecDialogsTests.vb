@@ -107,13 +107,13 @@ Public Class TorroTecDialogsTests
             AddHandler viewer.BackgroundOperationCompleted, Sub(r) busy = False
             viewer.Show()
             Dim rowCount = Function()
-                               WaitFor(Function() Not busy)
+                               DialogAnswers.WaitFor(Function() Not busy)
                                Return Ctl(Of Label)(viewer, "PageNumberLabel").Text.Split(" "c)(3)
                            End Function
             Assert.Equal("4", rowCount())
             Dim grid = Ctl(Of DataGridView)(viewer, "VisualizerDataGrid")
             Dim filter = Sub(column As String, [step] As Action(Of Form))
-                             Using Answer([step])
+                             Using New DialogAnswers([step])
                                  CallHandler(viewer, "ColumnClick", grid, New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
                              End Using
                          End Sub
@@ -136,16 +136,16 @@ Public Class TorroTecDialogsTests
                     Click(d, "OkButton")
                 End Sub)
             Assert.Equal("1", rowCount())
-            Using Answer(
+            Using New DialogAnswers(
                 Sub(d)
                     Ctl(Of TabControl)(d, "MainTabContainer").SelectedIndex = 1
                     Fill(d, "ReplaceSearchTextBox", "eco")
                     Fill(d, "ReplaceReplaceWithTextBox", "esc")
                     Ctl(Of ComboBox)(d, "ReplaceSearchInComboBox").SelectedValue = "ORGANISM"
                     Click(d, "ReplaceAllButton") ' finds the matches
-                    WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
+                    DialogAnswers.WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
                     Click(d, "ReplaceAllButton")
-                    WaitFor(Function() Not busy)
+                    DialogAnswers.WaitFor(Function() Not busy)
                     Click(d, "Cancel_Button")
                 End Sub)
                 Click(viewer, "FindAndReplaceButton")
@@ -172,9 +172,9 @@ Public Class TorroTecDialogsTests
         End Using
         ' GetFileName shows its SaveFileDialog on a thread of its own.
         Dim filePath = Folder, fileName = "out", fileFormat = ""
-        Using Answer(Sub(d) SaveAs(d, "new.dbf", 2)) ' dBASE
+        Using New DialogAnswers(DialogAnswers.ChooseFile("new.dbf", 2)) ' dBASE
             Dim chosen = Threading.Tasks.Task.Run(Function() NewCALNEVIOFileDialog.GetFileName(filePath, fileName, "DATA", fileFormat))
-            WaitFor(Function() chosen.IsCompleted)
+            DialogAnswers.WaitFor(Function() chosen.IsCompleted)
             Assert.True(chosen.Result)
         End Using
         Assert.Equal({Folder, "new.dbf", DataFileFormats.dBASE}, {filePath, fileName, fileFormat})
@@ -189,7 +189,7 @@ Public Class TorroTecDialogsTests
                     Click(d, "DataFilesButton")
                     Ctl(Of RadioButton)(d, "MoveTheOriginalFilesToBackupFoldersRadioButton").Checked = True
                     Click(d, "BeginConversionButton")
-                    WaitFor(Function() Ctl(Of Button)(d, "BeginConversionButton").Enabled)
+                    DialogAnswers.WaitFor(Function() Ctl(Of Button)(d, "BeginConversionButton").Enabled)
                     Click(d, "Cancel_Button")
                 End Sub,
                 Sub(selection)
@@ -213,7 +213,7 @@ Public Class TorroTecDialogsTests
             Show(modify,
                 Sub(d)
                     Dim grid = Ctl(Of DataGridView)(d, "FieldDataGrid")
-                    WaitFor(Function() grid.RowCount = 4)
+                    DialogAnswers.WaitFor(Function() grid.RowCount = 4)
                     Click(d, "EditTableButton")
                     Dim fields = CType(grid.DataSource, DataTable)
                     fields.Rows(0)("FieldLength") = 1
@@ -224,7 +224,7 @@ Public Class TorroTecDialogsTests
                     Click(d, "SaveAsButton")
                     Click(d, "Cancel_Button")
                 End Sub,
-                Sub(save) SaveAs(save, Path.GetFullPath(Folder & "NEW.dbf"), 1))
+                DialogAnswers.ChooseFile(Path.GetFullPath(Folder & "NEW.dbf"), 1))
         End Using
         Assert.Equal({"L|01-05|eco", "L|02-10|sau", "L|03-15|eco", "L|04-20|eco"}, DbfRows("NEW.dbf", "MM-dd"))
     End Sub
@@ -354,56 +354,10 @@ Public Class TorroTecDialogsTests
     End Function
 
     Private Shared Function Show(dialog As Form, ParamArray steps As Action(Of Form)()) As DialogResult
-        Using Answer(steps)
+        Using New DialogAnswers(steps)
             Return dialog.ShowDialog()
         End Using
     End Function
-
-    ' Runs each step on the next form that opens over the others; message boxes are answered Yes.
-    Private Shared Function Answer(ParamArray steps As Action(Of Form)()) As IDisposable
-        Return Watch(New Queue(Of Action(Of Form))(steps), New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)))
-    End Function
-
-    ' A step may open a dialog of its own, so a new timer watches while it runs.
-    Private Shared Function Watch(queue As Queue(Of Action(Of Form)), seen As HashSet(Of Form)) As Timer
-        Dim ticker As New Timer With {.Interval = 50}
-        AddHandler ticker.Tick,
-            Sub()
-                Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible)
-                If top Is Nothing OrElse seen.Contains(top) Then Return
-                If top.GetType().Name = "MessageBoxForm" Then
-                    top.DialogResult = DialogResult.Yes
-                ElseIf queue.Count > 0 Then
-                    seen.Add(top)
-                    ticker.Stop()
-                    Using Watch(queue, seen)
-                        queue.Dequeue()(top)
-                    End Using
-                    ticker.Start()
-                End If
-            End Sub
-        ticker.Start()
-        Return ticker
-    End Function
-
-    ' Picks the type and types the name into Mono's file dialog, on the dialog's own thread, and accepts.
-    Private Shared Sub SaveAs(dialog As Form, file As String, type As Integer)
-        dialog.Invoke(
-            Sub()
-                Dim boxes = All(dialog).OfType(Of ComboBox).Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
-                boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).SelectedIndex = type
-                boxes.First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
-                CType(dialog.AcceptButton, Button).PerformClick()
-            End Sub)
-    End Sub
-
-    Private Shared Sub WaitFor(done As Func(Of Boolean))
-        Dim giveUp = Date.Now.AddSeconds(30)
-        While Not done() AndAlso Date.Now < giveUp
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
 
     Private Shared Sub CallHandler(form As Form, name As String, ParamArray arguments As Object())
         form.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, arguments)
@@ -421,13 +375,5 @@ Public Class TorroTecDialogsTests
         Ctl(Of Button)(form, name).PerformClick()
     End Sub
 
-    Private Shared Iterator Function All(parent As Control) As IEnumerable(Of Control)
-        For Each child As Control In parent.Controls
-            Yield child
-            For Each grandchild In All(child)
-                Yield grandchild
-            Next
-        Next
-    End Function
 #End Region
 End Class
