@@ -82,12 +82,12 @@ Public Class AutomationToolDialogsTests
                         d.NotifyOnNewCodesCheckbox.Checked = True
                         d.NotifyOnErrorsAddresses.Text = "errors@example.org"
                         d.NotifyOnNewCodesAddresses.Text = "lab@example.org, codes@example.org"
-                        d.SendingEmailAddressTextBox.Text = "tool@example.org"
                         d.SmtpUsernameTextbox.Text = "tool"
-                        ' No password: refused, the dialog stays open.
+                        d.SmtpPasswordTextBox.Text = "secret"
+                        ' No sending address: refused, the dialog stays open.
                         d.SaveButton.PerformClick()
                         Assert.True(d.Visible)
-                        d.SmtpPasswordTextBox.Text = "secret"
+                        d.SendingEmailAddressTextBox.Text = "tool@example.org"
                         d.TestSettingsButton.PerformClick()
                         d.SaveButton.PerformClick()
                     End Sub)
@@ -198,9 +198,13 @@ Public Class AutomationToolDialogsTests
         ThroughMenu(Of MonitorDisplay)(Function(m) m.AutomationMonitorToolStripMenuItem,
             Sub(d)
                 Assert.Equal({"Copy input:2", "BacLink:2"}, d.EventChart.Series.Select(Function(s) $"{s.Name}:{s.Points.Count}"))
+                ' The chart on screen is redrawn with the new graph.
+                Dim redrawn As Boolean
+                AddHandler d.EventChart.Invalidated, Sub() redrawn = True
                 d.GraphTypeSelector.SelectedItem = AutomationMonitor.GraphType.RowCount
                 d.SubcategoryComboBox.SelectedItem = "LAB2"
                 Assert.Equal({"LAB2:2"}, d.EventChart.Series.Select(Function(s) $"{s.Name}:{s.Points.Count}"))
+                Assert.True(redrawn)
                 Assert.Equal(String.Empty, d.InformationLabel.Text)
                 d.SaveGraphButton.PerformClick()
                 d.CopyGraphButton.PerformClick()

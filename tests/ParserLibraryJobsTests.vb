@@ -35,11 +35,15 @@ Public Class ParserLibraryJobsTests
         Dim previous As TextWriter = System.Console.Out
         System.Console.SetOut(output)
         Try
-            Assert.False(New ProcessConfiguration("/bin/sh", "-c ""echo out; echo err >&2; exit 3""", Date.Today).Run())
+            ' More error output than a pipe holds.
+            Dim run = Tasks.Task.Run(Function() New ProcessConfiguration("/bin/sh", "-c ""echo out; head -c 200000 /dev/zero | tr '\0' e >&2; exit 3""", Date.Today).Run())
+            Assert.True(run.Wait(30000))
+            Assert.False(run.Result)
         Finally
             System.Console.SetOut(previous)
         End Try
-        Assert.Equal({"out", "err", "Exit code: 3"}, output.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
+        Dim lines = output.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal({"out", New String("e"c, 200000), "Exit code: 3"}, lines)
     End Sub
 
     <Fact>

@@ -23,6 +23,8 @@ Public Class ProcessConfigurationTests
         File.WriteAllText(Path.Combine(Folder, "lab_2024-03-01.txt"), "")
         Dim found As String = ProcessConfiguration.ParseArguments($"<{Folder}\lab_{{yyyy}}-*.txt>", runDate)
         Assert.Equal("lab_2024-03-01.txt", Path.GetFileName(found.Replace("\", "/")))
+        ' The folder may be written with "/" as well.
+        Assert.Equal(Path.Combine(Folder, "lab_2024-03-01.txt"), ProcessConfiguration.ParseArguments($"<{Folder}/lab_{{yyyy}}-*.txt>", runDate))
     End Sub
 
     <Fact>

@@ -246,7 +246,7 @@ Public Class PipelineTests
         Sql(F("monitor.sqlite"), "WITH RECURSIVE n(v) AS (SELECT 0 UNION ALL SELECT v + 1 FROM n WHERE v < 10) INSERT INTO RowCounts (Institution, DataDate, RowCount) SELECT 'LAB1', date('2024-02-01', v || ' days'), CASE v WHEN 10 THEN 500 ELSE 100 END FROM n")
         SetUp("CopyInputEnabled", True, "CopyInputInputFile", F("report.csv"), "CopyInputOutputFile", F("copy.csv"),
               "EmailResultsEnabled", True, "EmailResults_Recipients", "lab@example.org", "EmailResults_Body", "Results attached.",
-              "EmailResults_AttachFileEnabled", True, "EmailResults_FileEncryptionPassword", "secret", "EmailResults_FileTemplate", F("copy.csv"),
+              "EmailResults_AttachFileEnabled", True, "EmailResults_FileEncryptionPassword", "two words", "EmailResults_FileTemplate", F("copy.csv"),
               "EnableEmailNotifications", True, "EMailNotifyOnNewCodesEnabled", True, "EMailNotifyOnNewCodesAddressList", "codes@example.org",
               "EmailNewCodeNotificationPending", True, "EMailLastNewCodeNotificationSent", #1/1/2000#,
               "AutomationMonitoringEnabled", True, "AutomationMonitoringDatabase", F("monitor.sqlite"), "MonitoringAlerts_Enabled", True,

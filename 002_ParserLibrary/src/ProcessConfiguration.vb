@@ -48,6 +48,8 @@ Public Class ProcessConfiguration
             p.StartInfo.RedirectStandardError = True
 
             p.Start()
+            ' The error output is read at the same time, so that neither pipe fills and blocks the program.
+            Dim stdErrReading As Task(Of String) = p.StandardError.ReadToEndAsync()
             Dim stdOut As String = p.StandardOutput.ReadToEnd()
             If Not String.IsNullOrEmpty(stdOut) Then
                 If log IsNot Nothing Then
@@ -57,7 +59,7 @@ Public Class ProcessConfiguration
                 End If
             End If
 
-            Dim stdErr As String = p.StandardError.ReadToEnd()
+            Dim stdErr As String = stdErrReading.Result
             If Not String.IsNullOrEmpty(stdErr) Then
                 If log IsNot Nothing Then
                     log.WriteEntry(stdErr)
@@ -163,8 +165,8 @@ Public Class ProcessConfiguration
         Dim quotesWrapped As Boolean = fullPathSearchPattern.StartsWith("""") AndAlso fullPathSearchPattern.EndsWith("""")
         fullPathSearchPattern = fullPathSearchPattern.Replace("""", String.Empty)
 
-        ' Without a backslash the directory part is empty, which EnumerateFiles rejects.
-        Dim finalSlash As Integer = fullPathSearchPattern.LastIndexOf("\") + 1
+        ' Without a backslash or slash the directory part is empty, which EnumerateFiles rejects.
+        Dim finalSlash As Integer = fullPathSearchPattern.LastIndexOfAny({"\"c, "/"c}) + 1
         Dim directoryPath As String = fullPathSearchPattern.Substring(0, finalSlash)
         Dim searchPattern As String = fullPathSearchPattern.Substring(finalSlash, fullPathSearchPattern.Length - finalSlash)
 

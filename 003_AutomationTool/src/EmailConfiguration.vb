@@ -91,7 +91,7 @@ Public Class EMailConfiguration
                 Return False
             End If
 
-            If String.IsNullOrEmpty(SmtpUsernameTextbox.Text) Then
+            If String.IsNullOrEmpty(SendingEmailAddressTextBox.Text) Then
                 MessageBox.Show("You must provide a valid sending address. ex: no-reply@YourOrg.com")
                 Return False
             End If

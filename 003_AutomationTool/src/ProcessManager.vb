@@ -1149,7 +1149,7 @@ Public Class ProcessManager
 
             Dim filePattern As String = ProcessConfiguration.ParseArguments(My.Settings.EmailResults_FileTemplate, currentDate, False)
 
-            Dim encryptApplicationArguments As String = String.Format("a -tzip -mx9 -p{0} ""{1}"" ""{2}""",
+            Dim encryptApplicationArguments As String = String.Format("a -tzip -mx9 ""-p{0}"" ""{1}"" ""{2}""",
                                                 My.Settings.EmailResults_FileEncryptionPassword,
                                                 tmpArchiveName,
                                                 filePattern)

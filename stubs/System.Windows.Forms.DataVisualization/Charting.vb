@@ -29,8 +29,37 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Left
     End Enum
 
+    ''' <summary>
+    ''' A change repaints the chart that holds the collection.
+    ''' </summary>
     Public Class NamedCollection(Of T As {New})
         Inherits Collection(Of T)
+
+        Private ReadOnly Owner As Control
+
+        Public Sub New(owner_ As Control)
+            Owner = owner_
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            MyBase.InsertItem(index, item)
+            Owner.Invalidate()
+        End Sub
+
+        Protected Overrides Sub SetItem(index As Integer, item As T)
+            MyBase.SetItem(index, item)
+            Owner.Invalidate()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(index As Integer)
+            MyBase.RemoveItem(index)
+            Owner.Invalidate()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            Owner.Invalidate()
+        End Sub
 
         Public Overloads Function Add(name As String) As T
             Dim item As New T
@@ -44,10 +73,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits Control
         Implements ISupportInitialize
 
-        Public ReadOnly Property ChartAreas As New NamedCollection(Of ChartArea)
-        Public ReadOnly Property Legends As New NamedCollection(Of Legend)
-        Public ReadOnly Property Series As New NamedCollection(Of Series)
-        Public ReadOnly Property Titles As New NamedCollection(Of Title)
+        Public ReadOnly Property ChartAreas As New NamedCollection(Of ChartArea)(Me)
+        Public ReadOnly Property Legends As New NamedCollection(Of Legend)(Me)
+        Public ReadOnly Property Series As New NamedCollection(Of Series)(Me)
+        Public ReadOnly Property Titles As New NamedCollection(Of Title)(Me)
         Public ReadOnly Property Printing As New PrintingManager(Me)
 
         Public Sub SaveImage(imageFileName As String, format As ChartImageFormat)
