@@ -54,7 +54,7 @@ Public Class TorroTecExportsTests
     <Fact>
     Public Sub IsolateListingWritesOneEventLinePerExportedFieldAndTheMetadata()
         Using connection = Database("Isolates", "ROW_IDX INTEGER, COUNTRY_A TEXT, LABORATORY TEXT, SPEC_DATE DATE, ORGANISM TEXT, NOTE TEXT",
-                                    "(1, 'usa', 'lab1', '2020-03-01', 'eco', 'a'), (2, 'USA', 'LAB1', '2020-03-02', 'sau', 'b'), (3, 'USA', 'LAB2', NULL, 'kpn', 'c')")
+                                    "(1, 'usa', 'lab1', '2020-03-01', 'eco', 'a'), (2, 'USA', 'LAB1 ', '2020-03-02', 'sau', 'b'), (3, 'USA', 'LAB2', NULL, 'kpn', 'c')")
             Library.IsolateListingExport(connection, "Isolates", Options(), {New DataField, New DataField With {.dbName = "SPEC_DATE", .dbType = FieldTypes.Date_, .Description = "Specimen_date"},
                                                                              New DataField With {.dbName = "ORGANISM", .dbType = FieldTypes.Text, .Description = "Organism"}})
         End Using
@@ -80,6 +80,19 @@ Public Class TorroTecExportsTests
         Assert.All(values, Sub(v) Assert.Equal(Library.GenerateUIDFromCode("USA - LAB1", Library.CodeTypes.CountryLab), v(2)))
         Assert.Equal(3, Metadata("/metadata/categoryOptionCombos/categoryOptionCombo").Count)
         Assert.Equal({"Monthly"}, Metadata("/metadata/dataSets/dataSet/periodType"))
+    End Sub
+
+    <Fact>
+    Public Sub PercentSummaryWithOnlyADateRowGivesOneDataSetOnARerunAndTrimsTheOrganism()
+        Using connection = Database("Summary", "ORGANISM TEXT, DESCRIPT1 TEXT, SAMP_ND10 REAL, NAMP_ND10 INTEGER", "('eco ', '03/2020', 2, 5)")
+            For run = 1 To 2
+                Library.PercentSusceptibilitySummaryExport(connection, "Summary", Options(), Organisms, {New Specimen}, "usa", "lab1", SusceptibilitySummaryTypes.Resistant,
+                                                           {New Drug, New Drug With {.DrugCodeComplete = "AMP_ND10"}}, CommonFields.Specimen.SpecimenDate, "m", "", "")
+            Next
+        End Using
+        Assert.Equal({"% Resistant Summary - ORGANISM"}, Metadata("/metadata/dataSets/dataSet/@name"))
+        Dim values = File.ReadAllLines(Folder & "data.csv").Skip(1).Select(Function(l) l.Split(","c)).ToList
+        Assert.Equal({"XrYslQyNJfE 202003 5", "KjuOen94FRx 202003 2"}, values.Select(Function(v) $"{v(0)} {v(1)} {v(5)}"))
     End Sub
 
     <Fact>
@@ -128,6 +141,40 @@ Public Class TorroTecExportsTests
         Assert.Equal(1, New ProfileExporter(groups, Folder).SaveChangesToConfigFiles())
         Assert.Equal({"[Antibiotic Profiles]", "Gram negative = AMP_ND10,CRO_ND30,CIP_ND5", "Other = KEEP", "Gram negative urine = AMP_ND10,CRO_ND30,CIP_ND5", ""},
                      File.ReadAllLines(Folder & "LABABC.ABC").Take(5))
+    End Sub
+
+    <Fact>
+    Public Sub RunningProfilesTakeASavedSelectionSkippingCodesTheLabDoesNotHave()
+        Dim groups As New DataTable
+        groups.Columns.AddRange({New DataColumn(ProfileExporter.GroupSchema.Lab), New DataColumn(ProfileExporter.GroupSchema.Profile),
+                                 New DataColumn(ProfileExporter.GroupSchema.SelectedAbx), New DataColumn(ProfileExporter.GroupSchema.Included, GetType(Boolean))})
+        groups.Rows.Add("ABC", "Gram negative", "AMP_ND10,XXX", True)
+        groups.Rows.Add("ABC", "Other", "", True) ' ticked by "Check all" with no drugs
+        Dim slots(2, 2) As Integer, primary(2), total(2) As Integer
+        slots(1, 2) = 9
+        ProfileExporter.UpdateCurrentInstance(groups, {"", "Gram negative", "Other"}, 2, {New Drug, New Drug With {.DrugCodeComplete = "AMP_ND10"}, New Drug With {.DrugCodeComplete = "CIP_ND5"}},
+                                              slots, primary, total)
+        Assert.Equal({1, 0, 0, 0}, {slots(1, 1), slots(1, 2), slots(2, 1), slots(2, 2)})
+        Assert.Equal({1, 0}, {total(1), total(2)})
+    End Sub
+
+    <Fact>
+    Public Sub SpecialExclusionRulesApplyToTranslatedOrganismNames()
+        For Each table In {"DataFields", "Countries", "ExpertRules", "Antibiotics", "CodeLists"}
+            File.WriteAllText(Folder & table & ".txt", "English	French")
+        Next
+        File.WriteAllLines(Folder & "Organisms.txt", {"English	French", "Staphylococcus aureus ss. aureus	Staphylocoque doré"})
+        DynamicTranslator.LoadAllDynamicTranslations(Folder)
+        DynamicTranslator.SetOrganismsLanguage("fr")
+        Try
+            Database("ABC - %RIS", "CODE1 TEXT, ORGANISMS TEXT, DRUG_CODE TEXT, DRUG_CODE1 TEXT, NUM_TESTED INTEGER, PERC_RES REAL, PERC_INT REAL",
+                     "('ABC','Staphylocoque doré','OXA_ND1','OXA',100,50,0), ('ABC','Staphylocoque doré','ERY_ND15','ERY',50,5,0)").Dispose()
+            Dim profiles = New ProfileGenerator(Folder & "iso.sqlite", Folder, 50, 10, 10, 50, True, True, False).GenerateProfileDataTable()
+            ' OXA counts neither in the number tested nor in the profile.
+            Assert.Equal({"Staphylococcus sp.:ERY_ND15:100"}, profiles.Select().Select(Function(r) $"{r(ProfileGenerator.ProfileSchema.Profile)}:{r(ProfileGenerator.ProfileSchema.DrugCode)}:{r(ProfileGenerator.ProfileSchema.PercentTested)}"))
+        Finally
+            DynamicTranslator.SetOrganismsLanguage("en")
+        End Try
     End Sub
 
     <Fact>

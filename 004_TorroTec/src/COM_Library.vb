@@ -5,7 +5,8 @@ Imports System.Runtime.InteropServices 'Needed for marshalling
 
 Public Module COM_Library
     ''' <summary>
-    ''' Releases repeatedly until the reference count reaches 0. Nothing is ignored.
+    ''' Releases a COM object repeatedly until its reference count reaches 0. Nothing, and an
+    ''' object that is not a COM object (such as a class found by ProgId here), is ignored.
     ''' </summary>
     Public Sub ReleaseComObject(obj As Object)
         Dim ref_count As Integer

@@ -8,7 +8,7 @@ Public Class ExcelLibrary
     Private Shared privateExcelInstance As Application
     Public Shared ReadOnly Property CompatibleExcelAvailable() As Boolean
         Get
-            ' Only checks COM registration; Excel is not started here.
+            ' Only looks for a class with Excel's ProgId (COM_Library); Excel is not started here.
             Dim objType As Type = COM_Library.GetTypeFromProgID("Excel.Application")
             Return objType IsNot Nothing
         End Get
@@ -30,7 +30,7 @@ Public Class ExcelLibrary
                 End If
             End If
 
-            ' Returns Nothing when Excel is not registered.
+            ' Returns Nothing when no class of the program carries Excel's ProgId.
             Return privateExcelInstance
         End Get
     End Property

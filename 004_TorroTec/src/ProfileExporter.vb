@@ -222,6 +222,7 @@ Public Class ProfileExporter
             For index = 1 To labDrugs.Length - 1
                 If index <= newDrugList.Count AndAlso countTop + countBottom < newDrugList.Count Then
                     Dim foundDrug As Boolean = False
+                    profileDrugs(profileIndex, index) = 0
                     Do
                         For drugIndex = 1 To labDrugs.Length - 1
                             ' Codes not found in labDrugs are skipped and do not take a slot.
@@ -237,7 +238,7 @@ Public Class ProfileExporter
                         If Not foundDrug Then
                             countBottom += 1
                         End If
-                    Loop While Not foundDrug
+                    Loop While Not foundDrug AndAlso countTop + countBottom < newDrugList.Count
                 Else
                     profileDrugs(profileIndex, index) = 0
                 End If

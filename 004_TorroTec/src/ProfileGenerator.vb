@@ -217,8 +217,8 @@ Public Class ProfileGenerator
                     ' All UNION parts share one command. Parameters are bound only when some
                     ' fragment references them.
                     If IgnoreMaxResistanceFor_sau_OXA_FOX OrElse UseSpecialExclusionRules Then
-                        .AddWithValue("@staphAur", "Staphylococcus aureus ss. aureus")
-                        .AddWithValue("@entFaecalis", "Enterococcus faecalis")
+                        .AddWithValue("@staphAur", DynamicTranslator.Organism("Staphylococcus aureus ss. aureus"))
+                        .AddWithValue("@entFaecalis", DynamicTranslator.Organism("Enterococcus faecalis"))
                     End If
                     .AddWithValue("@emptyString", String.Empty)
                     .AddWithValue("@minimumTestedPercentage", MinimumTestedPercentage)

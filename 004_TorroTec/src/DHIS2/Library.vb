@@ -389,6 +389,7 @@ Namespace DHIS2
         Public Sub AppendDataSets(dataSetName As String, dataSetShortName As String, organisationUnits As Dictionary(Of String, String), columnVariableTimeInterval As String, categoryComboUid As String, dataElementUids As List(Of String), ByRef metadata As Xml.Linq.XElement)
             Dim dataSets = FindOrCreateNode("dataSets", metadata)
             Dim uid As String = GenerateUIDFromCode(dataSetShortName, CodeTypes.DataSet)
+            If ElementExists(uid, dataSets) Then Return
             Dim countriesAndLabs As New Xml.Linq.XElement("organisationUnits")
             For Each v In organisationUnits.Values
                 countriesAndLabs.Add(New Xml.Linq.XElement("organisationUnit",
@@ -720,7 +721,7 @@ Namespace DHIS2
                         Do While dr.Read
                             'needs a dhis2 uid
                             Dim eventUid As String = GenerateRandomUID()
-                            Dim countryLabKey = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)), NullSafeString(dr(CommonFields.Hidden.Laboratory)))
+                            Dim countryLabKey = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)).Trim, NullSafeString(dr(CommonFields.Hidden.Laboratory)).Trim)
                             Dim specimenDate As Date = NullSafeDate(dr(CommonFields.Specimen.SpecimenDate))
                             ' Rows whose specimen date is the default Date value produce no lines
                             ' at all.
@@ -1166,7 +1167,7 @@ Namespace DHIS2
                 ' specimen date, rowVariable2 is ignored.
                 If rowVariable1 <> CommonFields.Specimen.SpecimenDate Then
                     rowVariables.Add(New Tuple(Of String, String)("CODE1", rowVariable1))
-                ElseIf rowVariable2 <> CommonFields.Specimen.SpecimenDate Then
+                ElseIf rowVariable2 <> CommonFields.Specimen.SpecimenDate AndAlso Not String.IsNullOrWhiteSpace(rowVariable2) Then
                     rowVariables.Add(New Tuple(Of String, String)("CODE2", rowVariable2))
                 End If
             End If
@@ -1500,7 +1501,7 @@ Namespace DHIS2
 
                             ' I have to find my own orgunit based on the country Laboratory,used the dr to get the value and lookup dictonary to get the UID
                             If countryLabIsRowVariable Then
-                                orgUnitCode = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)), NullSafeString(dr(countryLabVariable.Item1)))
+                                orgUnitCode = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)), NullSafeString(dr(countryLabVariable.Item1)).Trim)
                                 orgUnit = countryLabUIDs(orgUnitCode)
                             End If
 
@@ -1520,7 +1521,7 @@ Namespace DHIS2
                                     ' Row variables are read by column (Item1) but keyed by name
                                     ' (Item2), matching how the combinations were keyed.
                                     For Each rowVariable In programStageRowVariables
-                                        Dim val = NullSafeString(dr(rowVariable.Item1))
+                                        Dim val = NullSafeString(dr(rowVariable.Item1)).Trim
                                         values.Add(rowVariable.Item2, New Tuple(Of String, String)(val, String.Empty))
                                     Next
 
@@ -1602,7 +1603,7 @@ Namespace DHIS2
                         Do While dr.Read
                             'needs a dhis2 uid
                             Dim eventUid As String = GenerateRandomUID()
-                            Dim countryLabKey = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)), NullSafeString(dr(CommonFields.Hidden.Laboratory)))
+                            Dim countryLabKey = FormatCountryLabCode(NullSafeString(dr(CommonFields.Hidden.Country_A)).Trim, NullSafeString(dr(CommonFields.Hidden.Laboratory)).Trim)
                             Dim specimenDate As Date = NullSafeDate(dr(CommonFields.Specimen.SpecimenDate))
                             If specimenDate = Nothing Then Continue Do
                             Dim currentTime = Date.Now.ToString(LongDateString)
