@@ -213,7 +213,7 @@ Partial Class BacLinkDefineAntibiotic
         'OkButton
         '
         Me.OkButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OkButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.OkButton.DialogResult = System.Windows.Forms.DialogResult.None
         Me.OkButton.Location = New System.Drawing.Point(425, 443)
         Me.OkButton.Name = "OkButton"
         Me.OkButton.Size = New System.Drawing.Size(113, 23)

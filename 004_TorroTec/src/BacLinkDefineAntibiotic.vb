@@ -144,8 +144,7 @@ Public Class BacLinkDefineAntibiotic
             End If
          End With
 
-         ' The designer gives OkButton a Cancel result, so OK is set here only after validation
-         ' passes.
+         ' OkButton has no result of its own, so OK is set here only after validation passes.
          Me.DialogResult = System.Windows.Forms.DialogResult.OK
          Me.Close()
       End If
@@ -268,6 +267,7 @@ Public Class BacLinkDefineAntibiotic
       Dim searchTerms = searchTextBox.Text.Split({" "c}).Where(Function(str) Not String.IsNullOrWhiteSpace(str)).Distinct().ToList()
 
       Dim visibleRowCount = 0
+      Dim firstVisibleIndex = -1
 
       SyncLock SyncObject
          BlockRowUpdates = True
@@ -276,21 +276,22 @@ Public Class BacLinkDefineAntibiotic
          AntibioticsDataGrid.ClearSelection()
          AntibioticsDataGrid.CurrentCell = Nothing
 
-         Dim firstVisibleIndex = -1
-
          For Each dataRow As DataGridViewRow In AntibioticsDataGrid.Rows
             Dim rowComponents = String.Join(" ", {DatabaseHelper.NullSafeString(dataRow.Cells(ColumnNames.AbxCodeColumnHeader).Value), DatabaseHelper.NullSafeString(dataRow.Cells(ColumnNames.AbxNameColumnHeader).Value)}).Split({" "c}).Distinct().ToList()
 
             ' A row stays visible only if every term is a case- and accent-insensitive prefix of
             ' some word in its code or name. For example, "amp" matches the word "Ampicillin" but
             ' not "Piperacillin". An empty search shows every row.
-            AntibioticsDataGrid.SetRowVisible(dataRow, (searchTerms.Count = 0) OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, CompareOptions.IgnoreCase Or CompareOptions.IgnoreNonSpace) = 0)))
+            Dim matches As Boolean = (searchTerms.Count = 0) OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, CompareOptions.IgnoreCase Or CompareOptions.IgnoreNonSpace) = 0))
+            AntibioticsDataGrid.SetRowVisible(dataRow, matches)
 
-            If firstVisibleIndex = -1 AndAlso dataRow.Visible Then
+            ' The matches are counted from the search itself: Mono cannot hide the current row
+            ' when it is the last one (SetRowVisible).
+            If firstVisibleIndex = -1 AndAlso matches Then
                firstVisibleIndex = dataRow.Index
             End If
 
-            If dataRow.Visible Then
+            If matches Then
                visibleRowCount += 1
             End If
          Next
@@ -305,8 +306,8 @@ Public Class BacLinkDefineAntibiotic
       End SyncLock
 
       If visibleRowCount = 1 Then
-         ' The first visible row is the single match (no row is displayed before the grid is shown).
-         AntibioticsDataGrid.Rows(AntibioticsDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Selected = True
+         ' The first matching row is the single match.
+         AntibioticsDataGrid.Rows(firstVisibleIndex).Selected = True
       End If
 
       ' Filtering changes the set of shown rows, so the column widths are fitted again.

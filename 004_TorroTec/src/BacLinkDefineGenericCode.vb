@@ -204,16 +204,19 @@ Public Class BacLinkDefineGenericCode
                                                                    Distinct().ToList()
 
                 ' Hide all rows that don't contain every search term
-                AvailableCodesDataGrid.SetRowVisible(availableCodesRow, searchTerms.Count = 0 OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) (searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, System.Globalization.CompareOptions.IgnoreNonSpace Or CompareOptions.IgnoreCase) = 0))))
+                Dim matches As Boolean = searchTerms.Count = 0 OrElse searchTerms.All(Function(searchTerm) rowComponents.Any(Function(rowComponent) (searchTerm.Length <= rowComponent.Length AndAlso String.Compare(rowComponent.Substring(0, searchTerm.Length), searchTerm, CultureInfo.CurrentCulture, System.Globalization.CompareOptions.IgnoreNonSpace Or CompareOptions.IgnoreCase) = 0)))
+                AvailableCodesDataGrid.SetRowVisible(availableCodesRow, matches)
 
                 ' A row stays visible only when every search term is a case- and
                 ' accent-insensitive prefix of some word in its code or description. For example,
                 ' "gluc ser" matches "Glucose (serum)" because the parentheses are removed first.
-                If firstRelevantRowIndex = -1 AndAlso availableCodesRow.Visible Then
+                ' The matches are counted from the search itself: Mono cannot hide the current
+                ' row when it is the last one (SetRowVisible).
+                If firstRelevantRowIndex = -1 AndAlso matches Then
                     firstRelevantRowIndex = availableCodesRow.Index
                 End If
 
-                If availableCodesRow.Visible Then
+                If matches Then
                     resultCount += 1
                 End If
             Next
@@ -227,9 +230,9 @@ Public Class BacLinkDefineGenericCode
 
         ' Select valid row
         If resultCount = 1 Then
-            ' Only one row is visible, so the first visible row is the match (the first displayed
-            ' row is -1 before the grid is shown). Selecting it applies its code to every local code.
-            AvailableCodesDataGrid.Rows(AvailableCodesDataGrid.Rows.GetFirstRow(DataGridViewElementStates.Visible)).Selected = True
+            ' The first relevant row is the one match. Selecting it applies its code to every
+            ' local code.
+            AvailableCodesDataGrid.Rows(firstRelevantRowIndex).Selected = True
         End If
 
         ' Resizing columns

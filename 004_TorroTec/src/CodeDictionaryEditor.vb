@@ -628,6 +628,11 @@ Public Class CodeDictionaryEditor
     End Function
 
     Private Sub SaveFileFromGrid()
+        ' Mono commits the grid's new row once the current cell leaves it, even with nothing typed
+        ' in it, so such a blank added row is dropped here.
+        For Each blankRow In CodeDataTable.Select().Where(Function(r) r.RowState = DataRowState.Added AndAlso r.ItemArray.All(Function(v) Convert.ToString(v) = String.Empty)).ToList()
+            CodeDataTable.Rows.Remove(blankRow)
+        Next
         ' This commits the grid edits: rows removed in the grid are dropped for good and every row
         ' becomes Unchanged. The writers below then see only the current rows, GetChanges returns
         ' Nothing, and closing after a save does not prompt again.

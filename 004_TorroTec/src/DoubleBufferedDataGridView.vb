@@ -13,6 +13,22 @@ Public Class DoubleBufferedDataGridView
     End Sub
 
     ''' <summary>
+    ''' Mono's grid binds anew, with new columns, when its handle is created: the settings made on
+    ''' the columns of a grid bound before it had a handle are lost, and the cell being edited is
+    ''' committed again, which raises CellValueChanged for a value that did not change. So the
+    ''' handle is made before a data source is bound.
+    ''' </summary>
+    Public Shadows Property DataSource As Object
+        Get
+            Return MyBase.DataSource
+        End Get
+        Set(value As Object)
+            If Not IsHandleCreated Then CreateHandle()
+            MyBase.DataSource = value
+        End Set
+    End Property
+
+    ''' <summary>
     ''' Enter moves to the next cell rather than the next row. Other modifiers, such as Ctrl+Enter,
     ''' pass through unchanged.
     ''' </summary>

@@ -39,7 +39,7 @@ Partial Class EditIndividualProfile
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ProfileDataGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.ProfileDataGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.ProfileDataGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
+        Me.ProfileDataGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnKeystrokeOrF2
         Me.ProfileDataGrid.Location = New System.Drawing.Point(12, 12)
         Me.ProfileDataGrid.Name = "ProfileDataGrid"
         Me.ProfileDataGrid.Size = New System.Drawing.Size(947, 510)

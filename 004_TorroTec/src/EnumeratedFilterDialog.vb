@@ -1,6 +1,11 @@
 Public Class EnumeratedFilterDialog
 
     Private FilteringTable As DataTable
+    ''' <summary>
+    ''' The select-all value last copied to the rows. Mono raises CellValueChanged whenever it
+    ''' commits the cell being edited, also for a value that did not change.
+    ''' </summary>
+    Private SelectAllValue As Boolean
     Private ReadOnly Property SelectAll As String = String.Format("({0})", TorroTec_Resources.Resources.SelectAll)
 
     Public Sub New(columnName As String,
@@ -83,6 +88,8 @@ Public Class EnumeratedFilterDialog
         If e.RowIndex = 0 AndAlso e.ColumnIndex = 0 Then
 
             Dim targetValue As Boolean = DatabaseHelper.NullSafeBool(Me.FilteringTable.Rows(0)(0))
+            If targetValue = SelectAllValue Then Return
+            SelectAllValue = targetValue
 
             ' Starting at 1 skips the select-all row. Only rows visible under the current search
             ' are changed.
@@ -139,6 +146,7 @@ Public Class EnumeratedFilterDialog
         ' Row 0 is always the select-all row. Freezing, toggling and the Rows.Count - 1 check all
         ' rely on this. It starts ticked only when the caller passed Nothing, meaning no filter.
         Me.FilteringTable.Rows.Add(initiallySelectedFilterValues Is Nothing, SelectAll)
+        SelectAllValue = initiallySelectedFilterValues Is Nothing
 
         For Each filterValue In availableFilterValues.OrderBy(Function(v) v)
 

@@ -337,13 +337,14 @@ Public Class FileSelection
             'File not found. We'll check for a path like C:\Drawings\Pic
             'so we can compare the start of the filenames against Pic.
             Dim searchString As String = userSearchString
-            ' The text after the last backslash becomes the GetFiles pattern in the folder before
-            ' it; for example, C:\Data\*.csv lists the .csv files in C:\Data\. This branch returns
-            ' False even when the folder is shown, so the typed text stays in the box.
-            If searchString.Contains("\") Then
+            ' The text after the last backslash or slash becomes the GetFiles pattern in the folder
+            ' before it; for example, C:\Data\*.csv lists the .csv files in C:\Data\. This branch
+            ' returns False even when the folder is shown, so the typed text stays in the box.
+            Dim lastSeparator As Integer = searchString.LastIndexOfAny({"\"c, "/"c})
+            If lastSeparator >= 0 Then
                 'extract the directory and only apply the filter to the search within that directory
-                Dim subPath As String = searchString.Substring(0, searchString.LastIndexOf("\") + 1)
-                searchString = searchString.Substring(searchString.LastIndexOf("\") + 1)
+                Dim subPath As String = searchString.Substring(0, lastSeparator + 1)
+                searchString = searchString.Substring(lastSeparator + 1)
                 If Directory.Exists(subPath) Then
                     Dim continueSearchDir As New DirectoryInfo(subPath)
 
@@ -354,7 +355,7 @@ Public Class FileSelection
                     MessageBox.Show(Resources.TheFolderWasNotFound)
                 End If
             Else
-                ' With no backslash, the text is a pattern in the current folder. The list is
+                ' With no separator, the text is a pattern in the current folder. The list is
                 ' replaced even when nothing matches, and True, which clears the box, is returned
                 ' only when something matched.
                 Dim CurrentDirectoryFiles() As FileInfo

@@ -15,6 +15,14 @@ Public Class FormHelper
             child.ShowInTaskbar = showInTaskBar
         End If
 
+        ' Mono centres the child without keeping it on the screen, so once shown it is moved
+        ' within the screen's working area, as Windows places it.
+        AddHandler child.Shown, Sub()
+                                    Dim area As Rectangle = Screen.FromControl(child).WorkingArea
+                                    child.Location = New Point(Math.Max(area.Left, Math.Min(child.Left, area.Right - child.Width)),
+                                                               Math.Max(area.Top, Math.Min(child.Top, area.Bottom - child.Height)))
+                                End Sub
+
         ' Display the child form
         Dim result As DialogResult = child.ShowDialog()
 

@@ -51,6 +51,14 @@ Public Class FormTemplate
     Private Sub ApplyFontChangesToControls(controlList As System.Windows.Forms.Control.ControlCollection)
         For Each c As Control In controlList
             c.Font = ScreenFont
+            ' Mono draws no text in a label lower than a line of its font, nor in a link label
+            ' aligned to the right: that one takes the width of its text, at the same right edge.
+            If TypeOf c Is Label Then c.Height = Math.Max(c.Height, TextRenderer.MeasureText(" ", c.Font).Height)
+            Dim link = TryCast(c, LinkLabel)
+            If link IsNot Nothing AndAlso link.TextAlign = ContentAlignment.TopRight Then
+                link.TextAlign = ContentAlignment.TopLeft
+                link.SetBounds(link.Right - link.PreferredWidth, link.Top, link.PreferredWidth, link.Height)
+            End If
 
             If c.HasChildren Then
                 Me.ApplyFontChangesToControls(c.Controls)

@@ -65,7 +65,7 @@ Partial Class ManualSearchDialog
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
     Me.ManualEntriesDataGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
     Me.ManualEntriesDataGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-    Me.ManualEntriesDataGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
+    Me.ManualEntriesDataGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnKeystrokeOrF2
     Me.ManualEntriesDataGrid.Location = New System.Drawing.Point(12, 107)
     Me.ManualEntriesDataGrid.Name = "ManualEntriesDataGrid"
     Me.ManualEntriesDataGrid.RowHeadersVisible = False

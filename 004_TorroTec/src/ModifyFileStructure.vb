@@ -210,7 +210,8 @@ Public Class ModifyFileStructure : Inherits FormTemplate
             ' same column order.
             If FieldDataTable.Columns(e.ColumnIndex).ColumnName = ColumnNames.FieldLength Then
 
-                Dim newLength As String = NullSafeString(e.FormattedValue).Trim
+                ' Mono hands the number itself, not its text, as the formatted value.
+                Dim newLength As String = Convert.ToString(e.FormattedValue).Trim
                 Dim dataType As String = NullSafeString(FieldDataTable.Rows(e.RowIndex)(ColumnNames.DataType))
 
                 If dataType = TorroTec_Resources.Resources.Text Then ' ---Text field

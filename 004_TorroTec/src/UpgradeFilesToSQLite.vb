@@ -171,9 +171,9 @@ Public Class UpgradeFilesToSQLite
             Exit Sub
         End If
 
-        ' A Count of 1 means only the leading entry is present and no data files are chosen. The
-        ' overwrite prompt above has already run by this point.
-        If FileSelections.Count = 1 Then
+        ' No data file is chosen when FileSelections is still empty, or holds only the leading
+        ' entry. The overwrite prompt above has already run by this point.
+        If FileSelections.Count <= 1 Then
             MessageBox.Show(TorroTec_Resources.Resources.SelectDataFiles)
         Else
             ToggleInterface(False)

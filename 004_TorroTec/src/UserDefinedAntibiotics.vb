@@ -98,11 +98,12 @@ Friend Class UserDefinedAntibiotics
 			CodeIsOK = True
 		End If
 		
-		' This runs after the form has closed, so a bad code cannot keep it open, and the stored
-		' values are left unchanged.
+		' This runs after the form has closed, so a bad code cannot keep it open: the stored
+		' values are left unchanged and the entry counts as cancelled.
 		If CodeIsOK = False Then
 			MsgBox(Global.TorroTec.TorroTec_Resources.Resources.YouMustEnterACodeBetweenX_1AndX99)
 			txtAntibioticCode.Focus()
+			CancelAbx = True
 		Else
 			m_AntibioticCode = MyCode
 			' Underscores become spaces, so code "X_5" gives the name "X 5".
