@@ -141,7 +141,7 @@ Public Class ParserLibraryJobsTests
                     Click(window, "BeginParsingButton")
                     Assert.False(Find(window, "InputBrowseButton").Enabled)
                     DialogAnswers.WaitFor(Function() answers.Messages.Count = 1)
-                    Assert.Equal("Parsing error", answers.Messages(0))
+                    Assert.StartsWith("Error: OleDb is not implemented.", answers.Messages(0))
                 End Using
                 Assert.True(Find(window, "BeginParsingButton").Enabled)
                 Click(window, "ExitButton")
@@ -162,7 +162,7 @@ Public Class ParserLibraryJobsTests
 
                     Click(window, "ParsingCancelButton")
                     DialogAnswers.WaitFor(Function() answers.Messages.Count = 1)
-                    Assert.Equal("Cancelled", answers.Messages(0))
+                    Assert.Equal("Operation cancelled.", answers.Messages(0))
                 End Using
                 Assert.True(Find(window, "BrowseADTFile").Enabled)
             End Using

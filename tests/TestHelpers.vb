@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Answers the windows that a test's action opens, from a timer. Each step runs on the next new
-''' window that opens over the others; a message box is answered Yes and its caption kept. A step
+''' window that opens over the others; a message box is answered Yes and its text kept. A step
 ''' is posted with BeginInvoke on its window's own thread, so the timer's Tick handler has returned
 ''' before it runs: Mono ticks no timer again while a Tick handler runs, and a step may open a
 ''' modal window of its own. A step that throws closes its window; a window still open a minute
@@ -38,7 +38,7 @@ Public Class DialogAnswers
         Dim top = opened.LastOrDefault(Function(f) Not Seen.Contains(f))
         If top Is Nothing Then Return
         If top.GetType().Name = "MessageBoxForm" Then
-            Messages.Add(top.Text)
+            Messages.Add(CStr(top.GetType().GetProperty("UIAMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(top)))
             top.BeginInvoke(Sub() top.DialogResult = DialogResult.Yes)
         ElseIf Steps.Count > 0 Then
             Dim [step] = Steps.Dequeue()

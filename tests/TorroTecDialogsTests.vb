@@ -26,8 +26,15 @@ Public Class TorroTecDialogsTests
     Public Sub CodePickersReturnTheCodeChosen()
         Using generic As New BacLinkDefineGenericCode(New List(Of String) From {"BLOOD"}, {Tuple.Create("bl", "Blood"), Tuple.Create("ur", "Urine")}.ToList(), "Specimen")
             ' The search made from the local code shows Blood; a new search hides it and picks the one match.
+            ' A search that matches nothing maps no code (Mono keeps the current last row shown), and OK
+            ' refuses that and keeps the picker open.
             Show(generic,
                 Sub(d)
+                    Assert.True(Ctl(Of Label)(d, "SearchLabel").Height >= TextRenderer.MeasureText("Search", d.Font).Height)
+                    Fill(d, "SearchTextBox", "uri")
+                    Fill(d, "SearchTextBox", "zzz")
+                    Click(d, "OkButton")
+                    Assert.True(d.Visible)
                     Fill(d, "SearchTextBox", "uri")
                     Click(d, "OkButton")
                 End Sub)
@@ -38,13 +45,19 @@ Public Class TorroTecDialogsTests
         drugs.Rows.Add("AMP", "Ampicillin", "CLSI", "10")
         Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "X_2"}}}
         Using antibiotic As New BacLinkDefineAntibiotic(Configuration(), fields, drugs, New List(Of String) From {"LOCAL"})
-            ' X_2 is taken, so UserDefinedAntibiotics offers X_3.
+            ' X_2 is taken, so UserDefinedAntibiotics offers X_3; X_0 is refused and counts as cancelled.
             Assert.Equal(DialogResult.OK, Show(antibiotic,
                 Sub(d)
                     Click(d, "UserDefinedAntibioticButton")
+                    Click(d, "UserDefinedAntibioticButton")
                     Click(d, "OkButton")
                 End Sub,
+                Sub(u)
+                    Fill(u, "txtAntibioticCode", "X_0")
+                    Click(u, "cmdOK")
+                End Sub,
                 Sub(u) Click(u, "cmdOK")))
+            Assert.Equal({TorroTec_Resources.Resources.YouMustEnterACodeBetweenX_1AndX99}, Messages)
             Assert.Equal("X_3", antibiotic.RetrieveResults(0).Rows(0)("AbxCode"))
         End Using
         Using location As New BacLinkDefineLocationCode(Configuration(), New List(Of String) From {"W1"})
@@ -81,7 +94,16 @@ Public Class TorroTecDialogsTests
     <Fact>
     Public Sub CodeDictionaryEditorSavesTextSQLiteAndDBaseDictionaries()
         File.WriteAllText(Folder & "codes.txt", "LOCAL,DESCRIPTION" & vbCrLf & "a,Alpha" & vbCrLf & "b,Beta" & vbCrLf)
-        EditDictionary("TEXT-COMMA", "codes.txt", "CODES", Sub(d) Ctl(Of DataGridView)(d, "TableDisplayGrid").Rows(1).Cells(1).Value = "Bravo")
+        EditDictionary("TEXT-COMMA", "codes.txt", "CODES",
+            Sub(d)
+                Dim grid = Ctl(Of DataGridView)(d, "TableDisplayGrid")
+                grid.Rows(1).Cells(1).Value = "Bravo"
+                ' Enter twice out of the last row, into the new row, with nothing typed there.
+                grid.CurrentCell = grid.Rows(1).Cells(1)
+                For Each press In {1, 2}
+                    GetType(DoubleBufferedDataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {Keys.Enter})
+                Next
+            End Sub)
         Assert.Equal({"LOCAL,DESCRIPTION", "a,Alpha", "b,Bravo"}, File.ReadAllLines(Folder & "codes.txt"))
 
         ' The specimen dictionary is special: its row is mapped through the code picker.
@@ -112,6 +134,7 @@ Public Class TorroTecDialogsTests
                            End Function
             Assert.Equal("4", rowCount())
             Dim grid = Ctl(Of DataGridView)(viewer, "VisualizerDataGrid")
+            Assert.Equal({"Row number", "LABORATORY", "PATIENT_ID", "ORGANISM", "SPEC_DATE"}, grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText))
             Dim filter = Sub(column As String, [step] As Action(Of Form))
                              Using New DialogAnswers([step])
                                  CallHandler(viewer, "ColumnClick", grid, New DataGridViewCellMouseEventArgs(grid.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
@@ -120,6 +143,13 @@ Public Class TorroTecDialogsTests
             filter("LABORATORY",
                 Sub(d)
                     CType(Ctl(Of DataGridView)(d, "FilterOptionsDataGrid").DataSource, DataTable).Rows(2)(0) = False ' L2
+                    Click(d, "OkButton")
+                End Sub)
+            Assert.Equal("3", rowCount())
+            ' Reopened, the filter shows the values it keeps.
+            filter("LABORATORY",
+                Sub(d)
+                    Assert.Equal({False, True, False}, CType(Ctl(Of DataGridView)(d, "FilterOptionsDataGrid").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CBool(r(0))))
                     Click(d, "OkButton")
                 End Sub)
             Assert.Equal("3", rowCount())
@@ -132,7 +162,9 @@ Public Class TorroTecDialogsTests
             Assert.Equal("2", rowCount())
             filter("PATIENT_ID",
                 Sub(d)
-                    Ctl(Of DataGridView)(d, "ManualEntriesDataGrid").Rows.Add("3")
+                    Fill(d, "ManualSearchTextBox", "3")
+                    CallHandler(d, "SearchTermAdded", Ctl(Of TextBox)(d, "ManualSearchTextBox"), New KeyEventArgs(Keys.Enter))
+                    Assert.False(Ctl(Of DataGridView)(d, "ManualEntriesDataGrid").IsCurrentCellInEditMode) ' the next key goes to the search box
                     Click(d, "OkButton")
                 End Sub)
             Assert.Equal("1", rowCount())
@@ -154,6 +186,22 @@ Public Class TorroTecDialogsTests
             Assert.Equal("4", rowCount())
         End Using
         Assert.Equal({"eco", "sau", "esc", "eco"}, Query("LAB.sqlite", "SELECT ORGANISM FROM Isolates ORDER BY ROW_IDX"))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseVisualizerTurnsThePageWhereItsLinkIsDrawn()
+        Dbf("LAB.dbf", "PATIENT_ID:10", Enumerable.Range(1, 60).Select(Function(i) New Object() {"P" & i}).ToArray())
+        dBASE_Library.ConvertToSQLite(Folder & "LAB.dbf", Folder & "LAB.sqlite", False, Text.Encoding.UTF8)
+        Using viewer As New DatabaseVisualizer(Folder & "LAB.sqlite")
+            viewer.Show()
+            Dim page = Ctl(Of Label)(viewer, "PageNumberLabel"), link = Ctl(Of LinkLabel)(viewer, "NextPageLinkLabel")
+            DialogAnswers.WaitFor(Function() page.Text.EndsWith("1 / 2") AndAlso link.Enabled)
+            ' A click in the middle of the link, where its text is drawn.
+            For Each handler In {"OnMouseDown", "OnMouseUp"}
+                GetType(LinkLabel).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New MouseEventArgs(MouseButtons.Left, 1, link.Width \ 2, link.Height \ 2, 0)})
+            Next
+            DialogAnswers.WaitFor(Function() page.Text.EndsWith("2 / 2"))
+        End Using
     End Sub
 
     <Fact>
@@ -183,9 +231,11 @@ Public Class TorroTecDialogsTests
     <Fact>
     Public Sub UpgradeFilesToSQLiteConvertsTheFileChosenInFileSelectionAndBacksItUp()
         Isolates()
-        Using upgrade As New UpgradeFilesToSQLite(Folder, "Lab", "LAB", New Dictionary(Of String, Boolean), Folder, New List(Of Tuple(Of String, String)), Text.Encoding.UTF8)
+        Using upgrade As New UpgradeFilesToSQLite(Folder, "Lab", "LAB", New Dictionary(Of String, Boolean), Folder, New List(Of Tuple(Of String, String)), Text.Encoding.UTF8) With {.StartPosition = FormStartPosition.Manual, .Location = Drawing.Point.Empty}
             Show(upgrade,
                 Sub(d)
+                    Click(d, "BeginConversionButton") ' refused: no file chosen yet
+                    Assert.Equal({TorroTec_Resources.Resources.SelectDataFiles}, Messages)
                     Click(d, "DataFilesButton")
                     Ctl(Of RadioButton)(d, "MoveTheOriginalFilesToBackupFoldersRadioButton").Checked = True
                     Click(d, "BeginConversionButton")
@@ -193,6 +243,11 @@ Public Class TorroTecDialogsTests
                     Click(d, "Cancel_Button")
                 End Sub,
                 Sub(selection)
+                    Assert.True(selection.Left >= 0 AndAlso selection.Top >= 0) ' on the screen
+                    ' A typed path may use "/"; a folder that does not exist is refused.
+                    Fill(selection, "CurrentPathTextBox", Folder & "nothere/x*")
+                    CallHandler(selection, "SearchKeyPressed", Ctl(Of TextBox)(selection, "CurrentPathTextBox"), New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(TorroTec_Resources.Resources.TheFolderWasNotFound, Messages.Last())
                     ' The file list shows the start folder's files that match the lab's filter.
                     Ctl(Of ListView)(selection, "FileListView").Items(0).Selected = True
                     Click(selection, "AddSelectionButton")
@@ -215,8 +270,15 @@ Public Class TorroTecDialogsTests
                     Dim grid = Ctl(Of DataGridView)(d, "FieldDataGrid")
                     DialogAnswers.WaitFor(Function() grid.RowCount = 4)
                     Click(d, "EditTableButton")
-                    Dim fields = CType(grid.DataSource, DataTable)
-                    fields.Rows(0)("FieldLength") = 1
+                    Dim fields = CType(grid.DataSource, DataTable), length = grid.Columns("FieldLength").Index
+                    ' A length is typed into its cell: over 200 is refused and the cell is not left.
+                    For Each typed In {"300", "1"}
+                        grid.CurrentCell = grid.Rows(0).Cells(length)
+                        grid.BeginEdit(True)
+                        grid.EditingControl.Text = typed
+                        grid.CurrentCell = grid.Rows(1).Cells(length)
+                    Next
+                    Assert.Equal({TorroTec_Resources.Resources.TheMaximumLengthIs200Characters}, Messages)
                     fields.Rows(1)("DeleteField") = True
                     fields.Rows(2)("FieldName") = "ORG_CODE"
                     grid.CurrentCell = grid.Rows(3).Cells(1)
@@ -353,8 +415,12 @@ Public Class TorroTecDialogsTests
         End Using
     End Function
 
+    ' The texts of the message boxes answered while the last dialog shown was open.
+    Private Shared Messages As List(Of String)
+
     Private Shared Function Show(dialog As Form, ParamArray steps As Action(Of Form)()) As DialogResult
-        Using New DialogAnswers(steps)
+        Using answers As New DialogAnswers(steps)
+            Messages = answers.Messages
             Return dialog.ShowDialog()
         End Using
     End Function

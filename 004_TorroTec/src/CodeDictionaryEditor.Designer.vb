@@ -58,7 +58,7 @@ Partial Class CodeDictionaryEditor
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TableDisplayGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.TableDisplayGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
+        Me.TableDisplayGrid.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnKeystrokeOrF2
         Me.TableDisplayGrid.Location = New System.Drawing.Point(12, 39)
         Me.TableDisplayGrid.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.TableDisplayGrid.MultiSelect = False
