@@ -6,6 +6,7 @@ Imports Automation_Tool
 ''' </summary>
 <Collection("Automation_Tool settings")>
 Public Class AutomationToolStartTests
+    Inherits TempFolderTests
 
     Public Sub New()
         ' Each test starts from the default settings.
@@ -28,10 +29,11 @@ Public Class AutomationToolStartTests
             Assert.Equal("adt.txt", form.CopyADTInputTextBox.Text)
             Assert.True(form.NhsnReportingCheckbox.Checked)
             Assert.Equal("pw", form.EmailResults_Password2.Text)
-            ' The designer starts every checkbox checked; the stored False wins.
-            Assert.False(form.EnableCopyInput.Checked)
+            ' The designer starts every checkbox checked; the stored False wins, and governs its panel.
+            Assert.False(form.EnableCopyInput.Checked OrElse form.CopyInputPanel.Enabled)
 
             form.EnableCopyInput.Checked = True
+            Assert.True(form.CopyInputPanel.Enabled)
             form.RowCount_BacLinkOutputFileTextBox.Text = "baclink.dbf"
             form.SplitInputFileTextBox.Text = "split.dbf"
             form.NhsnReportingCheckbox.Checked = False
@@ -61,38 +63,22 @@ Public Class AutomationToolStartTests
     End Sub
 
     <Fact>
-    Public Sub AnEnableCheckboxGovernsItsPanel()
-        Using form As New MainForm
-            form.Show()
-            Assert.False(form.ParserPanel.Enabled)
-            form.EnableParser.Checked = True
-            Assert.True(form.ParserPanel.Enabled)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub ABatchRunWithNoStepEnabledExitsWithNoSystemsEnabledAndOpensNoWindow()
         ' A fresh settings folder for the child process, so it starts from the defaults and the
         ' user's own settings are untouched; without DISPLAY any window would fail.
-        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Try
-            Dim start As New ProcessStartInfo(GetType(MainForm).Assembly.Location, Parser_Library.Automation.BatchArgument) With {
-                .UseShellExecute = False, .RedirectStandardOutput = True}
-            start.EnvironmentVariables("XDG_DATA_HOME") = folder
-            start.EnvironmentVariables("XDG_CONFIG_HOME") = folder
-            start.EnvironmentVariables.Remove("DISPLAY")
-            Using child As Process = Process.Start(start)
-                Dim output As String = child.StandardOutput.ReadToEnd()
-                child.WaitForExit()
-                Assert.Equal(ExitCodes.NoSystemsEnabled, CType(child.ExitCode, ExitCodes))
-                Assert.Contains("At least one system must be enabled", output)
-            End Using
-            ' The start's settings upgrade saved the settings; their defaults survive the save.
-            Dim saved As String = File.ReadAllText(Directory.GetFiles(folder, "user.config", SearchOption.AllDirectories).Single())
-            Assert.Contains("<value>INSTITUT</value>", saved)
-        Finally
-            Directory.Delete(folder, True)
-        End Try
+        Dim start As New ProcessStartInfo(GetType(MainForm).Assembly.Location, Parser_Library.Automation.BatchArgument) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        start.EnvironmentVariables("XDG_DATA_HOME") = Folder
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Folder
+        start.EnvironmentVariables.Remove("DISPLAY")
+        Using child As Process = Process.Start(start)
+            Dim output = child.StandardOutput.ReadToEndAsync()
+            Assert.True(child.WaitForExit(60000))
+            Assert.Equal(ExitCodes.NoSystemsEnabled, CType(child.ExitCode, ExitCodes))
+            Assert.Contains("At least one system must be enabled", output.Result)
+        End Using
+        ' The start's settings upgrade saved the settings; their defaults survive the save.
+        Dim saved As String = File.ReadAllText(Directory.GetFiles(Folder, "user.config", SearchOption.AllDirectories).Single())
+        Assert.Contains("<value>INSTITUT</value>", saved)
     End Sub
 End Class

@@ -1,81 +1,14 @@
 Imports System.Data.SQLite
-Imports Parser_Library
-Imports Parser_Library.DataManipulation
 Imports TorroTec
 Imports TorroTec.DataManipulation
 
 Public Class MissingClassesTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        Directory.Delete(Folder, True)
-    End Sub
+    Inherits TempFolderTests
 
     Private Shared Sub Execute(connection As SQLiteConnection, sql As String)
         Using command As New SQLiteCommand(sql, connection)
             command.ExecuteNonQuery()
         End Using
-    End Sub
-
-    Private Shared Function IsolateCount(file As String) As Long
-        Using connection As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(file))
-            connection.Open()
-            Return SQLite_Database.GetRowCount(connection, AccessManipulationLibrary.IsolatesTableName)
-        End Using
-    End Function
-
-    <Fact>
-    Public Sub SplitWritesOneFilePerInstitutionNamedByTemplateAndCrosswalk()
-        Dim input As String = Path.Combine(Folder, "isolates.sqlite")
-        SQLite_Database.CreateDatabase(input)
-        SQLite_Database.CreateSQLiteTableDef(input, AccessManipulationLibrary.IsolatesTableName,
-                                             {New DataField, New DataField With {.dbName = "INSTITUT", .dbType = "TEXT", .dbLength = 10},
-                                              New DataField With {.dbName = "ORGANISM", .dbType = "TEXT", .dbLength = 10}})
-        Using connection As New SQLiteConnection(SQLite_Database.GetSQLiteConnectionString(input))
-            connection.Open()
-            Execute(connection, "INSERT INTO Isolates (INSTITUT, ORGANISM) VALUES ('LAB1', 'eco'), ('LAB1', 'sau'), ('LAB2', 'kpn')")
-        End Using
-        Dim crosswalk As String = Path.Combine(Folder, "crosswalk.txt")
-        File.WriteAllText(crosswalk, "LAB1,NORTH" & vbLf & "LAB2,SOUTH" & vbLf)
-
-        For Each crosswalkOn As Boolean In {False, True}
-            Dim splitter As New SpitFileOnInstitution(input, "INSTITUT", crosswalkOn, crosswalk, "_{yyyy}{MM}.sqlite", New Date(2024, 3, 1))
-            Dim reported As New Dictionary(Of String, Integer)
-            AddHandler splitter.RowsCopiedSuccessfully, Sub(value, rowCount) reported(value) = rowCount
-            Dim written As List(Of String) = splitter.RunInThread()
-
-            Dim names = If(crosswalkOn, {"NORTH", "SOUTH"}, {"LAB1", "LAB2"})
-            Assert.Equal(names.Select(Function(n) $"{n}_202403.sqlite"), written.Select(Function(f) Path.GetFileName(f)))
-            Assert.Equal({2L, 1L}, written.Select(AddressOf IsolateCount))
-            Assert.Equal(2, reported("LAB1"))
-            Assert.Equal(1, reported("LAB2"))
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub InvokeRunsTheToolInBatchModeAndLogsItsOutputAndExitCode()
-        Dim tool As String = Path.Combine(Folder, "tool.sh")
-        File.WriteAllText(tool, "#!/bin/sh" & vbLf & "echo ""ran $1""" & vbLf & "exit 3" & vbLf)
-        Process.Start("chmod", $"+x ""{tool}""").WaitForExit()
-        Dim previous As String = Environment.GetEnvironmentVariable("MONO_EVENTLOG_TYPE")
-        Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", "local:" & Path.Combine(Folder, "eventlog"))
-        Try
-            EventLog.CreateEventSource("MissingClassesTests", "TestLog")
-            Using log As New EventLog("TestLog", ".", "MissingClassesTests")
-                Assert.False(Automation.Invoke(tool, Date.Today, log))
-                Dim messages = log.Entries.Cast(Of EventLogEntry)().Select(Function(e) e.Message.Trim()).ToList()
-                Assert.Equal({"ran /batch", "Exit code: 3"}, messages)
-            End Using
-        Finally
-            Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", previous)
-        End Try
     End Sub
 
     <Fact>

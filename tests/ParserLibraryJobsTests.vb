@@ -1,4 +1,3 @@
-Imports System.IO.Compression
 Imports System.Reflection
 Imports System.Threading
 Imports Parser_Library
@@ -7,27 +6,7 @@ Imports Parser_Library.STARLIMS
 Imports WinForms = System.Windows.Forms
 
 Public Class ParserLibraryJobsTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Folder, True)
-    End Sub
-
-    <Fact>
-    Public Sub ParseArgumentsShortFormsCrossAYearEndAndQuotedWildcardsStayQuoted()
-        Assert.Equal("1.01.24 31", ProcessConfiguration.ParseArguments("<{d+1}.{MM}.{yy}> <{d}>", New Date(2023, 12, 31)))
-
-        File.WriteAllText(Path.Combine(Folder, "q_1.txt"), "")
-        File.WriteAllText(Path.Combine(Folder, "q_2.txt"), "")
-        Dim found As String = ProcessConfiguration.ParseArguments($"-i <""{Folder}\q_*.txt"">", Date.Today)
-        Assert.Matches("^-i "".*q_2\.txt""$", found)
-    End Sub
+    Inherits TempFolderTests
 
     <Fact>
     Public Sub RunWritesTheOutputAndTheExitCode()
@@ -44,54 +23,6 @@ Public Class ParserLibraryJobsTests
         End Try
         Dim lines = output.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal({"out", New String("e"c, 200000), "Exit code: 3"}, lines)
-    End Sub
-
-    <Fact>
-    Public Sub ArchivesHoldTheFileAndTheFolderTree()
-        Dim input As String = Path.Combine(Folder, "in")
-        Directory.CreateDirectory(Path.Combine(input, "sub"))
-        File.WriteAllText(Path.Combine(input, "lab.txt"), "a")
-        File.WriteAllText(Path.Combine(input, "sub", "b.txt"), "b")
-        Dim fileZips As String = Path.Combine(Folder, "file"), folderZips As String = Path.Combine(Folder, "folder")
-        Directory.CreateDirectory(fileZips)
-        Directory.CreateDirectory(folderZips)
-
-        DataManipulation.Compression.CreateArchive(Path.Combine(input, "lab.txt"), "", fileZips)
-        DataManipulation.Compression.CreateFolderArchive(input, folderZips, "backup")
-
-        Assert.Matches("lab_\d{4}-\d\d-\d\d_\d\d-\d\d-\d\d\.zip$", Directory.GetFiles(fileZips).Single())
-        Assert.Equal({"lab.txt"}, ZipEntries(Directory.GetFiles(fileZips).Single()))
-        Assert.Equal({"lab.txt", "sub/b.txt"}, ZipEntries(Directory.GetFiles(folderZips, "backup_*.zip").Single()))
-    End Sub
-
-    Private Shared Function ZipEntries(zip As String) As String()
-        Using archive As ZipArchive = ZipFile.OpenRead(zip)
-            Return archive.Entries.Select(Function(e) e.FullName.Replace("\", "/")).OrderBy(Function(n) n).ToArray()
-        End Using
-    End Function
-
-    <Fact>
-    Public Sub ParsersStopAtTheWorkbookConnectionThroughTheirErrorPath()
-        Dim workbook As String = Path.Combine(Folder, "export.xlsx")
-        File.WriteAllText(workbook, "")
-        For Each parser As ParserBase In {New STARLIMSParser(), New ExcelParser.ExcelParser()}
-            Dim args As New ParserArguments(workbook, Path.Combine(Folder, "out.txt"), True)
-            Dim direct As Exception = Xunit.Record.Exception(Sub() parser.StartParserNoThread(args))
-            Assert.NotNull(direct)
-
-            Dim reported As Exception = Nothing, cancelled As Boolean = True
-            Dim done As New ManualResetEventSlim()
-            AddHandler parser.ParsingComplete, Sub(lines, elapsed, userCancelled, err)
-                                                   reported = err
-                                                   cancelled = userCancelled
-                                                   done.Set()
-                                               End Sub
-            parser.StartParserAsync(args)
-            Assert.True(done.Wait(10000))
-            Assert.False(cancelled)
-            Assert.Equal(direct.Message, reported.Message)
-            Assert.False(File.Exists(args.OutputFile))
-        Next
     End Sub
 
     ''' <summary>

@@ -1,7 +1,6 @@
 Imports System.Configuration
 Imports System.Data.SQLite
 Imports System.IO.Compression
-Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
 Imports Automation_Tool
 
@@ -12,28 +11,17 @@ Imports Automation_Tool
 ''' stubs/.
 ''' </summary>
 Public Class PipelineTests
-    Implements IDisposable
+    Inherits TempFolderTests
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly RunDate As New Date(2024, 3, 1)
     Private Shared ReadOnly Stubs As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PipelineTests).Assembly.Location), "../../../../stubs"))
     Private Shared ReadOnly Settings As ApplicationSettingsBase = GetType(ProcessManager).Assembly.GetType("Automation_Tool.My.MySettings").GetProperty("Default").GetValue(Nothing)
 
     Public Sub New()
-        Directory.CreateDirectory(Folder)
         For Each p As SettingsProperty In Settings.Properties
             Settings(p.Name) = New SettingsPropertyValue(p).PropertyValue
         Next
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        Directory.Delete(Folder, True)
-    End Sub
-
-    Private Function F(name As String) As String
-        Return Path.Combine(Folder, name)
-    End Function
 
     Private Shared Function StubExe(name As String) As String
         Return Path.Combine(Stubs, name, "bin/Debug/net48", name & ".exe")
@@ -73,28 +61,18 @@ Public Class PipelineTests
         Dim hash As String = String.Concat(Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & exe)).Select(Function(b) b.ToString("x2")))
         Dim configFolder As String = F("home/AutomationTool/AutomationTool.exe_Url_" & hash)
         Directory.CreateDirectory(configFolder)
-        Dim listener As New TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
-        listener.Stop()
+        Dim port As Integer
+        Dim smtp As Process = StartSmtpServer(F("mail"), port)
         SetUp("UpgradeSettings", False, "EMailSmtpHost", "127.0.0.1", "EMailSmtpPort", CDec(port), "EMailUseSslEncryption", False, "EMailSendingAddress", "tool@example.org")
         File.WriteAllText(Path.Combine(configFolder, "user.config"), "<configuration><configSections><sectionGroup name=""userSettings"" type=""System.Configuration.UserSettingsGroup, System""><section name=""Automation_Tool.My.MySettings"" type=""System.Configuration.ClientSettingsSection, System"" /></sectionGroup></configSections><userSettings><Automation_Tool.My.MySettings>" &
             String.Concat(From p As SettingsProperty In Settings.Properties Where Settings(p.Name) IsNot Nothing Select $"<setting name=""{p.Name}"" serializeAs=""String""><value>{Security.SecurityElement.Escape(Settings.PropertyValues(p.Name).SerializedValue)}</value></setting>") &
             "</Automation_Tool.My.MySettings></userSettings></configuration>")
-        Using smtp As Process = Process.Start("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{port} -c aiosmtpd.handlers.Mailbox {F("mail")}")
+        Using smtp
             Try
-                For i As Integer = 1 To 50
-                    Try
-                        Call New TcpClient("127.0.0.1", port).Close()
-                        Exit For
-                    Catch ex As SocketException
-                        Threading.Thread.Sleep(100)
-                    End Try
-                Next
                 Dim start As New ProcessStartInfo(exe, Parser_Library.Automation.BatchArgument) With {.UseShellExecute = False}
                 start.EnvironmentVariables("XDG_DATA_HOME") = F("home")
                 Using tool As Process = Process.Start(start)
-                    tool.WaitForExit()
+                    Assert.True(tool.WaitForExit(180000))
                     mails = If(Directory.Exists(F("mail/new")), Directory.GetFiles(F("mail/new")), {}).Select(Function(m) Regex.Replace(File.ReadAllText(m), "=\?utf-8\?Q\?(.*?)\?=", Function(w) Uri.UnescapeDataString(w.Groups(1).Value.Replace("=", "%")), RegexOptions.IgnoreCase)).ToArray()
                     Return tool.ExitCode
                 End Using

@@ -2,23 +2,21 @@ Imports System.Reflection
 Imports Automation_Schedule_Service
 
 Public Class ScheduleServiceTests
-    Implements IDisposable
+    Inherits TempFolderTests
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
     Private ReadOnly Tool As String = Path.Combine(Folder, "tool.sh")
     Private ReadOnly Service As CALNEVIO_Automation_Schedule_Service
 
     Public Sub New()
-        Directory.CreateDirectory(Folder)
         Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", "local:" & Path.Combine(Folder, "log"))
         File.WriteAllText(Tool, "#!/bin/sh" & vbLf & "echo ""ran $*""" & vbLf & "echo oops >&2" & vbLf & "exit 3" & vbLf)
-        Process.Start("chmod", "+x " & Tool).WaitForExit()
+        Process.Start("chmod", "+x " & Tool).WaitForExit(10000)
         Service = New CALNEVIO_Automation_Schedule_Service()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         CallMember("OnStop")
-        Directory.Delete(Folder, True)
+        MyBase.Dispose()
     End Sub
 
     Private Function CallMember(name As String, ParamArray args() As Object) As Object

@@ -95,3 +95,53 @@ Public Class DialogAnswers
         Assert.True(done())
     End Sub
 End Class
+
+''' <summary>
+''' Gives each test a folder of its own under the temp folder, removed after the test with the
+''' SQLite connection pools that may hold its files open.
+''' </summary>
+Public MustInherit Class TempFolderTests
+    Implements IDisposable
+
+    Protected ReadOnly Folder As String
+
+    ''' <summary>
+    ''' ending is appended to the folder's path, for code that joins names to a folder directly.
+    ''' </summary>
+    Protected Sub New(Optional ending As String = "")
+        Folder = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & ending
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Protected Function F(name As String) As String
+        Return Path.Combine(Folder, name)
+    End Function
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Data.SQLite.SQLiteConnection.ClearAllPools()
+        Directory.Delete(Folder, True)
+    End Sub
+End Class
+
+Public Module SmtpServer
+    ''' <summary>
+    ''' Starts a local SMTP server (aiosmtpd) on a free port of 127.0.0.1 that keeps each message
+    ''' as a file in mailFolder/new, and waits, at most ten seconds, until it takes connections.
+    ''' </summary>
+    Public Function StartSmtpServer(mailFolder As String, ByRef port As Integer) As Process
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{port} -c aiosmtpd.handlers.Mailbox ""{mailFolder}""") With {.UseShellExecute = False})
+        For i As Integer = 1 To 100
+            Try
+                Call New Net.Sockets.TcpClient("127.0.0.1", port).Close()
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Return server
+    End Function
+End Module

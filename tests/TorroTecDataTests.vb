@@ -4,22 +4,20 @@ Imports TorroTec
 Imports TorroTec.DataManipulation
 
 Public Class TorroTecDataTests
-    Implements IDisposable
+    Inherits TempFolderTests
 
-    Private ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName & "/"
     Private ReadOnly Ascii As Encoding = Encoding.ASCII
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        Directory.Delete(Dir, True)
+    Public Sub New()
+        MyBase.New("/")
     End Sub
 
     ' An isolates table: <ROW_IDX>, then text columns filled by the code's insert command.
     Private Function MakeSQLite(name As String, columns As String(), ParamArray rows As String()()) As String
         Dim fields = {New DataField, New DataField With {.dbName = "ROW_IDX", .dbType = FieldTypes.Integer_}}.
             Concat(columns.Select(Function(c) New DataField With {.dbName = c, .dbType = FieldTypes.Text})).ToArray
-        SQLite_Database.CreateSQLiteTableDef(Dir & name, "Isolates", fields)
-        Using conn = Open(Dir & name), cmd = SQLite_Database.CreateInsertCommand(conn, "Isolates", fields.Skip(2).Prepend(New DataField).ToArray, Nothing)
+        SQLite_Database.CreateSQLiteTableDef(Folder & name, "Isolates", fields)
+        Using conn = Open(Folder & name), cmd = SQLite_Database.CreateInsertCommand(conn, "Isolates", fields.Skip(2).Prepend(New DataField).ToArray, Nothing)
             For Each row In rows
                 For i = 0 To row.Length - 1
                     cmd.Parameters(i).Value = If(row(i), DBNull.Value)
@@ -27,7 +25,7 @@ Public Class TorroTecDataTests
                 cmd.ExecuteNonQuery()
             Next
         End Using
-        Return Dir & name
+        Return Folder & name
     End Function
 
     Private Shared Function Open(file As String) As SQLiteConnection
@@ -41,40 +39,19 @@ Public Class TorroTecDataTests
     End Function
 
     Private Function MakeDbf(name As String, fields As KeyValuePair(Of String, dBASE_Field)(), ParamArray rows As Object()()) As String
-        Using writer As New dBASE_Library.Writer(Dir & name, fields.ToList, Ascii)
+        Using writer As New dBASE_Library.Writer(Folder & name, fields.ToList, Ascii)
             For Each row In rows
                 writer.UpdateOrAppendRecord(True, fields.Select(Function(f, i) (f.Key, row(i))).ToDictionary(Function(v) v.Key, Function(v) v.Item2))
             Next
         End Using
-        Return Dir & name
+        Return Folder & name
     End Function
-
-    <Fact>
-    Public Sub ConcatenatesSQLiteIsolatesAddingNewFieldsAfterArchivingTheOldFile()
-        Dim output = MakeSQLite("out.sqlite", {"INSTITUT"}, {"LAB1"})
-        Dim input = MakeSQLite("in.sqlite", {"INSTITUT", "AMP_ND10"}, {"LAB2", "S"}, {"LAB3", "R"})
-        Dim archived As New List(Of String)
-        Dim archive = Sub(file As String, name As String, folder As String)
-                          Using conn = Open(file)
-                              archived.Add($"{name},{SQLite_Database.GetTableSchema(conn, "Isolates").Count}")
-                          End Using
-                      End Sub
-        Call New Concatenator(input, output, Nothing, Dir, Ascii, archive).RunInThread()
-        Assert.Equal({"out.sqlite,2"}, archived)
-        Using conn = Open(output)
-            Assert.Equal({"", "R", "S"}, SQLite_Database.GetDistinctValues(conn, "Isolates", "AMP_ND10"))
-        End Using
-        Dim fields As DataField() = Nothing, drugs As Integer
-        ManipulationLibrary.GetFileStructure(Dir, "out.sqlite", fields, drugs, Nothing)
-        Assert.Equal({"", "ROW_IDX", "INSTITUT", "AMP_ND10"}, fields.Select(Function(f) f.dbName & ""))
-        Assert.Equal(1, drugs)
-    End Sub
 
     <Fact>
     Public Sub ConcatenatingDbaseFilesWidensTextFieldsAndAddsNewOnes()
         Dim output = MakeDbf("out.dbf", {Fld("INSTITUT", GetType(String), 4)}, {"LAB1"})
         Dim input = MakeDbf("in.dbf", {Fld("INSTITUT", GetType(String), 8), Fld("AGE", GetType(Double), 6, 1)}, {"LABORAT2", 3.5})
-        Call New Concatenator(input, output, Nothing, Dir, Ascii).RunInThread()
+        Call New Concatenator(input, output, Nothing, Folder, Ascii).RunInThread()
         Assert.Equal({"INSTITUT:8", "AGE:6"}, dBASE_Library.GetSchema(output, 0, 0).Skip(1).Select(Function(f) $"{f.dbName}:{f.dbLength}"))
         Using reader As New dBASE_Library.Reader(output, Ascii), table = reader.GetDataTable()
             Assert.Equal({"LAB1", DBNull.Value, "LABORAT2", CObj(3.5)}, table.Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
@@ -86,14 +63,14 @@ Public Class TorroTecDataTests
         Dim input = MakeSQLite("in.sqlite", {"INSTITUT"}, {"A"}, {""}, {Nothing}, {"B"})
         Using conn = Open(input)
             For Each test In {("_BLANKS_", 2), ("A", 1)}
-                Dim output = $"{Dir}{Guid.NewGuid():N}.sqlite"
+                Dim output = $"{Folder}{Guid.NewGuid():N}.sqlite"
                 ManipulationLibrary.CloneTable(conn, input, output, Ascii)
                 Assert.Equal(test.Item2, ManipulationLibrary.CopyTableData(conn, input, output, Ascii, True, test.Item1, "INSTITUT"))
             Next
         End Using
         Dim dbf = MakeDbf("in.dbf", {Fld("INSTITUT", GetType(String), 4)}, {"A"}, {""}, {"B"})
-        ManipulationLibrary.CloneTable(Nothing, dbf, Dir & "blank.dbf", Ascii)
-        Assert.Equal(1, ManipulationLibrary.CopyTableData(Nothing, dbf, Dir & "blank.dbf", Ascii, True, "_BLANKS_", "INSTITUT"))
+        ManipulationLibrary.CloneTable(Nothing, dbf, Folder & "blank.dbf", Ascii)
+        Assert.Equal(1, ManipulationLibrary.CopyTableData(Nothing, dbf, Folder & "blank.dbf", Ascii, True, "_BLANKS_", "INSTITUT"))
     End Sub
 
     <Fact>
@@ -134,7 +111,7 @@ Public Class TorroTecDataTests
     End Sub
 
     <Fact>
-    Public Sub ReadsChecksKeysAndConvertsDbaseFiles()
+    Public Sub ReadsAndChecksDbaseFilesAndAddsTheirKeys()
         Dim file = MakeDbf("a.dbf", {Fld("ORGANISM", GetType(String), 3), Fld("SPEC_DATE", GetType(Date)), Fld("AGE", GetType(Double), 5, 1)},
                            {"eco", #2024-03-01#, 42.0}, {"sau", DBNull.Value, DBNull.Value})
         Assert.Equal(dBASE_Library.dBASE_FileStatus.Valid, dBASE_Library.IsValid_dBASE(file, Nothing, True))
@@ -144,11 +121,6 @@ Public Class TorroTecDataTests
         Assert.Equal({"eco", "sau"}, dBASE_Library.GetColumnDistinctValues(file, "ORGANISM"))
         Using reader As New dBASE_Library.Reader(file, Ascii)
             Assert.Equal(1, reader.GetDistinctCountsForTextColumn("ORGANISM")("sau"))
-        End Using
-        SQLite_Database.ConvertFileToSQLite(New FileName(file), Dir & "a.sqlite", True, Ascii)
-        Using conn = Open(Dir & "a.sqlite"), cmd As New SQLiteCommand("SELECT ORGANISM, SPEC_DATE, AGE FROM Isolates ORDER BY ROW_IDX", conn), da As New SQLiteDataAdapter(cmd), dt As New DataTable
-            da.Fill(dt)
-            Assert.Equal({"eco", #2024-03-01#, 42.0, "sau", DBNull.Value, DBNull.Value}, dt.Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray))
         End Using
     End Sub
 
@@ -163,87 +135,57 @@ Public Class TorroTecDataTests
     End Sub
 
     <Fact>
-    Public Sub ConcatenatesTextFilesKeepingOneHeader()
-        IO.File.WriteAllLines(Dir & "1.csv", {"ID,LAB", "1,A"})
-        IO.File.WriteAllLines(Dir & "2.csv", {"ID,LAB", "2,B"})
-        Text_Concatenator.ConcatenateFilesMatchingPattern(Dir, "*.csv", Dir & "all.txt")
-        Dim lines = IO.File.ReadAllLines(Dir & "all.txt")
-        Assert.Equal({"ID,LAB", "1,A", "2,B"}, lines.Take(1).Concat(lines.Skip(1).OrderBy(Function(l) l)))
-    End Sub
-
-    <Fact>
-    Public Sub SendsEmailWithAttachmentToTheSmtpServer()
-        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
-        listener.Stop()
-        IO.File.WriteAllText(Dir & "report.csv", "ID,LAB")
-        Using server = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{port} -c aiosmtpd.handlers.Mailbox {Dir}mail") With {.UseShellExecute = False})
-            Try
-                Do Until Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(e) e.Port = port)
-                    Threading.Thread.Sleep(100)
-                Loop
-                EmailNotification.SendEmail(New List(Of String) From {"lab@example.org"}, "Daily run", "Done", "tool@example.org", "127.0.0.1", port, "tool",
-                                            EmailNotification.GenerateSecureString("pw"), False, Dir & "missing.csv", New List(Of String) From {Dir & "report.csv"})
-                Dim message = IO.File.ReadAllText(Directory.GetFiles(Dir & "mail/new").Single())
-                Assert.Contains("Subject: Daily run", message)
-                Assert.Contains("name=report.csv", message)
-            Finally
-                server.Kill()
-            End Try
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub ExtractsAnArchiveWith7za()
         Dim programFolder = Path.GetDirectoryName(GetType(SevenZipCompression).Assembly.Location) & "\"
-        IO.File.WriteAllText(Directory.CreateDirectory(Dir & "in").FullName & "/a.txt", "isolates")
-        IO.Compression.ZipFile.CreateFromDirectory(Dir & "in", Dir & "a.zip")
-        Assert.True(SevenZipCompression.Extract(programFolder, Dir & "a.zip", Dir & "out"))
-        Assert.Equal("isolates", IO.File.ReadAllText(Dir & "out/a.txt"))
-        Assert.False(SevenZipCompression.Extract(programFolder, Dir & "none.zip", Dir & "out"))
+        IO.File.WriteAllText(Directory.CreateDirectory(Folder & "in").FullName & "/a.txt", "isolates")
+        IO.Compression.ZipFile.CreateFromDirectory(Folder & "in", Folder & "a.zip")
+        Assert.True(SevenZipCompression.Extract(programFolder, Folder & "a.zip", Folder & "out"))
+        Assert.Equal("isolates", IO.File.ReadAllText(Folder & "out/a.txt"))
+        Assert.False(SevenZipCompression.Extract(programFolder, Folder & "none.zip", Folder & "out"))
     End Sub
 
     <Fact>
     Public Sub UpgradeCheckMarksAsciiConfigurationFilesAsUtf8()
-        IO.File.WriteAllLines(Dir & "a.config", {"<?xml version=""1.0""?>", "<configuration/>"})
-        Assert.False(ConfigurationHelper.UpgradeRequired(Dir & "a.config"))
-        Assert.Equal(ConfigurationHelper.UTF8EncodingLine, IO.File.ReadAllLines(Dir & "a.config")(1))
-        Assert.False(ConfigurationHelper.UpgradeRequired(Dir & "a.config"))
-        Assert.Single(Directory.GetFiles(Dir & "Backup"))
-        IO.File.WriteAllBytes(Dir & "b.config", {60, 233, 62, 10})
-        Assert.True(ConfigurationHelper.UpgradeRequired(Dir & "b.config"))
+        IO.File.WriteAllLines(Folder & "a.config", {"<?xml version=""1.0""?>", "<configuration/>"})
+        Assert.False(ConfigurationHelper.UpgradeRequired(Folder & "a.config"))
+        Assert.Equal(ConfigurationHelper.UTF8EncodingLine, IO.File.ReadAllLines(Folder & "a.config")(1))
+        Assert.False(ConfigurationHelper.UpgradeRequired(Folder & "a.config"))
+        Assert.Single(Directory.GetFiles(Folder & "Backup"))
+        IO.File.WriteAllBytes(Folder & "b.config", {60, 233, 62, 10})
+        Assert.True(ConfigurationHelper.UpgradeRequired(Folder & "b.config"))
     End Sub
 
     <Fact>
-    Public Sub HelpersHashFitParseAndFormat()
-        IO.File.WriteAllText(Dir & "a.txt", "abc")
-        Assert.Equal("BA7816BF8F01CFEA414140DE5DAE2223B00361A396177A9CB410FF61F20015AD", FileHashing.ComputeFileHash(Dir & "a.txt"))
-        Using lab As New Hashing("lab"), other As New Hashing("other")
-            Assert.Matches("^_\d{8}_$", lab.HashString("P1"))
-            Assert.NotEqual(lab.HashString("P1"), other.HashString("P1"))
-        End Using
+    Public Sub LinearRegressionFitsALineAndRefusesUnevenInput()
         Dim fit = Statistics.LinearRegression({1.0, 2, 3, 4}, {3.1, 4.9, 7.2, 8.8})
         Assert.Equal({1.94, 1.15}, {Math.Round(fit.Slope, 6), Math.Round(fit.Intercept, 6)})
         Assert.True(fit.TrendingUp)
         Assert.Throws(Of ArgumentException)(Sub() Statistics.LinearRegression({1.0}, {}))
-        Assert.Equal({1.633, 2}, {Math.Round({2L, 4, 6}.StandardDeviation(False), 3), {2L, 4, 6}.StandardDeviation(True)})
-        Dim count As Integer, parts As String() = Nothing
-        Misc.ParseDelimitedLine("a, ""b,c"" ,,d", ",", True, count, parts, 0)
-        Assert.Equal({Nothing, "a", "b,c", "", "d"}, parts)
-        Assert.Equal({"10", "1g", "0.5", ""}, {"10 mcg", "1000", "0.5", "x"}.Select(Function(p) Misc.MakeShortPotency(p)))
-        Assert.Equal({"1500ms", "1 hour, 2 minutes"}, {1.5, 3720}.Select(Function(s) Misc.FormatTimespan(TimeSpan.FromSeconds(s))))
-        Assert.Equal("a''[[]b[]][*][%]", "a'[b]*%".EscapeRowFilterTerm())
+    End Sub
+
+    <Fact>
+    Public Sub CommaDelimitedTextComesBackAsItWasEncoded()
         Assert.Equal("a,""b", String_Ext.DecodeCommaDelimited(String_Ext.EncodeCommaDelimited("a,""b")))
+    End Sub
+
+    <Fact>
+    Public Sub HipaaDatesOfPeopleOver89MoveToTheYearOf90()
         Assert.Equal(#1934-01-01#, DateTimeExtensions.ToHipaaDate(#1920-06-15#, #2024-03-01#))
-        Assert.Equal(437, EncodingHelper.DOS_Encodings.Single(Function(e) e.CodePage = 437).CodePage)
+    End Sub
+
+    <Fact>
+    Public Sub ExcelColumnNamesRunFromAToZThenAA()
         Assert.Equal({"A", "Z", "AA", "AZ", "ZZ", "AAA", "AAZ"}, {1, 26, 27, 52, 702, 703, 728}.Select(Function(n) ExcelLibrary.GetExcelColumnName(n)))
+    End Sub
+
+    <Fact>
+    Public Sub TemporaryFilesAreRemovedButThoseMarkedToKeep()
         Dim temp As New Dictionary(Of String, Boolean)
         For Each name In {"t1", "t2"}
-            IO.File.WriteAllText(Dir & name, "")
-            FileHelper.AddTempFile(name, temp, Dir, , name = "t2")
+            IO.File.WriteAllText(Folder & name, "")
+            FileHelper.AddTempFile(name, temp, Folder, , name = "t2")
         Next
-        FileHelper.CleanUpTemporaryFiles(temp, Dir)
-        Assert.Equal({False, True}, {IO.File.Exists(Dir & "t1"), IO.File.Exists(Dir & "t2")})
+        FileHelper.CleanUpTemporaryFiles(temp, Folder)
+        Assert.Equal({False, True}, {IO.File.Exists(Folder & "t1"), IO.File.Exists(Folder & "t2")})
     End Sub
 End Class

@@ -8,18 +8,11 @@ Imports TorroTec.DataManipulation
 ''' on the next dialog that opens and uses its own controls and buttons; message boxes are answered Yes.
 ''' </summary>
 Public Class TorroTecDialogsTests
-    Implements IDisposable
+    Inherits TempFolderTests
 
     ' Folders end with a backslash, as the code joins them.
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & "\"
-
     Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        Directory.Delete(Folder, True)
+        MyBase.New("\")
     End Sub
 
     <Fact>

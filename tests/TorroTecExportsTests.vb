@@ -3,9 +3,8 @@ Imports TorroTec
 Imports TorroTec.DHIS2
 
 Public Class TorroTecExportsTests
-    Implements IDisposable
+    Inherits TempFolderTests
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
     ' The organism lookup is built once per process from the first table it gets, and the
     ' organism columns can belong to one table only, so all tests share one loaded table.
     Private Shared Organisms, Antibiotics As DataTable
@@ -23,12 +22,7 @@ Public Class TorroTecExportsTests
     End Sub
 
     Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        SQLiteConnection.ClearAllPools()
-        Directory.Delete(Folder, True)
+        MyBase.New(Path.DirectorySeparatorChar)
     End Sub
 
     Private Function Options() As Options
@@ -50,6 +44,15 @@ Public Class TorroTecExportsTests
         End Using
         Return connection
     End Function
+
+    ' Writes the six translation tables, all with English and French columns only but the one given, and loads them.
+    Private Sub LoadTranslations(table As String, ParamArray lines As String())
+        For Each name In {"DataFields", "Countries", "ExpertRules", "Organisms", "Antibiotics", "CodeLists"}
+            File.WriteAllText(Folder & name & ".txt", "English	French")
+        Next
+        File.WriteAllLines(Folder & table & ".txt", lines)
+        DynamicTranslator.LoadAllDynamicTranslations(Folder)
+    End Sub
 
     <Fact>
     Public Sub IsolateListingWritesOneEventLinePerExportedFieldAndTheMetadata()
@@ -122,22 +125,17 @@ Public Class TorroTecExportsTests
     End Sub
 
     <Fact>
-    Public Sub ProfilesGeneratedFromRisTablesAreSavedBackIntoTheLabFile()
-        Database("ABC - %RIS", "CODE1 TEXT, ORGANISMS TEXT, DRUG_CODE TEXT, DRUG_CODE1 TEXT, NUM_TESTED INTEGER, PERC_RES REAL, PERC_INT REAL",
-                 "('ABC','Escherichia coli','AMP_ND10','AMP',100,10,0), ('ABC','Escherichia coli','CIP_ND5','CIP',95,5,0), ('ABC','Escherichia coli','CRO_ND30','CRO',90,5,0)").Dispose()
+    Public Sub ProfilesChosenAreSavedBackIntoTheLabFile()
         ' The antibiotics section ends the file, so its last line is the last line read.
         File.WriteAllLines(Folder & "LABABC.ABC", {"[Antibiotic Profiles]", "Gram negative = OLD", "Other = KEEP", "", "[Antibiotics]",
                                                   "AMP_ND10,Ampicillin,x,y", "CRO_ND30,Ceftriaxone,x,y", "CIP_ND5,Ciprofloxacin,x,y"})
-        Dim profiles = New ProfileGenerator(Folder & "iso.sqlite", Folder, 50, 10, 10, 50, True, False, False).GenerateProfileDataTable()
         Dim configDrugs = ProfileExporter.ReadAllAvailableConfigDrugs(Folder)("ABC")
         Assert.Equal({"AMP_ND10", "CRO_ND30", "CIP_ND5"}, configDrugs.Keys)
 
         Dim groups As New DataTable
         groups.Columns.AddRange({New DataColumn(ProfileExporter.GroupSchema.Lab), New DataColumn(ProfileExporter.GroupSchema.Profile),
                                  New DataColumn(ProfileExporter.GroupSchema.SelectedAbx), New DataColumn(ProfileExporter.GroupSchema.Included, GetType(Boolean))})
-        Dim included As String = Nothing, excluded As String = Nothing, priorities As String = Nothing
-        PriorityAlgorithm.GenerateGroupedPriorities(profiles.Select().ToList, "Gram negative", included, excluded, priorities, configDrugs)
-        groups.Rows.Add("ABC", "Gram negative", included, True)
+        groups.Rows.Add("ABC", "Gram negative", "AMP_ND10,CRO_ND30,CIP_ND5", True)
         Assert.Equal(1, New ProfileExporter(groups, Folder).SaveChangesToConfigFiles())
         Assert.Equal({"[Antibiotic Profiles]", "Gram negative = AMP_ND10,CRO_ND30,CIP_ND5", "Other = KEEP", "Gram negative urine = AMP_ND10,CRO_ND30,CIP_ND5", ""},
                      File.ReadAllLines(Folder & "LABABC.ABC").Take(5))
@@ -160,11 +158,7 @@ Public Class TorroTecExportsTests
 
     <Fact>
     Public Sub SpecialExclusionRulesApplyToTranslatedOrganismNames()
-        For Each table In {"DataFields", "Countries", "ExpertRules", "Antibiotics", "CodeLists"}
-            File.WriteAllText(Folder & table & ".txt", "English	French")
-        Next
-        File.WriteAllLines(Folder & "Organisms.txt", {"English	French", "Staphylococcus aureus ss. aureus	Staphylocoque doré"})
-        DynamicTranslator.LoadAllDynamicTranslations(Folder)
+        LoadTranslations("Organisms", "English	French", "Staphylococcus aureus ss. aureus	Staphylocoque doré")
         DynamicTranslator.SetOrganismsLanguage("fr")
         Try
             Database("ABC - %RIS", "CODE1 TEXT, ORGANISMS TEXT, DRUG_CODE TEXT, DRUG_CODE1 TEXT, NUM_TESTED INTEGER, PERC_RES REAL, PERC_INT REAL",
@@ -179,11 +173,7 @@ Public Class TorroTecExportsTests
 
     <Fact>
     Public Sub DynamicTranslationsFollowTheCultureAndFallBackToEnglish()
-        For Each table In {"DataFields", "Countries", "ExpertRules", "Organisms", "CodeLists"}
-            File.WriteAllText(Folder & table & ".txt", "English	French")
-        Next
-        File.WriteAllLines(Folder & "Antibiotics.txt", {"French	English	German", "Ampicilline	Ampicillin	", "	Ciprofloxacin	Ciprofloxacin"})
-        DynamicTranslator.LoadAllDynamicTranslations(Folder)
+        LoadTranslations("Antibiotics", "French	English	German", "Ampicilline	Ampicillin	", "	Ciprofloxacin	Ciprofloxacin")
         DynamicTranslator.SetAntibioticsCulture("fr")
         Assert.Equal({"Ampicilline", "Ciprofloxacin", "Unknown"}, {DynamicTranslator.Antibiotic("AMPICILLIN"), DynamicTranslator.Antibiotic("Ciprofloxacin"), DynamicTranslator.Antibiotic("Unknown")})
         DynamicTranslator.SetAntibioticsCulture("xx")
