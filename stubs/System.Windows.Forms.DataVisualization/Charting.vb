@@ -33,32 +33,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     ''' A change repaints the chart that holds the collection.
     ''' </summary>
     Public Class NamedCollection(Of T As {New})
-        Inherits Collection(Of T)
+        Inherits ObservableCollection(Of T)
 
-        Private ReadOnly Owner As Control
-
-        Public Sub New(owner_ As Control)
-            Owner = owner_
-        End Sub
-
-        Protected Overrides Sub InsertItem(index As Integer, item As T)
-            MyBase.InsertItem(index, item)
-            Owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub SetItem(index As Integer, item As T)
-            MyBase.SetItem(index, item)
-            Owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            Owner.Invalidate()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            Owner.Invalidate()
+        Public Sub New(owner As Control)
+            AddHandler CollectionChanged, Sub() owner.Invalidate()
         End Sub
 
         Public Overloads Function Add(name As String) As T
