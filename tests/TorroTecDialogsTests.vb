@@ -90,13 +90,17 @@ Public Class TorroTecDialogsTests
         EditDictionary("TEXT-COMMA", "codes.txt", "CODES",
             Sub(d)
                 Dim grid = Ctl(Of DataGridView)(d, "TableDisplayGrid")
-                grid.Rows(1).Cells(1).Value = "Bravo"
-                ' Enter twice out of the last row, into the new row, with nothing typed there.
+                ' Bravo typed into b's cell and Enter, into the new row; then Exit takes the focus (its
+                ' question is cancelled) before the save.
+                grid.Focus()
                 grid.CurrentCell = grid.Rows(1).Cells(1)
-                For Each press In {1, 2}
-                    GetType(DoubleBufferedDataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {Keys.Enter})
-                Next
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = "Bravo"
+                GetType(DoubleBufferedDataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {Keys.Enter})
+                Ctl(Of Button)(d, "ExitButton").Focus()
             End Sub)
+        ' Exit after the save asks nothing.
+        Assert.Equal({TorroTec_Resources.Resources.ChangesSavedSuccessfully}, Messages)
         Assert.Equal({"LOCAL,DESCRIPTION", "a,Alpha", "b,Bravo"}, File.ReadAllLines(Folder & "codes.txt"))
 
         ' The specimen dictionary is special: its row is mapped through the code picker.

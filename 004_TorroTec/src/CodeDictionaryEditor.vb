@@ -630,8 +630,8 @@ Public Class CodeDictionaryEditor
     Private Sub SaveFileFromGrid()
         ' Mono adds the grid's new row to the table once the current cell enters it, and commits it
         ' when the cell leaves it, even with nothing typed in it; such a blank row is dropped here.
-        Dim manager As BindingManagerBase = BindingContext(CodeDataTable)
-        If manager.Count > 0 AndAlso CType(manager.Current, DataRowView).IsNew Then manager.CancelCurrentEdit()
+        ' The current cell leaves the grid first, so that the grid adds no new row meanwhile.
+        TableDisplayGrid.CurrentCell = Nothing
         For Each blankRow In CodeDataTable.Select().Where(Function(r) r.RowState = DataRowState.Added AndAlso r.ItemArray.All(Function(v) Convert.ToString(v) = String.Empty)).ToList()
             CodeDataTable.Rows.Remove(blankRow)
         Next
