@@ -766,8 +766,7 @@ Public Class FileSelection
             End If
         End If
 
-        ' A trailing separator other than a backslash is trimmed too.
-        If String_Ext.TrimBackslash(dirInfo.FullName).TrimEnd(Path.DirectorySeparatorChar).Equals(String_Ext.TrimBackslash(targetDirectory.FullName).TrimEnd(Path.DirectorySeparatorChar),
+        If String_Ext.TrimBackslash(dirInfo.FullName).Equals(String_Ext.TrimBackslash(targetDirectory.FullName),
             StringComparison.InvariantCultureIgnoreCase) Then
             ' EnsureVisible expands the ancestors. They were already scanned on the way down, so
             ' FolderExpanded does not read them again.

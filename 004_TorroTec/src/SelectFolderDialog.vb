@@ -375,8 +375,8 @@ Public Class SelectFolderDialog
         End If
 
         ' We loop through all the TreeNodes and we recurse through each node until we find our directory.
-        ' If found, make sure it is visible. A trailing separator other than a backslash is trimmed too.
-        If thisDir.FullName.TrimBackslash.TrimEnd(Path.DirectorySeparatorChar).Equals(targetDirectory.FullName.TrimBackslash.TrimEnd(Path.DirectorySeparatorChar), StringComparison.InvariantCultureIgnoreCase) Then
+        ' If found, make sure it is visible.
+        If thisDir.FullName.TrimBackslash.Equals(targetDirectory.FullName.TrimBackslash, StringComparison.InvariantCultureIgnoreCase) Then
             thisNode.EnsureVisible()
             ' AfterSelect does not fire when the node is already selected, so FolderClicked is
             ' called directly to refresh CurrentDirectory and the text box.

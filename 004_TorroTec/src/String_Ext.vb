@@ -73,10 +73,10 @@ Public Module String_Ext
         End If
 
         ' Also trims whitespace and upper-cases the whole path, and TrimEnd strips every
-        ' trailing backslash: " c:\temp\\ " -> "C:\TEMP".
+        ' trailing backslash, or the system's own separator: " c:\temp\\ " -> "C:\TEMP".
         str = str.Trim.ToUpperInvariant
-        If str.EndsWith("\") Then
-            str = str.TrimEnd("\"c)
+        If str.EndsWith("\") OrElse str.EndsWith(Path.DirectorySeparatorChar) Then
+            str = str.TrimEnd("\"c, Path.DirectorySeparatorChar)
         End If
         Return str
     End Function
