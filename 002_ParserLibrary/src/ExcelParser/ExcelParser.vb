@@ -19,7 +19,7 @@ Namespace ExcelParser
             LineCount = 0
             ' Fill adds rows to an existing table, so without this clear a second read would
             ' duplicate every row.
-            Data.Clear()
+            Data.Reset()
         End Sub
 
         Protected Overrides Sub ReadData()
