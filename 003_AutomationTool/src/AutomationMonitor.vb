@@ -259,7 +259,7 @@ Public Class AutomationMonitor
                     ' missing from the current import. We will replace the missing rows with a row count of 0
                     ' used as a "sentinel value" to signify that this institution did not submit anything
                     ' today
-                    Using findDiscontinueInstitutions As New SQLiteCommand("SELECT rc.Institution
+                    Using findDiscontinueInstitutions As New SQLiteCommand("SELECT DISTINCT rc.Institution
                                                                 FROM [RowCounts] rc
                                                                 WHERE rc.Institution IS NOT NULL AND rc.Institution <> '' AND NOT EXISTS (
 	                                                                SELECT 1 FROM [RowCounts] rc2
@@ -367,55 +367,56 @@ Public Class AutomationMonitor
                 Order By NullSafeDate(r("DataDate"))
 
         ' If any anomalous events were recorded, create the summary chart
-        Dim summaryChart As New Chart With {
+        Using summaryChart As New Chart With {
                 .Size = New Size(1000, 500)
             }
-        ' The summary image is made only when at least one alert exists, so quiet days create no
-        ' files.
-        If currentEvents.Count > 0 Then
-            ' Create a custom chart with the runtime data for the entire Historical Runtime series
-            CreateChart(summaryChart, GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, AutomationMonitor.AllSubcategories)
-            ' The summary file is named by currentDate. Per-alert files below are named by the
-            ' data date of that item's newest row.
-            Dim summaryChartFile As String = String.Format("{0}{1} - Runtime summary.png", System.IO.Path.GetTempPath(), currentDate.ToString("yyyyMMdd"))
-            SaveImageToFile(summaryChart, summaryChartFile)
-            chartUris.Add(SummaryChartName, summaryChartFile)
-        End If
-
-        For Each currentEvent In currentEvents
-            Dim processStep As String = NullSafeString(currentEvent("EventDisplayName"))
-            Dim stdDev As Double = NullSafeDouble(currentEvent("StandardDeviation"))
-            Dim mean As Double = NullSafeDouble(currentEvent("Mean"))
-            Dim runtime As Long = NullSafeLong(currentEvent("EventDurationMS"), 0)
-            Dim n As Long = NullSafeLong(currentEvent("N"), 0)
-            Dim dataDate As Date = NullSafeDate(currentEvent("DataDate"))
-
-            CreateChart(summaryChart, GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, processStep)
-
-            Dim chartFileName As String
-            Dim alertMessage As String
-
-            ' A runtime below the mean is reported as LOW. Anything else that passed the filter is
-            ' above the upper bound and is reported as HIGH.
-            If runtime < mean Then
-                chartFileName = String.Format("{0}{2} - Low runtime {1}.png", System.IO.Path.GetTempPath(), processStep, dataDate.ToString("yyyyMMdd"))
-                alertMessage = String.Format("LOW: Process step: {0}, Runtime: {1}ms, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
-                                                 processStep, runtime, mean, stdDev, n)
-            Else
-                chartFileName = String.Format("{0}{2} - High runtime {1}.png", System.IO.Path.GetTempPath(), processStep, dataDate.ToString("yyyyMMdd"))
-                alertMessage = String.Format("HIGH: Process step: {0}, Runtime: {1}ms, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
-                                               processStep, runtime, mean, stdDev, n)
+            ' The summary image is made only when at least one alert exists, so quiet days create no
+            ' files.
+            If currentEvents.Count > 0 Then
+                ' Create a custom chart with the runtime data for the entire Historical Runtime series
+                CreateChart(summaryChart, GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, AutomationMonitor.AllSubcategories)
+                ' The summary file is named by currentDate. Per-alert files below are named by the
+                ' data date of that item's newest row.
+                Dim summaryChartFile As String = String.Format("{0}{1} - Runtime summary.png", System.IO.Path.GetTempPath(), currentDate.ToString("yyyyMMdd"))
+                SaveImageToFile(summaryChart, summaryChartFile)
+                chartUris.Add(SummaryChartName, summaryChartFile)
             End If
 
-            ' The same Chart object is redrawn for every alert, and CreateChart clears it first.
-            ' The image must be saved before the next CreateChart call, or the file would show the
-            ' next step.
-            SaveImageToFile(summaryChart, chartFileName)
-            ' The message is the key, and Dictionary.Add throws on a duplicate. Each statistics
-            ' row is a different step, so each message is unique, and none can equal
-            ' SummaryChartName because every message starts with LOW or HIGH.
-            chartUris.Add(alertMessage, chartFileName)
-        Next
+            For Each currentEvent In currentEvents
+                Dim processStep As String = NullSafeString(currentEvent("EventDisplayName"))
+                Dim stdDev As Double = NullSafeDouble(currentEvent("StandardDeviation"))
+                Dim mean As Double = NullSafeDouble(currentEvent("Mean"))
+                Dim runtime As Long = NullSafeLong(currentEvent("EventDurationMS"), 0)
+                Dim n As Long = NullSafeLong(currentEvent("N"), 0)
+                Dim dataDate As Date = NullSafeDate(currentEvent("DataDate"))
+
+                CreateChart(summaryChart, GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, processStep)
+
+                Dim chartFileName As String
+                Dim alertMessage As String
+
+                ' A runtime below the mean is reported as LOW. Anything else that passed the filter is
+                ' above the upper bound and is reported as HIGH.
+                If runtime < mean Then
+                    chartFileName = String.Format("{0}{2} - Low runtime {1}.png", System.IO.Path.GetTempPath(), processStep, dataDate.ToString("yyyyMMdd"))
+                    alertMessage = String.Format("LOW: Process step: {0}, Runtime: {1}ms, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
+                                                     processStep, runtime, mean, stdDev, n)
+                Else
+                    chartFileName = String.Format("{0}{2} - High runtime {1}.png", System.IO.Path.GetTempPath(), processStep, dataDate.ToString("yyyyMMdd"))
+                    alertMessage = String.Format("HIGH: Process step: {0}, Runtime: {1}ms, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
+                                                   processStep, runtime, mean, stdDev, n)
+                End If
+
+                ' The same Chart object is redrawn for every alert, and CreateChart clears it first.
+                ' The image must be saved before the next CreateChart call, or the file would show the
+                ' next step.
+                SaveImageToFile(summaryChart, chartFileName)
+                ' The message is the key, and Dictionary.Add throws on a duplicate. Each statistics
+                ' row is a different step, so each message is unique, and none can equal
+                ' SummaryChartName because every message starts with LOW or HIGH.
+                chartUris.Add(alertMessage, chartFileName)
+            Next
+        End Using
 
         Return chartUris
     End Function
@@ -450,45 +451,46 @@ Public Class AutomationMonitor
                     (Not My.Settings.MonitoringAlerts_SuppressHighRateAlerts AndAlso NullSafeLong(r("RowCount"), 0) > NullSafeDouble(r("Mean")) + (2 * NullSafeDouble(r("StandardDeviation")))))))
 
         ' If any anomalous row counts were recorded, create the summary chart
-        Dim summaryChart As New Chart With {
+        Using summaryChart As New Chart With {
                 .Size = New Size(1000, 500)
             }
-        If currentEvents.Count > 0 Then
-            ' Create a custom chart with the row count data for the entire history
-            CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, AutomationMonitor.AllSubcategories)
-            Dim summaryChartFile As String = String.Format("{0}{1} - Row count summary.png", System.IO.Path.GetTempPath(), currentDate.ToString("yyyyMMdd"))
-            SaveImageToFile(summaryChart, summaryChartFile)
-            chartUris.Add(SummaryChartName, summaryChartFile)
-        End If
-
-        For Each currentEvent In currentEvents
-            Dim Institution As String = NullSafeString(currentEvent("Institution"))
-            Dim stdDev As Double = NullSafeDouble(currentEvent("StandardDeviation"))
-            Dim mean As Double = NullSafeDouble(currentEvent("Mean"))
-            Dim rowCount As Long = NullSafeLong(currentEvent("RowCount"), 0)
-            Dim n As Long = NullSafeLong(currentEvent("N"), 0)
-            Dim dataDate As Date = NullSafeDate(currentEvent("DataDate"))
-
-            CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, Institution)
-
-            Dim chartFileName As String
-            Dim alertMessage As String
-
-            ' A row count below the mean is reported as LOW. Anything else that passed the filter
-            ' is reported as HIGH.
-            If rowCount < mean Then
-                chartFileName = String.Format("{0}{2} - Low row count {1}.png", System.IO.Path.GetTempPath(), Institution, dataDate.ToString("yyyyMMdd"))
-                alertMessage = String.Format("LOW: Institution: {0}, Row count: {1}, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
-                                             Institution, rowCount, mean, stdDev, n)
-            Else
-                chartFileName = String.Format("{0}{2} - High row count {1}.png", System.IO.Path.GetTempPath(), Institution, dataDate.ToString("yyyyMMdd"))
-                alertMessage = String.Format("HIGH: Institution: {0}, Row count: {1}, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
-                                             Institution, rowCount, mean, stdDev, n)
+            If currentEvents.Count > 0 Then
+                ' Create a custom chart with the row count data for the entire history
+                CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, AutomationMonitor.AllSubcategories)
+                Dim summaryChartFile As String = String.Format("{0}{1} - Row count summary.png", System.IO.Path.GetTempPath(), currentDate.ToString("yyyyMMdd"))
+                SaveImageToFile(summaryChart, summaryChartFile)
+                chartUris.Add(SummaryChartName, summaryChartFile)
             End If
 
-            SaveImageToFile(summaryChart, chartFileName)
-            chartUris.Add(alertMessage, chartFileName)
-        Next
+            For Each currentEvent In currentEvents
+                Dim Institution As String = NullSafeString(currentEvent("Institution"))
+                Dim stdDev As Double = NullSafeDouble(currentEvent("StandardDeviation"))
+                Dim mean As Double = NullSafeDouble(currentEvent("Mean"))
+                Dim rowCount As Long = NullSafeLong(currentEvent("RowCount"), 0)
+                Dim n As Long = NullSafeLong(currentEvent("N"), 0)
+                Dim dataDate As Date = NullSafeDate(currentEvent("DataDate"))
+
+                CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, Institution)
+
+                Dim chartFileName As String
+                Dim alertMessage As String
+
+                ' A row count below the mean is reported as LOW. Anything else that passed the filter
+                ' is reported as HIGH.
+                If rowCount < mean Then
+                    chartFileName = String.Format("{0}{2} - Low row count {1}.png", System.IO.Path.GetTempPath(), Institution, dataDate.ToString("yyyyMMdd"))
+                    alertMessage = String.Format("LOW: Institution: {0}, Row count: {1}, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
+                                                 Institution, rowCount, mean, stdDev, n)
+                Else
+                    chartFileName = String.Format("{0}{2} - High row count {1}.png", System.IO.Path.GetTempPath(), Institution, dataDate.ToString("yyyyMMdd"))
+                    alertMessage = String.Format("HIGH: Institution: {0}, Row count: {1}, Mean: {2:0.0}, σ: {3:0.00}, N: {4}",
+                                                 Institution, rowCount, mean, stdDev, n)
+                End If
+
+                SaveImageToFile(summaryChart, chartFileName)
+                chartUris.Add(alertMessage, chartFileName)
+            Next
+        End Using
 
         Return chartUris
     End Function
@@ -638,20 +640,21 @@ Public Class AutomationMonitor
         ' The value is the filename where we searialize the chart containing that institution's row count
         ' history as a PNG image
 
-        Dim summaryChart As New Chart With {
+        Using summaryChart As New Chart With {
                 .Size = New Size(1000, 500)
             }
 
-        For Each duplication In duplicatedRowCounts
-            CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, duplication.Item1)
+            For Each duplication In duplicatedRowCounts
+                CreateChart(summaryChart, GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, duplication.Item1)
 
-            Dim chartFileName As String = String.Format("{0}{2} - Duplicate row count {1}.png", System.IO.Path.GetTempPath(), duplication.Item1, duplication.Item4.ToString("yyyyMMdd"))
-            Dim alertMessage As String = String.Format("Institution: {0}, Row count: {1}, Days with identical count: {2}",
-                                                       duplication.Item1, duplication.Item2, duplication.Item3)
+                Dim chartFileName As String = String.Format("{0}{2} - Duplicate row count {1}.png", System.IO.Path.GetTempPath(), duplication.Item1, duplication.Item4.ToString("yyyyMMdd"))
+                Dim alertMessage As String = String.Format("Institution: {0}, Row count: {1}, Days with identical count: {2}",
+                                                           duplication.Item1, duplication.Item2, duplication.Item3)
 
-            SaveImageToFile(summaryChart, chartFileName)
-            chartUris.Add(alertMessage, chartFileName)
-        Next
+                SaveImageToFile(summaryChart, chartFileName)
+                chartUris.Add(alertMessage, chartFileName)
+            Next
+        End Using
 
         Return chartUris
     End Function
@@ -1136,10 +1139,12 @@ Public Class AutomationMonitor
         Dim minimum As Double = Math.Max(1, 10 ^ Math.Floor(Math.Log10(minYValue)))
         Dim maximum As Double = Math.Max(10, 10 ^ Math.Ceiling(Math.Log10(maxYValue)))
 
-        With chartReference.ChartAreas(0).AxisY
-            .Minimum = minimum
-            .Maximum = maximum
-        End With
+        If chartReference.Series.Count > 0 Then
+            With chartReference.ChartAreas(0).AxisY
+                .Minimum = minimum
+                .Maximum = maximum
+            End With
+        End If
 
         chartReference.ChartAreas(0).RecalculateAxesScale()
 
@@ -1252,9 +1257,12 @@ Public Class AutomationMonitor
     Public Shared Sub CopyImageToClipboard(ByVal chartReference As Chart)
         ' https://stackoverflow.com/questions/12092687/copy-charts-to-the-clipboard-using-system-windows-forms-data-visualisation-char
 
+        ' The bitmap is not disposed: Mono's clipboard keeps this object and reads it only when
+        ' the image is asked for.
         Dim bmp = New Bitmap(chartReference.Width, chartReference.Height) ' Bitmap to hold the resulting image from the chart
-        Dim g = Graphics.FromImage(bmp) ' Use the chart's Graphics rendering
-        chartReference.Printing.PrintPaint(g, New Rectangle(Point.Empty, chartReference.Size)) ' Paint the chart's image into the Bitmap
+        Using g As Graphics = Graphics.FromImage(bmp) ' Use the chart's Graphics rendering
+            chartReference.Printing.PrintPaint(g, New Rectangle(Point.Empty, chartReference.Size)) ' Paint the chart's image into the Bitmap
+        End Using
         ' Windows Forms clipboard calls require an STA thread.
         Clipboard.SetImage(bmp) ' Place the generated image into the clipboard
 
