@@ -3,10 +3,14 @@ Imports Parser_Library
 
 Public Class CodeMappingAssistant
     ''' <summary>
-    ''' Shared and ReadOnly, so today's date is fixed the first time the form type is used. If the
-    ''' program stays open past midnight, every step keeps using the earlier day.
+    ''' Shared and ReadOnly. Today's date is read again each time the property is used, so a
+    ''' program left open past midnight uses the new day.
     ''' </summary>
-    Private Shared ReadOnly Property CurrentDate As Date = Date.Now.Date
+    Private Shared ReadOnly Property CurrentDate As Date
+        Get
+            Return Date.Now.Date
+        End Get
+    End Property
 
     ''' <summary>
     ''' Load and display settings
