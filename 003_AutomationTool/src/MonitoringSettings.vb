@@ -38,11 +38,11 @@ Public Class MonitoringSettings
 
     Private Sub SaveSettingsButton_Click(sender As Object, e As EventArgs) Handles SaveSettingsButton.Click
 
-        My.Settings.AutomationMonitoringEnabled = Me.EnableMonitoringCheckbox.Checked
         ' When enabled, the path must name an existing file; otherwise nothing is saved to disk
         ' and the success message is skipped.
-        If My.Settings.AutomationMonitoringEnabled = True Then
+        If Me.EnableMonitoringCheckbox.Checked = True Then
             If Not String.IsNullOrEmpty(Me.MonitorDatabasePathTextBox.Text) AndAlso IO.File.Exists(Me.MonitorDatabasePathTextBox.Text) Then
+                My.Settings.AutomationMonitoringEnabled = True
                 My.Settings.AutomationMonitoringDatabase = Me.MonitorDatabasePathTextBox.Text
                 My.Settings.Save()
             Else
@@ -51,6 +51,7 @@ Public Class MonitoringSettings
             End If
         Else
             ' When disabled, the stored database path is left unchanged.
+            My.Settings.AutomationMonitoringEnabled = False
             My.Settings.Save()
         End If
 
