@@ -57,12 +57,12 @@ Public Class ProcessManager
     End Function
 
     Public Sub Run(startDate_ As DateTime, endDate_ As DateTime)
-        ' Clear user cancel request flag.
-        ProcessTimer.Restart()
-        UserRequestedCancellation = False
         ' While a run is in progress this call starts nothing and the new dates are ignored,
         ' so only one run is active per instance.
         If Not Worker.IsBusy Then
+            ' Clear user cancel request flag.
+            ProcessTimer.Restart()
+            UserRequestedCancellation = False
             StartDate = startDate_
             EndDate = endDate_
             Worker.RunWorkerAsync()
@@ -1032,24 +1032,27 @@ Public Class ProcessManager
             End If
 
             Console.WriteLine("Sending email...")
-            ' Any fractional part of the port setting is dropped, so 587.9 would become 587.
-            ' The machine name prefixes every subject.
-            TorroTec.EmailNotification.SendEmail(My.Settings.EmailResults_Recipients.Split(","c).ToList,
-                               Environment.MachineName & " - " & My.Settings.EmailResults_Subject,
-                               My.Settings.EmailResults_Body,
-                               My.Settings.EMailSendingAddress,
-                               My.Settings.EMailSmtpHost,
-                               CInt(Math.Truncate(My.Settings.EMailSmtpPort)),
-                               My.Settings.EMailSMTPUserName,
-                               TorroTec.EmailNotification.GenerateSecureString(My.Settings.EMailSendingPassword),
-                               My.Settings.EMailUseSslEncryption,
-                               fileName, Nothing)
+            Try
+                ' Any fractional part of the port setting is dropped, so 587.9 would become 587.
+                ' The machine name prefixes every subject.
+                TorroTec.EmailNotification.SendEmail(My.Settings.EmailResults_Recipients.Split(","c).ToList,
+                                   Environment.MachineName & " - " & My.Settings.EmailResults_Subject,
+                                   My.Settings.EmailResults_Body,
+                                   My.Settings.EMailSendingAddress,
+                                   My.Settings.EMailSmtpHost,
+                                   CInt(Math.Truncate(My.Settings.EMailSmtpPort)),
+                                   My.Settings.EMailSMTPUserName,
+                                   TorroTec.EmailNotification.GenerateSecureString(My.Settings.EMailSendingPassword),
+                                   My.Settings.EMailUseSslEncryption,
+                                   fileName, Nothing)
 
-            Console.WriteLine("Email sent.")
-            If My.Settings.EmailResults_AttachFileEnabled AndAlso Not String.IsNullOrEmpty(fileName) AndAlso File.Exists(fileName) Then
-                Console.WriteLine(String.Format("Deleting temporary encrypted archive: {0}", fileName))
-                File.Delete(fileName)
-            End If
+                Console.WriteLine("Email sent.")
+            Finally
+                If My.Settings.EmailResults_AttachFileEnabled AndAlso Not String.IsNullOrEmpty(fileName) AndAlso File.Exists(fileName) Then
+                    Console.WriteLine(String.Format("Deleting temporary encrypted archive: {0}", fileName))
+                    File.Delete(fileName)
+                End If
+            End Try
 
             processTimer.Stop()
             Console.WriteLine(String.Format("Email results process completed in {0}", Misc.FormatTimespan(processTimer.Elapsed, False)))
@@ -1093,6 +1096,9 @@ Public Class ProcessManager
                     If File.Exists(chart) Then File.Delete(chart)
                 Next
                 For Each chart In unusualRuntimeCharts.Values
+                    If File.Exists(chart) Then File.Delete(chart)
+                Next
+                For Each chart In duplicateRowCountCharts.Values
                     If File.Exists(chart) Then File.Delete(chart)
                 Next
 
@@ -1322,21 +1328,22 @@ Public Class ProcessManager
 
                 ' One Chart object, 1000 by 500 pixels, is drawn twice. Each image is saved to
                 ' a file before the next CreateChart call.
-                Dim summaryChart As New Chart With {
+                Using summaryChart As New Chart With {
                     .Size = New Size(1000, 500)
                 }
 
-                AutomationMonitor.CreateChart(summaryChart, AutomationMonitor.GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, "[All]")
-                ' Temp file names carry only the run date, so a second summary for the same
-                ' date overwrites the first.
-                Dim chartFileName = String.Format("{0}{1} - Row count summary.png", Path.GetTempPath, currentDate.ToString("yyyyMMdd"))
-                AutomationMonitor.SaveImageToFile(summaryChart, chartFileName)
-                attachments.Add(chartFileName)
+                    AutomationMonitor.CreateChart(summaryChart, AutomationMonitor.GraphType.RowCount, Nothing, Nothing, rowCountData, rowCountStatistics, "[All]")
+                    ' Temp file names carry only the run date, so a second summary for the same
+                    ' date overwrites the first.
+                    Dim chartFileName = String.Format("{0}{1} - Row count summary.png", Path.GetTempPath, currentDate.ToString("yyyyMMdd"))
+                    AutomationMonitor.SaveImageToFile(summaryChart, chartFileName)
+                    attachments.Add(chartFileName)
 
-                AutomationMonitor.CreateChart(summaryChart, AutomationMonitor.GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, "[All]")
-                chartFileName = String.Format("{0}{1} - Runtime summary.png", Path.GetTempPath, currentDate.ToString("yyyyMMdd"))
-                AutomationMonitor.SaveImageToFile(summaryChart, chartFileName)
-                attachments.Add(chartFileName)
+                    AutomationMonitor.CreateChart(summaryChart, AutomationMonitor.GraphType.Runtime, eventData, eventStatistics, Nothing, Nothing, "[All]")
+                    chartFileName = String.Format("{0}{1} - Runtime summary.png", Path.GetTempPath, currentDate.ToString("yyyyMMdd"))
+                    AutomationMonitor.SaveImageToFile(summaryChart, chartFileName)
+                    attachments.Add(chartFileName)
+                End Using
 
                 Console.WriteLine("Sending daily summary report email.")
                 TorroTec.EmailNotification.SendEmail(My.Settings.MonitoringAlerts_Recipients.Split(","c).ToList,
