@@ -63,6 +63,12 @@ Public Class BacLinkDefineAntibiotic
          DiskRadioButton.Enabled = False
          MicRadioButton.Enabled = False
          ETestRadioButton.Enabled = False
+         ' A file with several methods per line but only one method column uses that method.
+         If importFile.VariableSequence = False AndAlso importFile.MultipleMethodsPerLine AndAlso definedTestMethods = 1 Then
+            DiskRadioButton.Checked = importFile.MethodTested(0)
+            MicRadioButton.Checked = importFile.MethodTested(1)
+            ETestRadioButton.Checked = importFile.MethodTested(2)
+         End If
       End If
 
       ' Sizes the columns for the first layout instead of waiting for a resize event.
@@ -214,7 +220,9 @@ Public Class BacLinkDefineAntibiotic
             With buffStyle
                .BackColor = AlertColor
                .SelectionBackColor = AlertColor
+               Dim oldFont As Font = .Font
                .Font = New Font(Font, FontStyle.Bold)
+               If oldFont IsNot Nothing Then oldFont.Dispose()
             End With
             buffStyle = Nothing
 
@@ -222,7 +230,9 @@ Public Class BacLinkDefineAntibiotic
             With buffStyle
                .BackColor = AlertColor
                .SelectionBackColor = AlertColor
+               Dim oldFont As Font = .Font
                .Font = New Font(Font, FontStyle.Bold)
+               If oldFont IsNot Nothing Then oldFont.Dispose()
             End With
             buffStyle = Nothing
          End If
@@ -497,7 +507,9 @@ Public Class BacLinkDefineAntibiotic
             With style
                .BackColor = ResetColor
                .SelectionBackColor = ResetColor
+               Dim oldFont As Font = .Font
                .Font = New Font(Font, FontStyle.Regular)
+               If oldFont IsNot Nothing Then oldFont.Dispose()
             End With
          Next
       Catch ex As NullReferenceException
