@@ -142,13 +142,17 @@ Public Class BacLinkDefineGenericCode
                 With LocalCodesDataGrid.Columns(ColumnNames.CodeColumnHeader).DefaultCellStyle
                     .BackColor = AlertColor
                     .SelectionBackColor = AlertColor
+                    Dim oldFont As Font = .Font
                     .Font = New Font(Font, FontStyle.Bold)
+                    If oldFont IsNot Nothing Then oldFont.Dispose()
                 End With
 
                 With LocalCodesDataGrid.Columns(ColumnNames.DescriptionColumnHeader).DefaultCellStyle
                     .BackColor = AlertColor
                     .SelectionBackColor = AlertColor
+                    Dim oldFont As Font = .Font
                     .Font = New Font(Font, FontStyle.Bold)
+                    If oldFont IsNot Nothing Then oldFont.Dispose()
                 End With
             End If
 
@@ -328,7 +332,9 @@ Public Class BacLinkDefineGenericCode
                 With Style
                     .BackColor = ResetColor
                     .SelectionBackColor = ResetColor
+                    Dim oldFont As Font = .Font
                     .Font = New Font(Font, FontStyle.Regular)
+                    If oldFont IsNot Nothing Then oldFont.Dispose()
                 End With
             Next
         Catch nuEx As NullReferenceException
