@@ -139,6 +139,8 @@ Public Class BacLinkDefineOrganismCode
   Private WithEvents BackgroundColorTimer As New Timer With {.Interval = 100}
   Private ReadOnly Property AlertColor As Color = SystemColors.Highlight
   Private ReadOnly Property ResetColor As Color = SystemColors.Window
+  Private HighlightFont As Font
+  Private NormalFont As Font
 
   Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
 
@@ -238,17 +240,18 @@ Public Class BacLinkDefineOrganismCode
 
 
       BackgroundColorTimer.Enabled = True
+      If HighlightFont Is Nothing Then HighlightFont = New Font(Me.Font, FontStyle.Bold)
 
       With LocalCodesDataGrid.Columns(ColumnNames.OrgCodeColumnHeader).DefaultCellStyle
         .BackColor = AlertColor
         .SelectionBackColor = AlertColor
-        .Font = New Font(Me.Font, FontStyle.Bold)
+        .Font = HighlightFont
       End With
 
       With LocalCodesDataGrid.Columns(ColumnNames.OrgNameColumnHeader).DefaultCellStyle
         .BackColor = AlertColor
         .SelectionBackColor = AlertColor
-        .Font = New Font(Me.Font, FontStyle.Bold)
+        .Font = HighlightFont
       End With
 
     End If
@@ -387,9 +390,9 @@ Public Class BacLinkDefineOrganismCode
     ' give the MRSA field name plus "(+)", a comma, then the VRE field name plus "(-)".
     Dim flagCode As String = String.Join(delimiter, AllSubOptions.Where(Function(o) o.Enabled AndAlso o.SelectedIndex > 0).Select(Function(o) $"{DirectCast(o.Tag, Tuple(Of String, String)).Item2}{DirectCast(o.SelectedItem, Tuple(Of String, String)).Item2}"))
 
-    ' Assumes exactly one organism row is selected.
-    orgEntryTemplate.DictCalnevioCode = NullSafeString(OrganismsDataGrid.SelectedRows(0).Cells(ColumnNames.OrgCodeColumnHeader).Value)
-    orgEntryTemplate.DictFullText = NullSafeString(OrganismsDataGrid.SelectedRows(0).Cells(ColumnNames.OrgNameColumnHeader).Value)
+    ' Reads row 0, since a selection writes the same organism to every local code row.
+    orgEntryTemplate.DictCalnevioCode = NullSafeString(LocalCodesTable.Rows(0)(ColumnNames.OrgCodeColumnHeader))
+    orgEntryTemplate.DictFullText = NullSafeString(LocalCodesTable.Rows(0)(ColumnNames.OrgNameColumnHeader))
     orgEntryTemplate.DictCalnevioOrganismType = String.Empty
     orgEntryTemplate.DictCalnevioOrganismFlags = flagCode
 
@@ -564,6 +567,7 @@ Public Class BacLinkDefineOrganismCode
     Try
       ' Stopping first makes each highlight reset only once.
       BackgroundColorTimer.Stop()
+      If NormalFont Is Nothing Then NormalFont = New Font(Font, FontStyle.Regular)
 
       For Each styleEntry As DataGridViewCellStyle In {
             LocalCodesDataGrid.Columns(ColumnNames.OrgCodeColumnHeader).DefaultCellStyle,
@@ -572,7 +576,7 @@ Public Class BacLinkDefineOrganismCode
         With styleEntry
           .BackColor = ResetColor
           .SelectionBackColor = ResetColor
-          .Font = New Font(Font, FontStyle.Regular)
+          .Font = NormalFont
         End With
 
       Next
@@ -581,6 +585,11 @@ Public Class BacLinkDefineOrganismCode
 
     End Try
 
+  End Sub
+
+  Private Sub ReleaseStyleFonts(s As Object, e As EventArgs) Handles MyBase.Disposed
+    If HighlightFont IsNot Nothing Then HighlightFont.Dispose()
+    If NormalFont IsNot Nothing Then NormalFont.Dispose()
   End Sub
 
   Private Function AddFieldToConfiguration(ByVal fieldDescription As String, ByVal columnName As String) As Integer
