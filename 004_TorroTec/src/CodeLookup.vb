@@ -289,8 +289,8 @@ Public Module CodeLookup
         ReplacementLookup = New Dictionary(Of String, Organism)
         Using dv As New DataView(g_AllOrganismsTable) With {.RowFilter = "[STATUS] = 'O' AND [REPLACED_BY] <> ''"}
             For Each vr As DataRowView In dv
-                Dim old As String = NullSafeString(vr.Row(OrganismColumns.OrgCode.ColumnName))
-                Dim repl As String = NullSafeString(vr.Row(OrganismColumns.ReplacedBy.ColumnName))
+                Dim old As String = NullSafeString(vr.Row(OrganismColumns.OrgCode.ColumnName)).ToLowerInvariant.EscapeRowFilterTerm
+                Dim repl As String = NullSafeString(vr.Row(OrganismColumns.ReplacedBy.ColumnName)).ToLowerInvariant.EscapeRowFilterTerm
                 If (Not String.IsNullOrWhiteSpace(repl)) AndAlso
                     (Not ReplacementLookup.ContainsKey(old)) AndAlso
                     OrganismLookup.ContainsKey(repl) Then
@@ -417,7 +417,7 @@ Public Module CodeLookup
                 End Select
         End Select
 
-        If sType <> "SPECIES" Then     '  For SPECIES, code itself is the right string
+        If NullSafeUpperInvariant(sType) <> "SPECIES" Then     '  For SPECIES, code itself is the right string
             Dim dv As New DataView(g_CurrentOrganismsTable) With {.RowFilter = sWhere}
             If dv.Count > 0 Then
                 For Each vr As DataRowView In dv
