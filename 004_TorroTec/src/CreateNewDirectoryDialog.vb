@@ -35,9 +35,9 @@ Friend Class CreateNewDirectoryDialog
 
 
     '---------------------------------------------------------------------------------------------------
-    '    Characters that are not allowed in a path
+    '    Characters that are not allowed in a folder name
     '---------------------------------------------------------------------------------------------------
-    Private Shared ReadOnly Property InvalidChars As Char() = Path.GetInvalidPathChars()
+    Private Shared ReadOnly Property InvalidChars As Char() = Path.GetInvalidFileNameChars()
 
     '---------------------------------------------------------------------------------------------------
     '    Create a new folder and close the dialog
@@ -47,7 +47,7 @@ Friend Class CreateNewDirectoryDialog
         Dim name As String = Me.NewDirectoryTextBox.Text.Trim()
 
         '  Name should be non-empty and not contain any illegal chars 
-        If String.IsNullOrEmpty(name) OrElse name.IndexOfAny(InvalidChars) >= 0 Then
+        If String.IsNullOrEmpty(name) OrElse name.IndexOfAny(InvalidChars) >= 0 OrElse name = "." OrElse name = ".." Then
             ' Returning here keeps the dialog open so the user can correct the name.
             MessageBox.Show(TorroTec_Resources.Resources.InvalidEntry)
             Return
