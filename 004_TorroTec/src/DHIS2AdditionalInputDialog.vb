@@ -104,18 +104,18 @@ Public Class DHIS2AdditionalInputDialog
       expectedCount = 2
       ' Push a set and check for duplicates
       '
-      OccupiedNames.Add(OutputFile1TextBox.Text.Trim())
-      OccupiedNames.Add(MetadataOutputFileTextBox.Text.Trim())
+      OccupiedNames.Add(FixMissingPathOrExtension(OutputFile1TextBox.Text, csvExtension))
+      OccupiedNames.Add(FixMissingPathOrExtension(MetadataOutputFileTextBox.Text, xmlExtension))
 
       ' Disabled panels take no part in the check, whatever text they still hold.
       If OutputDataFile2Panel.Enabled Then
         expectedCount += 1
-        OccupiedNames.Add(OutputFile2TextBox.Text.Trim())
+        OccupiedNames.Add(FixMissingPathOrExtension(OutputFile2TextBox.Text, csvExtension))
       End If
 
       If OutputDataFile3Panel.Enabled Then
         expectedCount += 1
-        OccupiedNames.Add(OutputFile3TextBox.Text.Trim())
+        OccupiedNames.Add(FixMissingPathOrExtension(OutputFile3TextBox.Text, csvExtension))
       End If
 
       ' The set ignores case and surrounding spaces, so "Lab.csv" and " lab.csv" count once. The
