@@ -96,24 +96,28 @@ Namespace DataManipulation
                     ' inputConnection itself.
                     SQLite_Database.AttachDatabase(inputConnection, outputFile, "OutputDB")
 
-                    If splitOnValue Then
-                        If String.IsNullOrWhiteSpace(splitVal) OrElse splitVal = BlankInstitutionCodeReplacement Then
-                            dataCommand.Parameters.AddWithValue("@splitVal", String.Empty) ' The case where the column value is a zero-length string or NULL
-                        Else
-                            dataCommand.Parameters.AddWithValue("@splitVal", splitVal)
+                    Dim outputRecords As Integer
+
+                    Try
+                        If splitOnValue Then
+                            If String.IsNullOrWhiteSpace(splitVal) OrElse splitVal = BlankInstitutionCodeReplacement Then
+                                dataCommand.Parameters.AddWithValue("@splitVal", String.Empty) ' The case where the column value is a zero-length string or NULL
+                            Else
+                                dataCommand.Parameters.AddWithValue("@splitVal", splitVal)
+                            End If
                         End If
-                    End If
 
-                    ' ExecuteNonQuery returns the number of rows inserted into the attached output
-                    ' table.
-                    Dim outputRecords As Integer = dataCommand.ExecuteNonQuery
-
-                    If outputFile.IsSQLite Then
-                        ' Detaching frees the OutputDB alias so a later call on the same
-                        ' connection can attach under that name again. This runs only after
-                        ' ExecuteNonQuery has returned.
-                        SQLite_Database.DetachDatabase(inputConnection, "OutputDB")
-                    End If
+                        ' ExecuteNonQuery returns the number of rows inserted into the attached
+                        ' output table.
+                        outputRecords = dataCommand.ExecuteNonQuery
+                    Finally
+                        If outputFile.IsSQLite Then
+                            ' Detaching frees the OutputDB alias so a later call on the same
+                            ' connection can attach under that name again. This runs whether or
+                            ' not ExecuteNonQuery succeeds.
+                            SQLite_Database.DetachDatabase(inputConnection, "OutputDB")
+                        End If
+                    End Try
 
                     Return outputRecords
                 End Using
