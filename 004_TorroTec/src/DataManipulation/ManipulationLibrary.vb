@@ -60,8 +60,8 @@ Namespace DataManipulation
                         ' type.
                         stringLength = DirectCast(character_maximum_length, Long)
                     ElseIf fieldType Is GetType(Decimal) AndAlso Not (IsDBNull(numeric_precision)) AndAlso Not (IsDBNull(numeric_scale)) Then
-                        decimalPrecision = DirectCast(numeric_precision, Long)
-                        decimalScale = DirectCast(numeric_scale, Long)
+                        decimalPrecision = Convert.ToInt64(numeric_precision)
+                        decimalScale = Convert.ToInt64(numeric_scale)
                     End If
 
                     ' One entry per column, in ordinal order, keyed by the column name.
