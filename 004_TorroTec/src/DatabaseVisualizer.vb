@@ -131,6 +131,10 @@ Public Class DatabaseVisualizer
     ''' The first display update waits for setup, because it needs the connection and the schema.
     ''' </summary>
     Private Sub InitialSetupCompleted()
+        If FileSchema Is Nothing Then
+            Me.Cursor = Cursors.Arrow
+            Return
+        End If
         InvokeDisplayUpdate()
     End Sub
 
@@ -728,54 +732,56 @@ Public Class DatabaseVisualizer
                 Initialized = True
 
                 'Set the column widths.
-                Dim tableRowWidth As Integer = CInt(CreateGraphics().MeasureString(New String("W"c, 1), Font).Width * 2.3)
-                Dim minColumnWidth As Integer = CInt(CreateGraphics().MeasureString(New String("W"c, 3), Font).Width)
-                Dim maxColumnWidth As Integer = CInt(CreateGraphics().MeasureString(New String("W"c, 36), Font).Width)
-                For Each col As DataGridViewColumn In VisualizerDataGrid.Columns
-                    'Set the header text.
-                    If Me.DataFieldDescriptions IsNot Nothing AndAlso Me.DataFieldDescriptions.ContainsKey(col.Name) Then
-                        col.HeaderText = DynamicTranslator.DataField(DataFieldDescriptions(col.Name))
-                    End If
-                    If col.Name = TableDisplayIndexColumnName Then
-                        col.SortMode = DataGridViewColumnSortMode.NotSortable
-                        col.HeaderText = Resources.RowNumber
-                        col.Width = CInt(CreateGraphics().MeasureString(col.HeaderText, Font).Width) + tableRowWidth
-                    Else
-                        col.SortMode = DataGridViewColumnSortMode.Programmatic
-                        Dim headerWidth As Integer = CInt(CreateGraphics().MeasureString(col.HeaderText, Font).Width)
-                        Dim fieldInfo As KeyValuePair(Of String, dBASE_Field) = FileSchema.Find(Function(f) f.Key = col.Name)
-                        Dim contentWidth As Integer
-                        Select Case fieldInfo.Value.FieldType
-                            Case GetType(Date)
-                                contentWidth = CInt(CreateGraphics().MeasureString("0000/00/00", Font).Width)
-                            Case GetType(Boolean)
-                                contentWidth = CInt(CreateGraphics().MeasureString(New String("W"c, 8), Font).Width)
-                            Case Else
-                                If IsAntibioticField(col.Name) Then
-                                    contentWidth = CInt(CreateGraphics().MeasureString(New String("W"c, 4), Font).Width)
-                                Else
-                                    Dim maxWidth As Integer = 0
-                                    For i As Integer = 0 To Me.VisualizerDataGrid.RowCount - 1
-                                        ' Content width is measured only over the rows of the
-                                        ' current page.
-                                        maxWidth = Math.Max(maxWidth, CInt(CreateGraphics().MeasureString(NullSafeString(VisualizerDataGrid.Rows(i).Cells(col.Name).Value), Font).Width))
-                                    Next
-                                    contentWidth = CInt(maxWidth)
-                                End If
-                        End Select
-                        If fieldInfo.Value.DecimalScale > 0 Then
-                            ' Example: a scale of 2 gives the format "0.##", so 3.456 shows as
-                            ' 3.46 and 3.5 as 3.5.
-                            col.DefaultCellStyle.Format = "0." & New String("#"c, CInt(fieldInfo.Value.DecimalScale))
+                Using g As Graphics = CreateGraphics()
+                    Dim tableRowWidth As Integer = CInt(g.MeasureString(New String("W"c, 1), Font).Width * 2.3)
+                    Dim minColumnWidth As Integer = CInt(g.MeasureString(New String("W"c, 3), Font).Width)
+                    Dim maxColumnWidth As Integer = CInt(g.MeasureString(New String("W"c, 36), Font).Width)
+                    For Each col As DataGridViewColumn In VisualizerDataGrid.Columns
+                        'Set the header text.
+                        If Me.DataFieldDescriptions IsNot Nothing AndAlso Me.DataFieldDescriptions.ContainsKey(col.Name) Then
+                            col.HeaderText = DynamicTranslator.DataField(DataFieldDescriptions(col.Name))
                         End If
+                        If col.Name = TableDisplayIndexColumnName Then
+                            col.SortMode = DataGridViewColumnSortMode.NotSortable
+                            col.HeaderText = Resources.RowNumber
+                            col.Width = CInt(g.MeasureString(col.HeaderText, Font).Width) + tableRowWidth
+                        Else
+                            col.SortMode = DataGridViewColumnSortMode.Programmatic
+                            Dim headerWidth As Integer = CInt(g.MeasureString(col.HeaderText, Font).Width)
+                            Dim fieldInfo As KeyValuePair(Of String, dBASE_Field) = FileSchema.Find(Function(f) f.Key = col.Name)
+                            Dim contentWidth As Integer
+                            Select Case fieldInfo.Value.FieldType
+                                Case GetType(Date)
+                                    contentWidth = CInt(g.MeasureString("0000/00/00", Font).Width)
+                                Case GetType(Boolean)
+                                    contentWidth = CInt(g.MeasureString(New String("W"c, 8), Font).Width)
+                                Case Else
+                                    If IsAntibioticField(col.Name) Then
+                                        contentWidth = CInt(g.MeasureString(New String("W"c, 4), Font).Width)
+                                    Else
+                                        Dim maxWidth As Integer = 0
+                                        For i As Integer = 0 To Me.VisualizerDataGrid.RowCount - 1
+                                            ' Content width is measured only over the rows of the
+                                            ' current page.
+                                            maxWidth = Math.Max(maxWidth, CInt(g.MeasureString(NullSafeString(VisualizerDataGrid.Rows(i).Cells(col.Name).Value), Font).Width))
+                                        Next
+                                        contentWidth = CInt(maxWidth)
+                                    End If
+                            End Select
+                            If fieldInfo.Value.DecimalScale > 0 Then
+                                ' Example: a scale of 2 gives the format "0.##", so 3.456 shows as
+                                ' 3.46 and 3.5 as 3.5.
+                                col.DefaultCellStyle.Format = "0." & New String("#"c, CInt(fieldInfo.Value.DecimalScale))
+                            End If
 
-                        contentWidth = Math.Max(headerWidth, contentWidth)
-                        contentWidth += tableRowWidth
-                        contentWidth = Math.Max(minColumnWidth, contentWidth)
-                        contentWidth = Math.Min(maxColumnWidth, contentWidth)
-                        col.Width = contentWidth
-                    End If
-                Next
+                            contentWidth = Math.Max(headerWidth, contentWidth)
+                            contentWidth += tableRowWidth
+                            contentWidth = Math.Max(minColumnWidth, contentWidth)
+                            contentWidth = Math.Min(maxColumnWidth, contentWidth)
+                            col.Width = contentWidth
+                        End If
+                    Next
+                End Using
                 VisualizerDataGrid.ColumnHeadersDefaultCellStyle.Font = New Font(VisualizerDataGrid.ColumnHeadersDefaultCellStyle.Font, FontStyle.Bold)
             End If
         Else
@@ -787,6 +793,9 @@ Public Class DatabaseVisualizer
 
         'If the filtering, paging, or sorting criteria have changed, refresh the column header style here.
         If Initialized Then
+            For Each col As DataGridViewColumn In VisualizerDataGrid.Columns
+                col.HeaderCell.SortGlyphDirection = SortOrder.None
+            Next
             For Each sortOption As Tuple(Of String, String) In Sorting.Where(Function(v) v.Item2 <> SortOptions.NotSorted)
                 Select Case sortOption.Item2
                     Case SortOptions.Ascending
