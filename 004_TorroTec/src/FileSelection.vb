@@ -308,8 +308,8 @@ Public Class FileSelection
             ' The raw date and size go in the subitem Tags because FileSelectionListViewSorter
             ' compares those, not the displayed text.
             newFile.SubItems.AddRange(New ListViewItem.ListViewSubItem() {
-                New ListViewItem.ListViewSubItem(newFile, thisFile.LastAccessTime.ToString) With {
-                    .Tag = thisFile.LastAccessTime
+                New ListViewItem.ListViewSubItem(newFile, thisFile.LastWriteTime.ToString) With {
+                    .Tag = thisFile.LastWriteTime
                 },
                 New ListViewItem.ListViewSubItem(newFile, FormatFileSize(thisFile.Length)) With {
                     .Tag = thisFile.Length
@@ -359,6 +359,7 @@ Public Class FileSelection
                 ' replaced even when nothing matches, and True, which clears the box, is returned
                 ' only when something matched.
                 Dim CurrentDirectoryFiles() As FileInfo
+                If CurrentDirectory Is Nothing Then Return False
                 Try
                     CurrentDirectoryFiles = CurrentDirectory.GetFiles(searchString)
                     LoadFiles(CurrentDirectoryFiles)
@@ -444,7 +445,7 @@ Public Class FileSelection
     End Sub
 
     Private Sub FileTypeChanged(ByVal s As System.Object, ByVal e As System.EventArgs) Handles FileTypeComboBox.SelectedIndexChanged
-        If FormInitialized Then
+        If FormInitialized AndAlso CurrentDirectory IsNot Nothing Then
             Dim comboBox As ComboBox = CType(s, ComboBox)
             Dim selectedFilter As Tuple(Of String, String) = CType(comboBox.SelectedItem, Tuple(Of String, String))
 
@@ -807,8 +808,8 @@ Public Class FileSelection
                 .Name = aFile.FullName
             }
             aNode.SubItems.AddRange(New ListViewItem.ListViewSubItem() {
-                    New ListViewItem.ListViewSubItem(aNode, aFile.LastAccessTime.ToString) With {
-                        .Tag = aFile.LastAccessTime
+                    New ListViewItem.ListViewSubItem(aNode, aFile.LastWriteTime.ToString) With {
+                        .Tag = aFile.LastWriteTime
                     },
                     New ListViewItem.ListViewSubItem(aNode, FormatFileSize(aFile.Length)) With {
                         .Tag = aFile.Length
