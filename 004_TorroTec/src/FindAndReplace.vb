@@ -156,6 +156,7 @@ Public Class FindAndReplace
     Private Sub SynchronizeSearches(s As Object, e As EventArgs) Handles FindSearchTextBox.TextChanged,
                                                                          ReplaceSearchTextBox.TextChanged
         Dim textBox As TextBox = DirectCast(s, TextBox)
+        SearchIsDirty = True
 
         If textBox Is FindSearchTextBox Then
             If textBox.Text <> ReplaceSearchTextBox.Text Then
