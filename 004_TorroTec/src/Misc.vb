@@ -237,7 +237,7 @@ Public Module Misc
             ' the text after it.
             Dim FirstSpace As Integer = organismName.IndexOf(" "c)
             Dim SSLoc As Integer = organismName.IndexOf(" ss. ")
-            Dim FirstWord As String = organismName.Substring(FirstSpace + 1, SSLoc - FirstSpace - 1)
+            Dim FirstWord As String = organismName.Substring(FirstSpace + 1, Math.Max(0, SSLoc - FirstSpace - 1))
             Dim LastWord As String = organismName.Substring(SSLoc + " ss. ".Length)
 
             If FirstWord = LastWord Then
