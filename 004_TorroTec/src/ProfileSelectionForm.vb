@@ -152,6 +152,9 @@ Public Class ProfileSelectionForm
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = SummaryDataGrid.Columns(ProfileExporter.GroupSchema.Edit).Index Then
             Dim selectedRow As DataGridViewRow = SummaryDataGrid.Rows(e.RowIndex)
             Dim labCode = selectedRow.Cells(ProfileExporter.GroupSchema.Lab).Value
+            If Not String.IsNullOrEmpty(Me.SingleLabCode) Then
+                labCode = Me.SingleLabCode
+            End If
             ' The config is read again on every edit click, so each edit sees the current files.
             Dim availableConfigDrugs = ProfileExporter.ReadAllAvailableConfigDrugs(Me.ConfigFileDirectory)
             Dim thisLabConfigDrugs As Dictionary(Of String, Drug) = availableConfigDrugs(DatabaseHelper.NullSafeString(labCode))
