@@ -84,9 +84,12 @@ Public Class SelectFolderDialog
                                              newDirDialog,
                                              False,
                                              FormStartPosition.CenterParent) = DialogResult.OK Then
-                    ' The selected node's children are reread so the new folder is in the tree
-                    ' before it is selected.
-                    AddSubdirectoriesToNode(CurrentDirectory.GetDirectories, FolderBrowserTreeView.SelectedNode)
+                    ' The selected node's children are reread, when that node shows the current
+                    ' folder, so the new folder is in the tree before it is selected.
+                    Dim selNode As TreeNode = FolderBrowserTreeView.SelectedNode
+                    If selNode IsNot Nothing AndAlso DirectCast(selNode.Tag, DirectoryInfo).FullName.TrimBackslash.Equals(CurrentDirectory.FullName.TrimBackslash, StringComparison.InvariantCultureIgnoreCase) Then
+                        AddSubdirectoriesToNode(CurrentDirectory.GetDirectories, selNode)
+                    End If
                     Me.SelectDirectory(newDirDialog.NewDirectory)
                 End If
             End Using
@@ -101,7 +104,7 @@ Public Class SelectFolderDialog
         ' SelectedPath empty. A path that does not exist shows a message and keeps the dialog
         ' open.
         If Not String.IsNullOrWhiteSpace(FolderPathTextBox.Text) Then
-            Dim targDir As New DirectoryInfo(FolderPathTextBox.Text)
+            Dim targDir As New DirectoryInfo(If(CurrentDirectory Is Nothing, FolderPathTextBox.Text, Path.Combine(CurrentDirectory.FullName, FolderPathTextBox.Text)))
             If targDir.Exists Then
                 ' Names are compared upper-cased with a trailing backslash, so "c:\data" and
                 ' "C:\Data\" count as the same folder and CurrentDirectory is kept.
