@@ -14,7 +14,7 @@ Public Class CodeTextEqualityComparer
     End Function
 
     Public Overloads Function GetHashCode(obj As CodeText) As Integer Implements IEqualityComparer(Of CodeText).GetHashCode
-        Return obj.GetHashCode
+        Return StringComparer.InvariantCultureIgnoreCase.GetHashCode(NullSafeString(obj.Code))
     End Function
 
 End Class
