@@ -186,13 +186,15 @@ Public Class dBASE_Library
                 'Access the chunk of bytes that represent the specified column x records
                 Dim rowsInChunk As Integer
                 Dim minDate = Date.MaxValue
-                ' The last byte of the file is the end-of-file marker, so reading stops while one
-                ' byte remains. Example: 101 bytes left with 50-byte records gives (101 - 1) \ 50
-                ' = 2 rows. Each chunk holds at most MaxRecordsInBuffer rows.
+                ' The last byte of the file may be the end-of-file marker, so reading stops while
+                ' one byte remains, and only whole records are read. Example: 101 bytes left with
+                ' 50-byte records gives 101 \ 50 = 2 rows. Each chunk holds at most
+                ' MaxRecordsInBuffer rows.
                 While dbaseReader.BaseStream.Position + 1L < dbaseReader.BaseStream.Length
-                    rowsInChunk = Math.Min((dbaseReader.BaseStream.Length - dbaseReader.BaseStream.Position - 1L) \ bytesPerRecord, MaxRecordsInBuffer)
+                    rowsInChunk = Math.Min((dbaseReader.BaseStream.Length - dbaseReader.BaseStream.Position) \ bytesPerRecord, MaxRecordsInBuffer)
                     Dim rowBlock = dbaseReader.ReadBytes(rowsInChunk * bytesPerRecord)
                     For rowIndex = 0 To rowsInChunk - 1
+                        If rowBlock(rowIndex * bytesPerRecord) <> AscW(SpaceChar) Then Continue For
                         Dim dateString As String
                         ' The +1 skips the one-byte deletion flag at the start of each record.
                         Dim rowOffset = (rowIndex * bytesPerRecord) + colByteStartIndex + 1
@@ -262,9 +264,10 @@ Public Class dBASE_Library
                 'Access the chunk of bytes that represent the specified column x records
                 Dim rowsInChunk As Integer
                 While dbaseReader.BaseStream.Position + 1L < dbaseReader.BaseStream.Length
-                    rowsInChunk = Math.Min((dbaseReader.BaseStream.Length - dbaseReader.BaseStream.Position - 1L) \ bytesPerRecord, MaxRecordsInBuffer)
+                    rowsInChunk = Math.Min((dbaseReader.BaseStream.Length - dbaseReader.BaseStream.Position) \ bytesPerRecord, MaxRecordsInBuffer)
                     Dim rowBlock = dbaseReader.ReadBytes(rowsInChunk * bytesPerRecord)
                     For rowIndex = 0 To rowsInChunk - 1
+                        If rowBlock(rowIndex * bytesPerRecord) <> AscW(SpaceChar) Then Continue For
                         Dim columnValue As String
                         Dim rowOffset = (rowIndex * bytesPerRecord) + colByteStartIndex + 1
                         Using colByteStream As New IO.MemoryStream(rowBlock, rowOffset, colByteLength)
@@ -301,7 +304,7 @@ Public Class dBASE_Library
             For lcv = 0 To threadCount - 1
                 ' Example with two threads and 45,000 records: the first pass reads 20,000 +
                 ' 20,000 rows and the second 5,000 + 0. An empty block inserts nothing.
-                rowsInBlock = Math.Min((reader.BaseStream.Length - reader.BaseStream.Position - 1L) \ bytesPerRecord, MaxRecordsInBuffer)
+                rowsInBlock = Math.Min((reader.BaseStream.Length - reader.BaseStream.Position) \ bytesPerRecord, MaxRecordsInBuffer)
                 rowBlocks(lcv) = New IO.MemoryStream(reader.ReadBytes(rowsInBlock * bytesPerRecord))
             Next
 
@@ -460,9 +463,9 @@ Public Class dBASE_Library
                 End If
 
                 incompatibleFields = New List(Of String)
-                ' Fields are compared by position from index 1. Name and type must match, and
+                ' Fields are compared by position from index 0. Name and type must match, and
                 ' string fields must also have the same length.
-                For fieldIndex = 1 To Fields.Count - 1
+                For fieldIndex = 0 To Fields.Count - 1
                     If Fields(fieldIndex).Key <> dBASE_Fields(fieldIndex).Key _
                        OrElse Not Fields(fieldIndex).Value.FieldType Is dBASE_Fields(fieldIndex).Value.FieldType _
                        OrElse (Fields(fieldIndex).Value.FieldType Is GetType(String) AndAlso Not Fields(fieldIndex).Value.MaxStringLength = dBASE_Fields(fieldIndex).Value.MaxStringLength) Then
@@ -916,7 +919,12 @@ Public Class dBASE_Library
         Public Sub New(dBASE_FileName As String, dBaseEncoding As Encoding, Optional organismRestrictions_ As HashSet(Of String) = Nothing, Optional excludeQC_ As Boolean = False, Optional excludeScreening_ As Boolean = False, Optional otherCriteria_ As Criteria() = Nothing)
             _TextFieldEncoding = dBaseEncoding
             InternalReader = New IO.BinaryReader(IO.File.OpenRead(dBASE_FileName))
-            Fields = dBASE_Library.GetSchema(InternalReader, RecordCount, BytesPerRecord_Start)
+            Try
+                Fields = dBASE_Library.GetSchema(InternalReader, RecordCount, BytesPerRecord_Start)
+            Catch
+                InternalReader.Dispose()
+                Throw
+            End Try
             If organismRestrictions_ Is Nothing Then
                 ' An empty set means no organism restriction. Record values are trimmed and
                 ' lowercased before the lookup, so entries must be lowercase unless the set
@@ -1070,7 +1078,7 @@ Public Class dBASE_Library
                                     If OtherCriteria.Count > 1 Then
                                         For Each dc In OtherCriteria.Skip(1).Where(Function(c) c.FieldName = Fields(dd_Field).dbName)
                                             'Check for a values match
-                                            Dim recordValue = Convert.ToDouble(resultDict(Fields(dd_Field).dbName))
+                                            Dim recordValue = If(String.IsNullOrEmpty(tempValue), Double.NaN, Double.Parse(tempValue, CultureInfo.InvariantCulture))
                                             Dim values = dc.TextValues.Split(vbTab).Where(
                             Function(v) Not String.IsNullOrEmpty(v)).Select(
                             Function(s) Double.Parse(s)).ToArray()
