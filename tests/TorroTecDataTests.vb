@@ -122,6 +122,20 @@ Public Class TorroTecDataTests
         Using reader As New dBASE_Library.Reader(file, Ascii)
             Assert.Equal(1, reader.GetDistinctCountsForTextColumn("ORGANISM")("sau"))
         End Using
+
+        ' With the first row marked deleted and no end-of-file byte, reading skips that row and
+        ' stops at the last record.
+        Dim bytes = IO.File.ReadAllBytes(file)
+        bytes(BitConverter.ToUInt16(bytes, 8)) = AscW("*"c)
+        IO.File.WriteAllBytes(file, bytes.Take(bytes.Length - 1).ToArray())
+        Dim reads = Threading.Tasks.Task.Run(Function() (dBASE_Library.GetColumnMinDate(file, "SPEC_DATE"), dBASE_Library.GetColumnDistinctValues(file, "ORGANISM"),
+                                                         dBASE_Library.ConvertToSQLite(file, Folder & "a.sqlite", False, Ascii)))
+        Assert.True(reads.Wait(TimeSpan.FromSeconds(30)))
+        Assert.Equal(Date.MinValue, reads.Result.Item1)
+        Assert.Equal({"sau"}, reads.Result.Item2)
+        Using conn = Open(Folder & "a.sqlite"), cmd As New SQLiteCommand("SELECT group_concat([ORGANISM]) FROM [Isolates]", conn)
+            Assert.Equal("sau", cmd.ExecuteScalar())
+        End Using
     End Sub
 
     <Fact>

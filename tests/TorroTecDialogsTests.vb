@@ -37,7 +37,11 @@ Public Class TorroTecDialogsTests
         drugs.Columns.AddRange({"WHON5_CODE", "ANTIBIOTIC", "GUIDELINES", "POTENCY"}.Select(Function(c) New DataColumn(c)).ToArray())
         drugs.Rows.Add("AMP", "Ampicillin", "CLSI", "10")
         Dim fields = {New Type_ImportExportFields, New Type_ImportExportFields With {.ExportField = New DataField With {.dbName = "X_2"}}}
-        Using antibiotic As New BacLinkDefineAntibiotic(Configuration(), fields, drugs, New List(Of String) From {"LOCAL"})
+        ' The file holds several methods per line, but only MIC columns, so MIC is the method.
+        Dim config = Configuration()
+        config.ImportFile.MultipleMethodsPerLine = True
+        config.ImportFile.MethodTested(1) = True
+        Using antibiotic As New BacLinkDefineAntibiotic(config, fields, drugs, New List(Of String) From {"LOCAL"})
             ' X_2 is taken, so UserDefinedAntibiotics offers X_3; X_0 is refused and counts as cancelled.
             Assert.Equal(DialogResult.OK, Show(antibiotic,
                 Sub(d)
@@ -51,7 +55,9 @@ Public Class TorroTecDialogsTests
                 End Sub,
                 Sub(u) Click(u, "cmdOK")))
             Assert.Equal({TorroTec_Resources.Resources.YouMustEnterACodeBetweenX_1AndX99}, Messages)
-            Assert.Equal("X_3", antibiotic.RetrieveResults(0).Rows(0)("AbxCode"))
+            Dim method As Integer
+            Assert.Equal("X_3", antibiotic.RetrieveResults(method).Rows(0)("AbxCode"))
+            Assert.Equal(1, method)
         End Using
         Using location As New BacLinkDefineLocationCode(Configuration(), New List(Of String) From {"W1"})
             Show(location,
@@ -165,7 +171,8 @@ Public Class TorroTecDialogsTests
                     Click(d, "OkButton")
                 End Sub)
             Assert.Equal("1", rowCount())
-            Using New DialogAnswers(
+            Dim answers As DialogAnswers = Nothing
+            answers = New DialogAnswers(
                 Sub(d)
                     Ctl(Of TabControl)(d, "MainTabContainer").SelectedIndex = 1
                     Fill(d, "ReplaceSearchTextBox", "eco")
@@ -173,10 +180,16 @@ Public Class TorroTecDialogsTests
                     Ctl(Of ComboBox)(d, "ReplaceSearchInComboBox").SelectedValue = "ORGANISM"
                     Click(d, "ReplaceAllButton") ' finds the matches
                     DialogAnswers.WaitFor(Function() Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
+                    ' Text changed without a key, as a paste does, makes the next click search again.
+                    Fill(d, "ReplaceSearchTextBox", "ECO")
+                    Click(d, "ReplaceAllButton")
+                    DialogAnswers.WaitFor(Function() Not busy AndAlso Ctl(Of DataGridView)(d, "ResultsDataGrid").RowCount > 0)
+                    Assert.Empty(answers.Messages)
                     Click(d, "ReplaceAllButton")
                     DialogAnswers.WaitFor(Function() Not busy)
                     Click(d, "Cancel_Button")
                 End Sub)
+            Using answers
                 Click(viewer, "FindAndReplaceButton")
             End Using
             Click(viewer, "ResetTableButton")
@@ -342,6 +355,9 @@ Public Class TorroTecDialogsTests
                 Sub(d)
                     Fill(d, "ParentOrgUnitUIDTextBox", "Abcdefghij1")
                     Fill(d, "OutputFile1TextBox", "data")
+                    Fill(d, "MetadataOutputFileTextBox", "data.csv") ' refused: the same file as the data file
+                    Click(d, "OkButton")
+                    Assert.Equal({TorroTec_Resources.Resources.DataFile}, Messages)
                     Fill(d, "MetadataOutputFileTextBox", "meta")
                     Click(d, "OkButton")
                 End Sub)
