@@ -290,7 +290,10 @@ Public Class TorroTecDialogsTests
                     Next
                     Assert.Equal({TorroTec_Resources.Resources.TheMaximumLengthIs200Characters}, Messages)
                     fields.Rows(1)("DeleteField") = True
-                    fields.Rows(2)("FieldName") = "ORG_CODE"
+                    ' A name typed with blanks around and within it is saved trimmed, with underscores.
+                    grid.CurrentCell = grid.Rows(2).Cells(grid.Columns("FieldName").Index)
+                    grid.BeginEdit(True)
+                    grid.EditingControl.Text = " ORG CODE "
                     grid.CurrentCell = grid.Rows(3).Cells(1)
                     Click(d, "MoveUpButton")
                     Click(d, "SaveAsButton")
@@ -299,6 +302,7 @@ Public Class TorroTecDialogsTests
                 DialogAnswers.ChooseFile(Path.GetFullPath(Folder & "NEW.dbf"), 1))
         End Using
         Assert.Equal({"L|01-05|eco", "L|02-10|sau", "L|03-15|eco", "L|04-20|eco"}, DbfRows("NEW.dbf", "MM-dd"))
+        Assert.Equal({"LABORATORY", "SPEC_DATE", "ORG_CODE"}, dBASE_Library.GetSchema(Folder & "NEW.dbf", 0, 0).Skip(1).Select(Function(f) f.dbName))
     End Sub
 
     <Fact>

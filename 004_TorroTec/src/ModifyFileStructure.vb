@@ -260,7 +260,8 @@ Public Class ModifyFileStructure : Inherits FormTemplate
                     ' ---Check that the name contains only valid characters
                     If ValidColumnName.IsMatch(newValue) Then
                         ' The cleaned name is written back only when trimming or replacing spaces
-                        ' changed it.
+                        ' changed it. The grid then commits the edit as typed, so CellEndEdit
+                        ' writes it back again.
                         If Not newValue = NullSafeString(e.FormattedValue) Then
                             FieldDataTable.Rows(e.RowIndex)(ColumnNames.FieldName) = newValue
                         End If
@@ -275,6 +276,15 @@ Public Class ModifyFileStructure : Inherits FormTemplate
 
             End If
 
+        End If
+
+    End Sub
+
+    Private Sub FieldDataGrid_CellEndEdit(s As Object, e As DataGridViewCellEventArgs) Handles FieldDataGrid.CellEndEdit
+
+        ' A validated name is cleaned as in CellValidating, after the grid has committed it.
+        If FieldDataTable.Columns(e.ColumnIndex).ColumnName = ColumnNames.FieldName Then
+            FieldDataTable.Rows(e.RowIndex)(ColumnNames.FieldName) = NullSafeString(FieldDataTable.Rows(e.RowIndex)(ColumnNames.FieldName)).Trim.Replace(" ", "_")
         End If
 
     End Sub
