@@ -773,12 +773,15 @@ Public Class CodeDictionaryEditor
                     fileSizeSufficient = dBASE_Library.IsValid_dBASE(tempDBF, New DataField() {}, False) = dBASE_Library.dBASE_FileStatus.Valid
                 End If
                 ' The original file is replaced only when the temporary file exists and passes
-                ' validation. Otherwise the original is left untouched.
+                ' validation. Otherwise the original is left untouched and no success is shown.
                 If fileSizeSufficient Then
                     ' The old file is deleted first because File.Move fails if the target already
                     ' exists.
                     IO.File.Delete(Me.CodeDictionary.DictFilePath & Me.CodeDictionary.DictFileName)
                     IO.File.Move(tempDBF, Me.CodeDictionary.DictFilePath & Me.CodeDictionary.DictFileName)
+                Else
+                    MessageBox.Show(TorroTec_Resources.Resources.ThisIsNotaValidDbaseFile)
+                    Return
                 End If
         End Select
 
