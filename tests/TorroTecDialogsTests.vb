@@ -42,18 +42,23 @@ Public Class TorroTecDialogsTests
         config.ImportFile.MultipleMethodsPerLine = True
         config.ImportFile.MethodTested(1) = True
         Using antibiotic As New BacLinkDefineAntibiotic(config, fields, drugs, New List(Of String) From {"LOCAL"})
-            ' X_2 is taken, so UserDefinedAntibiotics offers X_3; X_0 is refused and counts as cancelled.
+            ' X_2 is taken, so UserDefinedAntibiotics offers X_3; X_0 is refused and keeps it open
+            ' for X_3 to be typed back.
             Assert.Equal(DialogResult.OK, Show(antibiotic,
                 Sub(d)
-                    Click(d, "UserDefinedAntibioticButton")
                     Click(d, "UserDefinedAntibioticButton")
                     Click(d, "OkButton")
                 End Sub,
                 Sub(u)
+                    AddHandler u.FormClosing, Sub(o, e)
+                                                  If e.Cancel Then u.BeginInvoke(Sub()
+                                                                                     Fill(u, "txtAntibioticCode", "X_3")
+                                                                                     Click(u, "cmdOK")
+                                                                                 End Sub)
+                                              End Sub
                     Fill(u, "txtAntibioticCode", "X_0")
                     Click(u, "cmdOK")
-                End Sub,
-                Sub(u) Click(u, "cmdOK")))
+                End Sub))
             Assert.Equal({TorroTec_Resources.Resources.YouMustEnterACodeBetweenX_1AndX99}, Messages)
             Dim method As Integer
             Assert.Equal("X_3", antibiotic.RetrieveResults(method).Rows(0)("AbxCode"))

@@ -71,13 +71,14 @@ Friend Class UserDefinedAntibiotics
 			MsgBox("You must enter the name of the antibiotic.")
 			txtAntibioticName.Focus()
 		Else
+			' Setting the result closes the dialog once FormClosing accepts the code. A Close call
+			' after it would raise FormClosing again, without OK, and close a refused entry.
 			Me.DialogResult = Windows.Forms.DialogResult.OK
-			Me.Close()
 		End If
 		
 	End Sub
 	
-	Private Sub frmUserDefinedAntibiotic_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+	Private Sub frmUserDefinedAntibiotic_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		
 		Dim MyCode As String
 		Dim CodeIsOK As Boolean
@@ -98,12 +99,16 @@ Friend Class UserDefinedAntibiotics
 			CodeIsOK = True
 		End If
 		
-		' This runs after the form has closed, so a bad code cannot keep it open: the stored
-		' values are left unchanged and the entry counts as cancelled.
+		' This runs while the form closes. After OK a bad code keeps it open; on any other close
+		' the stored values are left unchanged and the entry counts as cancelled.
 		If CodeIsOK = False Then
 			MsgBox(Global.TorroTec.TorroTec_Resources.Resources.YouMustEnterACodeBetweenX_1AndX99)
 			txtAntibioticCode.Focus()
-			CancelAbx = True
+			If Me.DialogResult = Windows.Forms.DialogResult.OK Then
+				eventArgs.Cancel = True
+			Else
+				CancelAbx = True
+			End If
 		Else
 			m_AntibioticCode = MyCode
 			' Underscores become spaces, so code "X_5" gives the name "X 5".
