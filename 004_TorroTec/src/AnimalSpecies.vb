@@ -239,7 +239,7 @@ Public Class AnimalSpecies
     ''' </summary>
     Public Shared ReadOnly Property Turtle() As CodeText
         Get
-            Return New CodeText("tur", TorroTec_Resources.Resources.Turtle)
+            Return New CodeText("trt", TorroTec_Resources.Resources.Turtle)
         End Get
     End Property
     ''' <summary>
@@ -383,7 +383,7 @@ Public Class AnimalSpecies
     ''' </summary>
     Public Shared ReadOnly Property Carabao() As CodeText
         Get
-            Return New CodeText("crb", TorroTec_Resources.Resources.Carabao)
+            Return New CodeText("car", TorroTec_Resources.Resources.Carabao)
         End Get
     End Property
     ''' <summary>
